@@ -1,0 +1,67 @@
+Partial Class ModHotelForm
+    Inherits System.Windows.Forms.Form
+
+
+    Friend WithEvents databaseDataSet As SMDRApp.databaseDataSet
+    Friend WithEvents RoomNumberGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents HotelDataBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents runtimeDataSet As SMDRApp.runtimeDataSet
+    Friend WithEvents HotelGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents BindingSource2 As System.Windows.Forms.BindingSource
+    Friend WithEvents HotelView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GridEditLayoutView As DevExpress.XtraGrid.Views.Layout.LayoutView
+    Friend WithEvents HotelNoLayoutColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents HotelNameLayoutViewColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents IPAddressLayoutViewColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents PropertyNoLayoutColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents HotelTypeLayoutViewColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents ImageCollection As DevExpress.Utils.ImageCollection
+    Friend WithEvents ImageCollection1 As DevExpress.Utils.ImageCollection
+    Friend WithEvents HotelEditGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemButtonEdit4 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents HotelDeleteGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RoomNumDeletRepositoryItemButtonEdit As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents SiteIDGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RoomNumGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RoomNameGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SyncGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents HotelStatusBar As System.Windows.Forms.StatusStrip
+    Friend WithEvents StatuslabelStatus As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents SiteIDRepositoryItemImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents HotelTypeRepositoryItemImageComboBox As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents SyncRepositoryItemCheckEdit As DevExpress.XtraEditors.Repository.RepositoryItemCheckEdit
+    Friend WithEvents RoomNumRepositoryItemButtonEdit As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents SmalImageList As System.Windows.Forms.ImageList
+    Friend WithEvents HotelSettingsRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
+    Friend WithEvents PMSPropertiesRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents ModHotelRibbonControl As DevExpress.XtraBars.Ribbon.RibbonControl
+    Friend WithEvents ConnNameBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents ConnNameGridControl As DevExpress.XtraGrid.GridControl
+    Friend WithEvents ConnNameGridView As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents BandwidthGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RecordSeparatorGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents DSTGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RestartGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents SMDRProtocolGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents PBXTypeGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents EditConnNameGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemButtonEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents ImageCollection2 As DevExpress.Utils.ImageCollection
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DeleteConnNameGridColumn As DevExpress.XtraGrid.Columns.GridColumn
+    Friend WithEvents RepositoryItemImageComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox2 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox3 As System.Windows.Forms.PictureBox
+    Friend WithEvents LayoutViewColumn1 As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents RepositoryItemButtonEdit2 As DevExpress.XtraEditors.Repository.RepositoryItemButtonEdit
+    Friend WithEvents pmsFunctionPageRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents HotelPropertiesBarButtonItem As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents HotelDataTableAdapter As SMDRApp.databaseDataSetTableAdapters.HotelDataTableAdapter
+    Friend WithEvents SiteNameGridColumn As DevExpress.XtraGrid.Columns.LayoutViewColumn
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents ItemsRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
+    Friend WithEvents SaveItemsBarButtonItem As DevExpress.XtraBars.BarButtonItem
+End Class

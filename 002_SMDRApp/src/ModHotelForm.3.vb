@@ -1,0 +1,381 @@
+Imports System.Data.SqlServerCe
+Imports DevExpress.XtraBars
+Imports DevExpress.XtraEditors.Controls
+Imports SMDRApp.databaseDataSetTableAdapters
+
+Partial Public Class ModHotelForm
+    Inherits System.Windows.Forms.Form
+
+    Private Sub CreateRooms()
+        ' Both grids stay frozen until the Finally block, so the whole sync appears as a single
+        ' repaint even when an error occurs.
+        RoomsGridView.BeginUpdate()
+        OnTimersGridView.BeginUpdate()
+        Try
+            Dim conn = New SqlCeConnection(My.Settings.ConnectionString)
+            Dim rooms As databaseDataSet.RoomsDataTable
+            Dim roomsAdapter = New RoomsTableAdapter
+            roomsAdapter.Connection.ConnectionString = My.Settings.ConnectionString
+            rooms = roomsAdapter.GetData
+            If rooms.Rows.Count > 0 Then
+                For Each rm As DataRow In rooms.Rows
+                    Dim ext As String
+                    ext = rm("Ext")
+                    ' A failure for one room is shown here and the loop continues with the next
+                    ' room; such errors never reach the outer handlers below.
+                    Try
+                        ' The CASE ranks a reminder with no DateEnd by its DateStart, and TOP 1
+                        ' keeps only the most recent unarchived reminder for the room.
+                        Dim sql As String = "SELECT TOP 1 ID, Status, DateStart,CASE WHEN DateEnd IS NULL THEN DateStart ELSE DateEnd END AS maxDate FROM TimedReminders WHERE Ext=@Room AND Archived = 'False' ORDER BY maxDate DESC"
+                        ' The adapter opens and closes the connection itself on each Fill.
+                        Dim da = New SqlCeDataAdapter(sql, conn)
+                        da.SelectCommand.Parameters.AddWithValue("@Room", ext)
+                        Dim dt = New DataTable
+                        da.Fill(dt)
+                        Dim rStatus As Integer? = Nothing
+                        Dim rTime As DateTime? = Nothing
+                        Dim rIDSveglia As Integer? = Nothing
+                        If dt.Rows.Count > 0 Then
+                            rStatus = dt.Rows(0)("Status")
+                            rTime = dt.Rows(0)("DateStart")
+                            rIDSveglia = dt.Rows(0)("ID")
+                        End If
+                        Dim found As Boolean = False
+                        ' Runtime rows are matched to rooms by Camera = Ext: an existing row is
+                        ' updated in place, otherwise a new one is added below.
+                        For Each hr As DataRow In DsRuntime.Tables("Rooms").Rows
+                            If hr("Camera") = ext Then
+                                found = True
+                                hr("Stato") = rm("Status")
+                                hr("CheckIn") = rm("CheckIn")
+                                ' Rooms without a reminder get DBNull in the reminder columns,
+                                ' which is what RestoreTwicecall checks before reading ID Sveglia.
+                                If rStatus.HasValue Then
+                                    hr("Stato Sveglia") = rStatus
+                                    hr("Ora") = rTime
+                                    hr("ID Sveglia") = rIDSveglia
+                                    hr("ImgRecord") = 0
+                                Else
+                                    hr("Stato Sveglia") = DBNull.Value
+                                    hr("Ora") = DBNull.Value
+                                    hr("ID Sveglia") = DBNull.Value
+                                    hr("ImgRecord") = 0
+                                End If
+                                Exit For
+                            End If
+                        Next
+                        If Not found Then
+                            Dim newOnTimer As DataRow = DsRuntime.Tables("Rooms").NewRow
+                            newOnTimer("Camera") = ext
+                            newOnTimer("Stato") = rm("Status")
+                            newOnTimer("CheckIn") = rm("CheckIn")
+                            If rStatus.HasValue Then
+                                newOnTimer("Stato Sveglia") = rStatus
+                                newOnTimer("Ora") = rTime
+                                newOnTimer("ID Sveglia") = rIDSveglia
+                                newOnTimer("ImgRecord") = 0
+                            Else
+                                newOnTimer("Stato Sveglia") = DBNull.Value
+                                newOnTimer("Ora") = DBNull.Value
+                                newOnTimer("ID Sveglia") = DBNull.Value
+                                newOnTimer("ImgRecord") = 0
+                            End If
+                            DsRuntime.Tables("Rooms").Rows.Add(newOnTimer)
+                        End If
+                    Catch ex As Exception
+                        MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    End Try
+                Next
+            End If
+
+            'elimino rooms Rimosse
+            Dim NonExitiRooms As Boolean
+            ' Rows cannot be removed while a For Each walks the same collection, so each pass
+            ' removes at most one stale room and starts over until a full pass removes nothing. If
+            ' the Rooms table came back empty, every runtime row is removed.
+            Do
+                NonExitiRooms = True
+                For Each hr As DataRow In DsRuntime.Tables("Rooms").Rows
+                    Dim found As Boolean = False
+                    For Each r As DataRow In rooms.Rows
+                        If hr("Camera") = r("Ext") Then
+                            found = True
+                            Exit For
+                        End If
+                    Next
+                    If Not found Then
+                        DsRuntime.Tables("Rooms").Rows.Remove(hr)
+                        NonExitiRooms = False
+                        Exit For
+                    End If
+                Next
+            Loop Until NonExitiRooms = True
+        Catch sex As SqlCeException
+            ' Error 25035 is rethrown as DBMaskException for the caller to handle instead of being
+            ' shown; the Finally block still ends the grid updates and hides the loading panel.
+            If sex.NativeError = 25035 Then
+                Throw New DBMaskException
+            Else
+                MessageBox.Show(sex.Message)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
+        Finally
+            RoomsGridView.EndUpdate()
+            OnTimersGridView.EndUpdate()
+            LoadingPanel1.Visible = False
+        End Try
+    End Sub
+
+    Private Sub RefreshCheckOuts()
+        Try
+            Dim conn As String = "Data Source=" & Chr(34) & DB_PATH & Chr(34) & ";Persist Security Info=False"
+            Dim scon = New SqlCeConnection(conn)
+            Dim sql = "SELECT ID, Ext as Room, CheckIn, CheckOut FROM RoomsActLog WHERE (NOT (CheckOut IS NULL)) AND (Archived = 'False') ORDER BY CheckOut DESC"
+            Dim scmd = New SqlCeDataAdapter(sql, scon)
+            Dim sdt = New DataTable
+            scmd.Fill(sdt)
+            ' The table is cleared before importing so removed or archived check-outs disappear;
+            ' only rows with a CheckOut date are listed, newest first.
+            DsRuntime.Tables("CheckOuts").Clear()
+            For Each dr As DataRow In sdt.Rows
+                DsRuntime.Tables("CheckOuts").ImportRow(dr)
+            Next
+        Catch sex As SqlCeException
+            If sex.NativeError = 25035 Then
+                Throw New DBMaskException
+            Else
+                MessageBox.Show(sex.Message)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            CheckOutHDTimer.Visible = False
+        End Try
+    End Sub
+
+    Private Sub RefreshAlerts()
+        Try
+            Dim conn As String = "Data Source=" & Chr(34) & DB_PATH & Chr(34) & ";Persist Security Info=False"
+            Dim scon = New SqlCeConnection(conn)
+            Dim sql = "SELECT ID, DateTime, Gravity, Ext, Message, Type, RefID FROM Alerts WHERE Archived = 'False' ORDER BY DateTime DESC"
+            Dim scmd = New SqlCeDataAdapter(sql, scon)
+            Dim sdt = New DataTable
+            scmd.Fill(sdt)
+            DsRuntime.Tables("Alerts").Clear()
+            For Each dr As DataRow In sdt.Rows
+                DsRuntime.Tables("Alerts").ImportRow(dr)
+            Next
+            ' The first load marks every current alert as seen without notifying, so the backlog
+            ' that exists at startup never pops up; only IDs that appear in later refreshes raise
+            ' a notification.
+            If FirstAlertViewer Then
+                FirstAlertViewer = False
+                For Each aRow As runtimeDataSet.AlertsRow In DsRuntime.Alerts.Rows
+                    LastAlertsViewed.Add(aRow.ID)
+                Next
+            Else
+                For Each aRow As runtimeDataSet.AlertsRow In DsRuntime.Alerts.Rows
+                    If Not LastAlertsViewed.Contains(aRow.ID) Then
+                        Select Case aRow.Type
+                            Case 0
+                                ' Type 0 alerts get 30 * 1000 as the display value, every other
+                                ' type gets 20 * 1000.
+                                If newNotify(aRow.Message, "Camera: " & aRow.Ext, 30 * 1000, aRow.Type) Then
+                                    Beep()
+                                    ' An ID is marked seen only when newNotify returns True, so an
+                                    ' alert whose notification was not shown is offered again on
+                                    ' the next refresh.
+                                    LastAlertsViewed.Add(aRow.ID)
+                                End If
+                            Case Else
+                                If newNotify(aRow.Message, "Camera: " & aRow.Ext, 20 * 1000, aRow.Type) Then
+                                    Beep()
+                                    LastAlertsViewed.Add(aRow.ID)
+                                End If
+                        End Select
+                    End If
+                Next
+            End If
+
+        Catch sex As SqlCeException
+            If sex.NativeError = 25035 Then
+                Throw New DBMaskException
+            Else
+                MessageBox.Show(sex.Message)
+            End If
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Finally
+            AlertsTimer.Visible = False
+        End Try
+    End Sub
+
+    Private Sub RefreshHotelData()
+        Try
+            ' datiSocietari is cleared first so it always holds at most one row.
+            DsRuntime.Tables("datiSocietari").Clear()
+            DbDataSet.HotelData.Clear()
+            HotelDataTA.Fill(DbDataSet.HotelData)
+            Dim uRow As DataRow = DsRuntime.Tables("datiSocietari").NewRow
+            ' Only the first HotelData row is used; with no row, Rows(0) throws, the message is
+            ' shown and datiSocietari stays empty.
+            uRow("ragioneSociale") = DbDataSet.HotelData.Rows(0)("Name")
+            uRow("indirizzo") = DbDataSet.HotelData.Rows(0)("Address")
+            uRow("cap") = DbDataSet.HotelData.Rows(0)("ZIPCode")
+            uRow("localita") = DbDataSet.HotelData.Rows(0)("City")
+            uRow("provincia") = DbDataSet.HotelData.Rows(0)("State")
+            uRow("telefono") = DbDataSet.HotelData.Rows(0)("Phone")
+            uRow("mail") = DbDataSet.HotelData.Rows(0)("EMail")
+            uRow("logo") = DbDataSet.HotelData.Rows(0)("Logo")
+            DsRuntime.Tables("datiSocietari").Rows.Add(uRow)
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
+    End Sub
+
+    Private Sub WakeUpDone(sender As Object, e As ButtonPressedEventArgs) Handles RepItemWakeUpDone.ButtonClick
+        e.Button.Enabled = False
+        Cursor = Cursors.WaitCursor
+        Dim ID As Integer = CheckOutsGridView.GetFocusedRowCellValue("ID")
+        SetWakeUpIsExecuted(ID)
+        RefreshRooms()
+        Cursor = Cursors.Default
+    End Sub
+
+    Private Sub RestoreWakeUp(sender As Object, e As ButtonPressedEventArgs) Handles RepItemRestoreWakeUp.ButtonClick
+        e.Button.Enabled = False
+        Dim ID As Integer = AlertsGridView.GetFocusedRowCellValue("ID")
+        Dim RefID As Integer? = Nothing
+        Dim WefType As Short? = Nothing
+        ' RefID and Type may be DBNull in the grid, and assigning DBNull to a nullable would
+        ' throw, so they stay Nothing in that case.
+        If Not AlertsGridView.GetFocusedRowCellValue("RefID").Equals(DBNull.Value) Then
+            RefID = AlertsGridView.GetFocusedRowCellValue("RefID")
+        End If
+        If Not AlertsGridView.GetFocusedRowCellValue("Type").Equals(DBNull.Value) Then
+            WefType = AlertsGridView.GetFocusedRowCellValue("Type")
+        End If
+        RestoreWakeUpReminder(ID, RefID, WefType)
+        RefreshRooms()
+    End Sub
+
+    Private Sub RestoreTwicecall(sender As Object, e As ButtonPressedEventArgs) Handles RepItemRestoreTwicecall.ButtonClick
+        e.Button.Enabled = False
+        Cursor = Cursors.WaitCursor
+        ' Nothing happens for a room with no reminder, since ID Sveglia is DBNull then.
+        If Not RoomsGridView.GetFocusedRowCellValue("ID Sveglia").Equals(DBNull.Value) Then
+            Dim ID As Integer = RoomsGridView.GetFocusedRowCellValue("ID Sveglia")
+            RestoreTwicecallReminder(ID)
+            RefreshRooms()
+        End If
+        Cursor = Cursors.Default
+        e.Button.Enabled = True
+    End Sub
+
+    Private Sub PrintReport(sender As Object, e As ButtonPressedEventArgs) Handles RepItemPrintReport.ButtonClick
+        e.Button.Enabled = False
+        Cursor = Cursors.WaitCursor
+        'refresh daticliente
+        RefreshHotelData()
+        Dim room As String = CheckOutsGridView.GetFocusedRowCellValue("Room")
+        Dim checkIn As DateTime = CheckOutsGridView.GetFocusedRowCellValue("CheckIn")
+        Dim checkOut As DateTime = CheckOutsGridView.GetFocusedRowCellValue("CheckOut")
+        If PopulateReportCheckOut(room, checkIn, checkOut, DsRuntime) Then
+            Try
+                Dim fileToOpen As String = Application.StartupPath & "\Reports\ReportCheckOut.repx"
+                ' A report in Reports\Custom takes precedence over the default layout.
+                If IO.File.Exists(Application.StartupPath & "\Reports\Custom\ReportCheckOut.repx") Then
+                    fileToOpen = Application.StartupPath & "\Reports\Custom\ReportCheckOut.repx"
+                End If
+                Dim report As DevExpress.XtraReports.UI.XtraReport = DevExpress.XtraReports.UI.XtraReport.FromFile(fileToOpen, True)
+                report.DataSource = DsRuntime
+                report.Parameters("durataTotaleChiamate").Value = durataTotaleChiamate
+                report.Parameters("costoTotaleChiamate").Value = costoTotaleChiamate
+                Using printTool As New DevExpress.XtraReports.UI.ReportPrintTool(report)
+                    printTool.ShowRibbonPreviewDialog()
+                End Using
+            Catch ex As Exception
+                MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            End Try
+        Else
+            MessageBox.Show("Errore durante l'elaborazione del report di stampa.", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End If
+        ' Totals are cleared after every attempt, successful or not, so they never carry over into
+        ' the next report.
+        durataTotaleChiamate = String.Empty
+        costoTotaleChiamate = Nothing
+        Cursor = Cursors.Default
+        e.Button.Enabled = True
+    End Sub
+
+    Private Sub ShowHotelData(sender As Object, e As ItemClickEventArgs) Handles HotelDataBarButton.ItemClick
+        If FrmHotelData Is Nothing Then
+            FrmHotelData = New HotelDataForm
+        End If
+        FrmHotelData.ShowDialog()
+        If FrmHotelData.DialogResult = DialogResult.OK Then
+            MessageBox.Show("Impostazioni salvate.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        ' The modal window is discarded after each use, so the next open starts from a new
+        ' instance.
+        FrmHotelData = Nothing
+    End Sub
+
+    Private Sub ShowCheckOutsHistory(sender As Object, e As ItemClickEventArgs) Handles CheckOutsHistoryBarButton.ItemClick
+        ' Only one history window exists at a time; a second click brings the open one to the
+        ' front.
+        If FrmCheckOutsHistory Is Nothing Then
+            FrmCheckOutsHistory = New CheckOutHistoryForm
+        End If
+        FrmCheckOutsHistory.Show()
+        FrmCheckOutsHistory.BringToFront()
+    End Sub
+
+    Private Sub CloseCheckOutsHistory()
+        ' Clearing the reference makes the next click create a new window.
+        FrmCheckOutsHistory = Nothing
+    End Sub
+
+    Private Sub CloseModHotel(sender As Object, e As ItemClickEventArgs) Handles CloseBarButton.ItemClick
+        Close()
+    End Sub
+
+    Private Sub ShowHotelMaintenance(sender As Object, e As ItemClickEventArgs) Handles HotelMaintenanceBarButton.ItemClick
+        If FrmHotelMaintenance Is Nothing Then
+            FrmHotelMaintenance = New HotelMaintenanceForm
+        End If
+        FrmHotelMaintenance.Show()
+        FrmHotelMaintenance.BringToFront()
+    End Sub
+
+    Private Sub CloseHotelMaintenance()
+        FrmHotelMaintenance = Nothing
+    End Sub
+
+    Private Sub RoomsPopupMenu_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles RoomsPopupMenu.Opening
+        Dim stato As Short = DsRuntime.Rooms.Rows(RoomsBindingSource.Position)("Stato")
+        ' The menu opens only for rooms whose Stato is 2.
+        If stato <> 2 Then
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub CheckInMenu_Click(sender As Object, e As EventArgs) Handles CheckInMenu.Click
+        Try
+            Dim dbt As New SMDRApp.databaseDataSetTableAdapters.RoomsTableAdapter
+            dbt.Connection.ConnectionString = My.Settings.ConnectionString
+            ' The rows are reloaded from the database before the change so the update works on
+            ' current data.
+            dbt.Fill(DbDataSet.Rooms)
+            ' The grid Position is also used on DbDataSet.Rooms, so both tables must list rooms in
+            ' the same order.
+            DbDataSet.Rooms.Rows(RoomsBindingSource.Position)("Status") = 1
+            dbt.Update(DbDataSet.Rooms)
+            RefreshRooms()
+            ResetFromToDate()
+        Catch ex As Exception
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
+        End Try
+    End Sub
+End Class
