@@ -125,7 +125,7 @@ Public Class ModuleManagerForm
 
             ' Item(0) is the first name in the field array given to the handler's constructor.
             ' That is "ProductId" for the internet path and "FeaturesMask" for the manual one.
-            LicenseProductId = _LicenseValidationHandler.data.Item(0).Value
+            LicenseProductId = _LicenseValidationHandler.QueryResults.Item(0).Value
             ' Any other product id ends here without a message, and nothing is saved.
             If LicenseProductId = 100 Then 'Hotel
                 ' The file is saved before the module is enabled in memory. If saving fails,
@@ -227,7 +227,7 @@ Public Class ModuleManagerForm
 
         Dim frm As New ManualRegForm
         If frm.ShowDialog = System.Windows.Forms.DialogResult.OK Then
-            Me._LicenseValidationHandler = New LicenseValidationHandler(frm.LicenseKey, frm.ActivationKey, Main.ActivationHardwareId, Main.ModHotelLicenseKey, Nothing, New String() {"FeaturesMask"}, False)
+            Me._LicenseValidationHandler = New LicenseValidationHandler(frm.LicenseKey, frm.ActivationKey, Main.ActivationHardwareId, Main.modHotelLicenseTemplate, Nothing, New String() {"FeaturesMask"}, False)
             _LicenseValidationHandler.BeginValidation()
         End If
 

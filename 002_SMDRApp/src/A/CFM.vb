@@ -32,9 +32,9 @@ Namespace Global.A
                 dbver = command.ExecuteScalar()
 
                 ' Exact match is required, so both older and newer databases are rejected.
-                If (dbver <> ReqDBVer) Then
+                If (dbver <> SMDRApp.My.Settings.ReqDBVer) Then
                     If (Not silent) Then
-                        MessageBox.Show("La versione del database non è coerente con la versione del client. (DBVer: " & dbver & " - Client req.: " & ReqDBVer & ")", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                        MessageBox.Show("La versione del database non è coerente con la versione del client. (DBVer: " & dbver & " - Client req.: " & SMDRApp.My.Settings.ReqDBVer & ")", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                     connection.Close()
                     Return False

@@ -64,28 +64,28 @@ Public Class CTRLSocket
     Private Shared Function executeCommand(ByVal cmd As commandObject, ByVal sender As ConnectedClient) As responseObject
         Dim result As New responseObject
         Select Case cmd.command
-            Case CInt(commandObject.commandType.PBX_STATUS)
+            Case CInt(commandObject.commandType.CMD_GETCONNSTATUS)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.PBXCONNECTED Then
                     result.Message = "230 OK"
                 Else
                     result.Message = "231 NOT OK"
                 End If
-            Case CInt(commandObject.commandType.GET_LAST_RIVID)
+            Case CInt(commandObject.commandType.CMD_GETRIVID)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.RIVID IsNot Nothing Then
                     result.Message = "232 " & SMDRAppSvc.RIVID
                 Else
                     result.Message = "233 Nothing"
                 End If
-            Case CInt(commandObject.commandType.GET_LAST_DBID)
+            Case CInt(commandObject.commandType.CMD_GETLASTID)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.LastDBID IsNot Nothing Then
                     result.Message = "234 " & SMDRAppSvc.LastDBID
                 Else
                     result.Message = "235 Nothing"
                 End If
-            Case CInt(commandObject.commandType.GET_VERSION)
+            Case CInt(commandObject.commandType.CMD_GETFTMASK)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _version As String = getVersion(cmd.params(0))
                 If _version Is Nothing Then
@@ -93,10 +93,10 @@ Public Class CTRLSocket
                 Else
                     result.Message = "237 " & _version
                 End If
-            Case CInt(commandObject.commandType.GET_LAST_TS)
+            Case CInt(commandObject.commandType.CMD_GETLASTHTS)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "238 " & SMDRAppSvc.LastTS
-            Case CInt(commandObject.commandType.ADD_PRIVACY_STR)
+            Case CInt(commandObject.commandType.CMD_ARCHIVETR)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -112,7 +112,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.DEL_PRIVACY_STR)
+            Case CInt(commandObject.commandType.CMD_ARCHIVEALERT)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -128,7 +128,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.EXCLUDE_INTERNAL)
+            Case CInt(commandObject.commandType.CMD_ARCHIVECHECKOUT)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -144,10 +144,10 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.GET_PRIVACY_MASK)
+            Case CInt(commandObject.commandType.CMD_PRIVACYMASK)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "239 " & SMDRAppSvc.PRIVACYMASK
-            Case CInt(commandObject.commandType.INCLUDE_INTERNAL)
+            Case CInt(commandObject.commandType.CMD_DELETECHECKOUT)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -163,7 +163,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.ADD_IGNORE_DATE)
+            Case CInt(commandObject.commandType.CMD_PURGEHOTELDATA)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _d As Date?
                 Try
@@ -180,7 +180,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "505 Bad date format"
                 End If
-            Case CInt(commandObject.commandType.DEL_IGNORE_DATE)
+            Case CInt(commandObject.commandType.CMD_REMOVEEXTFROMHOTEL)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _d As Integer = cmd.params(0)
                 If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteRoom2(_d) Then
@@ -188,14 +188,14 @@ Public Class CTRLSocket
                 Else
                     result.Message = "502 DB Update error"
                 End If
-            Case CInt(commandObject.commandType.CLEAR_IGNORE_DATES)
+            Case CInt(commandObject.commandType.CMD_REMOVEALLEXTSFROMHOTEL)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteAllRooms2() Then
                     result.Message = "246 " & SMDRAppSvc.updateTimeStamp()
                 Else
                     result.Message = "502 DB Update error"
                 End If
-            Case CInt(commandObject.commandType.EXCLUDE_EXTERNAL)
+            Case CInt(commandObject.commandType.CMD_UNARCHIVECHECKOUT)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -211,13 +211,13 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.GET_REG_STATUS)
+            Case CInt(commandObject.commandType.CMD_UPDATEHTS)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "280 " & SMDRAppSvc.updateTimeStamp()
-            Case CInt(commandObject.commandType.GET_OEM)
+            Case CInt(commandObject.commandType.CMD_GETREGSTATUS)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "247 " & SMDRAppSvc.RegistrationStatus
-            Case CInt(commandObject.commandType.QUIT)
+            Case CInt(commandObject.commandType.CMD_EXIT)
                 result.Action = responseObject.responseTypes.ACT_EXIT
                 result.Message = "221 Chiusura connessione di controllo. Logout."
             Case Else

@@ -231,29 +231,29 @@ Public Class DataProcessor
                                 ' str1 and str2 are used only for the log line.
                                 Dim str1 As String = ""
                                 Select Case CallReg.Type1
-                                    Case CallType1.Internal
+                                    Case Type1.INTERNA
                                         str1 = "INT"
-                                    Case CallType1.Entering
+                                    Case Type1.ENTRANTE
                                         str1 = "ENT"
-                                    Case CallType1.Outgoing
+                                    Case Type1.USCENTE
                                         str1 = "USC"
-                                    Case CallType1.Persistent
+                                    Case Type1.PERSA
                                         str1 = "PER"
                                 End Select
 
                                 Dim str2 As String = ""
                                 Select Case CallReg.Type2
-                                    Case CallType2.Unknow
+                                    Case Type2.SCONOSCIUTA
                                         str2 = "SCONOSCIUTA"
-                                    Case CallType2.Urban
+                                    Case Type2.URBANA
                                         str2 = "URBANA"
-                                    Case CallType2.InterUrban
+                                    Case Type2.INTERURBANA
                                         str2 = "INTERURBANA"
-                                    Case CallType2.International
+                                    Case Type2.INTERNAZIONALE
                                         str2 = "INTERNAZIONALE"
-                                    Case CallType2.Cell
+                                    Case Type2.CELLULARE
                                         str2 = "CELLULARE"
-                                    Case CallType2.Other
+                                    Case Type2.ALTRO
                                         str2 = "ALTRO"
                                 End Select
 
@@ -622,7 +622,7 @@ Public Class DataProcessor
                                 ' Persistent even without an extension.
                                 If tr = "NA" Then
                                     ' traccia non abilitata
-                                    CallReg.Type1 = CallType1.Persistent
+                                    CallReg.Type1 = Type1.PERSA
                                     CallReg.DialNumber = dialnumber.Substring(3)
                                 Else
                                     If ext = Nothing Then
@@ -637,7 +637,7 @@ Public Class DataProcessor
                                         Return Nothing
                                     End If
 
-                                    CallReg.Type1 = CallType1.Entering
+                                    CallReg.Type1 = Type1.ENTRANTE
                                     CallReg.DialNumber = dialnumber.Substring(3)
                                 End If
 
@@ -652,7 +652,7 @@ Public Class DataProcessor
                                     ' anything else is dropped.
                                     If IsNumeric(dialnumber.Substring(0, 1)) Then
                                         CallReg = New CallObj
-                                        CallReg.Type1 = CallType1.Outgoing
+                                        CallReg.Type1 = Type1.USCENTE
                                         CallReg.DialNumber = dialnumber
                                     Else
                                         ' numero non standard
@@ -713,7 +713,7 @@ Public Class DataProcessor
 
                             Else
                                 ' è una chiamata in uscita generica
-                                CallReg.Type2 = CallType2.Unknow
+                                CallReg.Type2 = Type2.SCONOSCIUTA
                                 ' One-digit numbers stay Unknow.
                                 If CallReg.DialNumber.Length > 0 Then
                                     If CallReg.DialNumber.Length > 1 Then
@@ -722,7 +722,7 @@ Public Class DataProcessor
                                         If CallReg.DialNumber.Length > 3 _
                                         AndAlso CallReg.DialNumber.Substring(0, 2) = "00" _
                                         AndAlso CallReg.DialNumber.Substring(0, 4) <> "0039" Then
-                                            CallReg.Type2 = CallType2.International
+                                            CallReg.Type2 = Type2.INTERNAZIONALE
 
                                         Else
                                             Dim localcorrected As Boolean = False
@@ -743,19 +743,19 @@ Public Class DataProcessor
                                             If CallReg.DialNumber.Substring(0, 1) = "0" Then
                                                 If CallReg.DialNumber.Length >= _LocalPrefix.Length Then
                                                     If CallReg.DialNumber.Substring(0, _LocalPrefix.Length) = _LocalPrefix Then
-                                                        CallReg.Type2 = CallType2.Urban
+                                                        CallReg.Type2 = Type2.URBANA
                                                     End If
                                                 End If
 
-                                                If CallReg.Type2 = CallType2.Unknow Then
-                                                    CallReg.Type2 = CallType2.InterUrban
+                                                If CallReg.Type2 = Type2.SCONOSCIUTA Then
+                                                    CallReg.Type2 = Type2.INTERURBANA
                                                 End If
 
                                             ElseIf CallReg.DialNumber.Substring(0, 1) = "3" Then
-                                                CallReg.Type2 = CallType2.Cell
+                                                CallReg.Type2 = Type2.CELLULARE
 
                                             Else
-                                                CallReg.Type2 = CallType2.Other
+                                                CallReg.Type2 = Type2.ALTRO
 
                                             End If
 
@@ -770,7 +770,7 @@ Public Class DataProcessor
 
                             'END chiamata in uscita
 
-                            If CallReg.Type2 = CallType2.Unknow Then
+                            If CallReg.Type2 = Type2.SCONOSCIUTA Then
                                 Logger.WriteLog("DEBUG: Chiamata sconosciuta. DialNumber: " & dialnumber, 4)
                             End If
 
@@ -784,7 +784,7 @@ Public Class DataProcessor
                             ' outgoing calls, keep this Cost.
                             CallReg.Cost = Nothing
 
-                            If CallReg.Type1 = CallType1.Outgoing Then
+                            If CallReg.Type1 = Type1.USCENTE Then
 
                                 If isPers Then
                                     ' A personal entry uses its own Cost and SR instead of the
@@ -800,28 +800,28 @@ Public Class DataProcessor
                                     ' Urban uses Plan0, InterUrban Plan1, International Plan2,
                                     ' Cell Plan3.
                                     Select Case CallReg.Type2
-                                        Case CallType2.Urban
+                                        Case Type2.URBANA
                                             CallReg.Cost = func_getCost(_CostPlan.Plan0_Cost, CallReg.Duration)
                                             If Not CallReg.IsTrunkCall Then
                                                 CallReg.Cost += _CostPlan.Plan0_SR
                                             End If
 
 
-                                        Case CallType2.InterUrban
+                                        Case Type2.INTERURBANA
                                             CallReg.Cost = func_getCost(_CostPlan.Plan1_Cost, CallReg.Duration)
                                             If Not CallReg.IsTrunkCall Then
                                                 CallReg.Cost += _CostPlan.Plan1_SR
                                             End If
 
 
-                                        Case CallType2.International
+                                        Case Type2.INTERNAZIONALE
                                             CallReg.Cost = func_getCost(_CostPlan.Plan2_Cost, CallReg.Duration)
                                             If Not CallReg.IsTrunkCall Then
                                                 CallReg.Cost += _CostPlan.Plan2_SR
                                             End If
 
 
-                                        Case CallType2.Cell
+                                        Case Type2.CELLULARE
                                             CallReg.Cost = func_getCost(_CostPlan.Plan3_Cost, CallReg.Duration)
                                             If Not CallReg.IsTrunkCall Then
                                                 CallReg.Cost += _CostPlan.Plan3_SR
@@ -836,7 +836,7 @@ Public Class DataProcessor
                         Else
                             ' numero non visibile
                             CallReg.DialNumber = "Non Visibile"
-                            CallReg.Type2 = CallType2.Unknow
+                            CallReg.Type2 = Type2.SCONOSCIUTA
                             CallReg.Cost = Nothing
                         End If
 
@@ -846,7 +846,7 @@ Public Class DataProcessor
                         CallReg.Ext = ext
 
                         ' Persistent calls on a group are stored with an empty extension.
-                        If CallReg.Type1 = CallType1.Persistent Then
+                        If CallReg.Type1 = Type1.PERSA Then
                             If isGr Then
                                 CallReg.Ext = ""
                             End If

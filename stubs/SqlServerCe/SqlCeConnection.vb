@@ -1,0 +1,225 @@
+' Stands in for SQL Server Compact (System.Data.SqlServerCe) and hands the work on to SQLite
+' (Mono.Data.Sqlite): the connection to one database file, its transactions and its errors.
+Imports System.Data.Common
+Imports Mono.Data.Sqlite
+
+Namespace System.Data.SqlServerCe
+
+    Public Class SqlCeConnection
+        Inherits DbConnection
+
+        Private _connectionString As String = ""
+        Private _inner As SqliteConnection
+        Private ReadOnly _readers As New List(Of SqlCeDataReader)
+
+        Public Sub New()
+        End Sub
+
+        Public Sub New(connectionString As String)
+            Me.ConnectionString = connectionString
+        End Sub
+
+        ''' <summary>The file named by the Data Source part of a connection string (quoted or not).</summary>
+        Friend Shared Function PathOf(connectionString As String) As String
+            Dim b As New DbConnectionStringBuilder With {.ConnectionString = If(connectionString, "")}
+            Dim v As Object = Nothing
+            If b.TryGetValue("Data Source", v) OrElse b.TryGetValue("DataSource", v) Then Return CStr(v)
+            Throw New ArgumentException("La stringa di connessione non indica il file di database (Data Source).")
+        End Function
+
+        ''' <summary>SQLite's connection string for a file; a locked file is waited for 2 s, then reported.</summary>
+        Friend Shared Function InnerString(path As String) As String
+            Dim b As New DbConnectionStringBuilder()
+            b("Data Source") = path
+            b("Version") = 3
+            b("Default Timeout") = 2
+            Return b.ConnectionString
+        End Function
+
+        Friend ReadOnly Property Inner As SqliteConnection
+            Get
+                Return _inner
+            End Get
+        End Property
+
+        Public Overrides Property ConnectionString As String
+            Get
+                Return _connectionString
+            End Get
+            Set(value As String)
+                If State <> ConnectionState.Closed Then Throw New InvalidOperationException("La connessione è aperta.")
+                _connectionString = If(value, "")
+            End Set
+        End Property
+
+        Public Overrides ReadOnly Property Database As String
+            Get
+                Return ""
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property DataSource As String
+            Get
+                Return PathOf(_connectionString)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property ServerVersion As String
+            Get
+                Return If(_inner Is Nothing, "", _inner.ServerVersion)
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property State As ConnectionState
+            Get
+                Return If(_inner Is Nothing, ConnectionState.Closed, _inner.State)
+            End Get
+        End Property
+
+        ''' <summary>Opens an existing file; unlike SQLite, a missing file is an error and is not created.</summary>
+        Public Overrides Sub Open()
+            If State <> ConnectionState.Closed Then Throw New InvalidOperationException("La connessione è già aperta.")
+            Dim path = PathOf(_connectionString)
+            If Not IO.File.Exists(path) Then Throw New SqlCeException("Impossibile trovare il file di database: " & path, 0)
+            Dim c As New SqliteConnection(InnerString(path))
+            Try
+                c.Open()
+            Catch ex As SqliteException
+                c.Dispose()
+                Throw New SqlCeException(ex)
+            End Try
+            _inner = c
+            OnStateChange(New StateChangeEventArgs(ConnectionState.Closed, ConnectionState.Open))
+        End Sub
+
+        ''' <summary>Closes the readers still open on it, then the file.</summary>
+        Public Overrides Sub Close()
+            If _inner Is Nothing Then Return
+            For Each r In _readers.ToArray()
+                r.Close()
+            Next
+            _inner.Dispose()
+            _inner = Nothing
+            OnStateChange(New StateChangeEventArgs(ConnectionState.Open, ConnectionState.Closed))
+        End Sub
+
+        Friend Sub Track(r As SqlCeDataReader, open As Boolean)
+            If open Then _readers.Add(r) Else _readers.Remove(r)
+        End Sub
+
+        Public Shadows Function BeginTransaction() As SqlCeTransaction
+            Return CType(BeginDbTransaction(IsolationLevel.ReadCommitted), SqlCeTransaction)
+        End Function
+
+        Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
+            If State <> ConnectionState.Open Then Throw New InvalidOperationException("La connessione non è aperta.")
+            Try
+                Return New SqlCeTransaction(Me, _inner.BeginTransaction(), isolationLevel)
+            Catch ex As SqliteException
+                Throw New SqlCeException(ex)
+            End Try
+        End Function
+
+        Public Overrides Sub ChangeDatabase(databaseName As String)
+            Throw New NotSupportedException()
+        End Sub
+
+        Protected Overrides Function CreateDbCommand() As DbCommand
+            Return New SqlCeCommand() With {.Connection = Me}
+        End Function
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then Close()
+            MyBase.Dispose(disposing)
+        End Sub
+
+    End Class
+
+    Public Class SqlCeTransaction
+        Inherits DbTransaction
+
+        Private ReadOnly _connection As SqlCeConnection
+        Private ReadOnly _level As IsolationLevel
+        Friend ReadOnly Inner As SqliteTransaction
+
+        Friend Sub New(connection As SqlCeConnection, inner As SqliteTransaction, level As IsolationLevel)
+            _connection = connection
+            Me.Inner = inner
+            _level = level
+        End Sub
+
+        Public Shadows ReadOnly Property Connection As SqlCeConnection
+            Get
+                Return _connection
+            End Get
+        End Property
+
+        Protected Overrides ReadOnly Property DbConnection As DbConnection
+            Get
+                Return _connection
+            End Get
+        End Property
+
+        Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
+            Get
+                Return _level
+            End Get
+        End Property
+
+        Public Overrides Sub Commit()
+            Try
+                Inner.Commit()
+            Catch ex As SqliteException
+                Throw New SqlCeException(ex)
+            End Try
+        End Sub
+
+        Public Overrides Sub Rollback()
+            Try
+                Inner.Rollback()
+            Catch ex As SqliteException
+                Throw New SqlCeException(ex)
+            End Try
+        End Sub
+
+        Protected Overrides Sub Dispose(disposing As Boolean)
+            If disposing Then Inner.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
+
+    End Class
+
+    ''' <summary>An error of the database. NativeError 25035: the file is locked by another
+    ''' connection or program (SQLite BUSY/LOCKED); 25039: no permission on the file.</summary>
+    <Serializable>
+    Public Class SqlCeException
+        Inherits DbException
+
+        Private ReadOnly _nativeError As Integer
+        ''' <summary>SQLite's result code, when the error came from SQLite.</summary>
+        Friend ReadOnly SqliteCode As SQLiteErrorCode = SQLiteErrorCode.Ok
+
+        Public Sub New(message As String, nativeError As Integer)
+            MyBase.New(message)
+            _nativeError = nativeError
+        End Sub
+
+        Friend Sub New(ex As SqliteException)
+            MyBase.New(ex.Message, ex)
+            SqliteCode = ex.ErrorCode
+            Select Case ex.ErrorCode
+                Case SQLiteErrorCode.Busy, SQLiteErrorCode.Locked : _nativeError = 25035
+                Case SQLiteErrorCode.Perm, SQLiteErrorCode.ReadOnly, SQLiteErrorCode.Auth, SQLiteErrorCode.CantOpen : _nativeError = 25039
+                Case Else : _nativeError = CInt(ex.ErrorCode)
+            End Select
+        End Sub
+
+        Public ReadOnly Property NativeError As Integer
+            Get
+                Return _nativeError
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
