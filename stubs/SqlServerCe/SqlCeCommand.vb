@@ -9,25 +9,17 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeCommand
         Inherits DbCommand
 
-        Private _connection As SqlCeConnection
-        Private _transaction As SqlCeTransaction
-        Private ReadOnly _parameters As New SqlCeParameterCollection()
-
         Public Sub New()
-        End Sub
-
-        Public Sub New(commandText As String)
-            Me.CommandText = commandText
         End Sub
 
         Public Sub New(commandText As String, connection As SqlCeConnection)
             Me.CommandText = commandText
-            _connection = connection
+            Me.Connection = connection
         End Sub
 
         Public Sub New(commandText As String, connection As SqlCeConnection, transaction As SqlCeTransaction)
             Me.New(commandText, connection)
-            _transaction = transaction
+            Me.Transaction = transaction
         End Sub
 
         Public Overrides Property CommandText As String = ""
@@ -37,62 +29,42 @@ Namespace System.Data.SqlServerCe
         Public Overrides Property UpdatedRowSource As UpdateRowSource = UpdateRowSource.Both
 
         Public Shadows Property Connection As SqlCeConnection
-            Get
-                Return _connection
-            End Get
-            Set(value As SqlCeConnection)
-                _connection = value
-            End Set
-        End Property
-
         Public Shadows Property Transaction As SqlCeTransaction
-            Get
-                Return _transaction
-            End Get
-            Set(value As SqlCeTransaction)
-                _transaction = value
-            End Set
-        End Property
-
-        Public Shadows ReadOnly Property Parameters As SqlCeParameterCollection
-            Get
-                Return _parameters
-            End Get
-        End Property
+        Public Shadows ReadOnly Property Parameters As New SqlCeParameterCollection()
 
         Protected Overrides Property DbConnection As DbConnection
             Get
-                Return _connection
+                Return Connection
             End Get
             Set(value As DbConnection)
-                _connection = CType(value, SqlCeConnection)
+                Connection = CType(value, SqlCeConnection)
             End Set
         End Property
 
         Protected Overrides Property DbTransaction As DbTransaction
             Get
-                Return _transaction
+                Return Transaction
             End Get
             Set(value As DbTransaction)
-                _transaction = CType(value, SqlCeTransaction)
+                Transaction = CType(value, SqlCeTransaction)
             End Set
         End Property
 
         Protected Overrides ReadOnly Property DbParameterCollection As DbParameterCollection
             Get
-                Return _parameters
+                Return Parameters
             End Get
         End Property
 
         ''' <summary>The SQLite command for one execution, with the parameters the text names.</summary>
         Private Function Build() As SqliteCommand
             If CommandType <> CommandType.Text Then Throw New NotSupportedException("Sono ammessi solo comandi di testo.")
-            If _connection Is Nothing OrElse _connection.State <> ConnectionState.Open Then Throw New InvalidOperationException("La connessione non è aperta.")
+            If Connection Is Nothing OrElse Connection.State <> ConnectionState.Open Then Throw New InvalidOperationException("La connessione non è aperta.")
             Dim sql = SqlCeSql.Translate(CommandText)
-            Dim c As New SqliteCommand(sql, _connection.Inner)
-            If _transaction IsNot Nothing AndAlso _transaction.Inner.Connection IsNot Nothing Then c.Transaction = _transaction.Inner
+            Dim c As New SqliteCommand(sql, Connection.Inner)
+            If Transaction IsNot Nothing AndAlso Transaction.Inner.Connection IsNot Nothing Then c.Transaction = Transaction.Inner
             For Each name In SqlCeSql.ParamNames(sql)
-                Dim p = _parameters.Find(name)
+                Dim p = Parameters.Find(name)
                 If p Is Nothing Then c.Dispose() : Throw New SqlCeException("Parametro non fornito: " & name, 0)
                 c.Parameters.Add(New SqliteParameter(name, SqlCeSql.ToStored(p.Value, p.SqlDbType)))
             Next
@@ -101,11 +73,7 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides Function ExecuteNonQuery() As Integer
             Using c = Build()
-                Try
-                    Return c.ExecuteNonQuery()
-                Catch ex As SqliteException
-                    Throw New SqlCeException(ex)
-                End Try
+                Return Run(Function() c.ExecuteNonQuery())
             End Using
         End Function
 
@@ -124,10 +92,10 @@ Namespace System.Data.SqlServerCe
         Public Shadows Function ExecuteReader(behavior As CommandBehavior) As SqlCeDataReader
             Dim c = Build()
             Try
-                Return New SqlCeDataReader(c, c.ExecuteReader(behavior), _connection)
-            Catch ex As SqliteException
+                Return New SqlCeDataReader(c, Run(Function() c.ExecuteReader(behavior)), Connection)
+            Catch
                 c.Dispose()
-                Throw New SqlCeException(ex)
+                Throw
             End Try
         End Function
 
@@ -164,14 +132,10 @@ Namespace System.Data.SqlServerCe
             SqlDbType = type
         End Sub
 
-        Public Sub New(name As String, type As SqlDbType, size As Integer)
-            Me.New(name, type)
-            Me.Size = size
-        End Sub
-
         Public Sub New(name As String, type As SqlDbType, size As Integer, direction As ParameterDirection, isNullable As Boolean,
                        precision As Byte, scale As Byte, sourceColumn As String, sourceVersion As DataRowVersion, value As Object)
-            Me.New(name, type, size)
+            Me.New(name, type)
+            Me.Size = size
             Me.Direction = direction
             Me.IsNullable = isNullable
             Me.Precision = precision
@@ -193,11 +157,8 @@ Namespace System.Data.SqlServerCe
 
         Private Shared ReadOnly Pairs As Object(,) = {
             {SqlDbType.NVarChar, DbType.String}, {SqlDbType.Int, DbType.Int32}, {SqlDbType.Bit, DbType.Boolean},
-            {SqlDbType.DateTime, DbType.DateTime}, {SqlDbType.Decimal, DbType.Decimal}, {SqlDbType.Money, DbType.Currency},
-            {SqlDbType.Image, DbType.Binary}, {SqlDbType.VarBinary, DbType.Binary}, {SqlDbType.BigInt, DbType.Int64},
-            {SqlDbType.SmallInt, DbType.Int16}, {SqlDbType.TinyInt, DbType.Byte}, {SqlDbType.Float, DbType.Double},
-            {SqlDbType.Real, DbType.Single}, {SqlDbType.UniqueIdentifier, DbType.Guid}, {SqlDbType.NText, DbType.String},
-            {SqlDbType.NChar, DbType.StringFixedLength}}
+            {SqlDbType.DateTime, DbType.DateTime}, {SqlDbType.Decimal, DbType.Decimal}, {SqlDbType.Image, DbType.Binary},
+            {SqlDbType.BigInt, DbType.Int64}, {SqlDbType.Float, DbType.Double}}
 
         ''' <summary>SqlDbType to DbType and back, through the table above.</summary>
         Public Overrides Property DbType As DbType
@@ -339,23 +300,9 @@ Namespace System.Data.SqlServerCe
             _items.Insert(index, CType(value, SqlCeParameter))
         End Sub
 
-        Public Overrides ReadOnly Property IsFixedSize As Boolean
-            Get
-                Return False
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property IsReadOnly As Boolean
-            Get
-                Return False
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property IsSynchronized As Boolean
-            Get
-                Return False
-            End Get
-        End Property
+        Public Overrides ReadOnly Property IsFixedSize As Boolean = False
+        Public Overrides ReadOnly Property IsReadOnly As Boolean = False
+        Public Overrides ReadOnly Property IsSynchronized As Boolean = False
 
         Public Overrides Sub Remove(value As Object)
             _items.Remove(CType(value, SqlCeParameter))

@@ -9,7 +9,7 @@ Namespace System.Data.SqlServerCe
         Inherits DbConnection
 
         Private _connectionString As String = ""
-        Private _inner As SqliteConnection
+        Friend Inner As SqliteConnection
         Private ReadOnly _readers As New List(Of SqlCeDataReader)
 
         Public Sub New()
@@ -19,11 +19,12 @@ Namespace System.Data.SqlServerCe
             Me.ConnectionString = connectionString
         End Sub
 
-        ''' <summary>The file named by the Data Source part of a connection string (quoted or not).</summary>
+        ''' <summary>The file named by the Data Source part of a connection string (quoted or not).
+        ''' SQLite opens it natively, out of reach of MONO_IOMAP, so '\' becomes '/' where that is the separator.</summary>
         Friend Shared Function PathOf(connectionString As String) As String
             Dim b As New DbConnectionStringBuilder With {.ConnectionString = If(connectionString, "")}
             Dim v As Object = Nothing
-            If b.TryGetValue("Data Source", v) OrElse b.TryGetValue("DataSource", v) Then Return CStr(v)
+            If b.TryGetValue("Data Source", v) OrElse b.TryGetValue("DataSource", v) Then Return CStr(v).Replace("\"c, IO.Path.DirectorySeparatorChar)
             Throw New ArgumentException("La stringa di connessione non indica il file di database (Data Source).")
         End Function
 
@@ -35,12 +36,6 @@ Namespace System.Data.SqlServerCe
             b("Default Timeout") = 2
             Return b.ConnectionString
         End Function
-
-        Friend ReadOnly Property Inner As SqliteConnection
-            Get
-                Return _inner
-            End Get
-        End Property
 
         Public Overrides Property ConnectionString As String
             Get
@@ -66,13 +61,13 @@ Namespace System.Data.SqlServerCe
 
         Public Overrides ReadOnly Property ServerVersion As String
             Get
-                Return If(_inner Is Nothing, "", _inner.ServerVersion)
+                Return If(Inner Is Nothing, "", Inner.ServerVersion)
             End Get
         End Property
 
         Public Overrides ReadOnly Property State As ConnectionState
             Get
-                Return If(_inner Is Nothing, ConnectionState.Closed, _inner.State)
+                Return If(Inner Is Nothing, ConnectionState.Closed, Inner.State)
             End Get
         End Property
 
@@ -83,23 +78,23 @@ Namespace System.Data.SqlServerCe
             If Not IO.File.Exists(path) Then Throw New SqlCeException("Impossibile trovare il file di database: " & path, 0)
             Dim c As New SqliteConnection(InnerString(path))
             Try
-                c.Open()
-            Catch ex As SqliteException
+                Run(Sub() c.Open())
+            Catch
                 c.Dispose()
-                Throw New SqlCeException(ex)
+                Throw
             End Try
-            _inner = c
+            Inner = c
             OnStateChange(New StateChangeEventArgs(ConnectionState.Closed, ConnectionState.Open))
         End Sub
 
         ''' <summary>Closes the readers still open on it, then the file.</summary>
         Public Overrides Sub Close()
-            If _inner Is Nothing Then Return
+            If Inner Is Nothing Then Return
             For Each r In _readers.ToArray()
                 r.Close()
             Next
-            _inner.Dispose()
-            _inner = Nothing
+            Inner.Dispose()
+            Inner = Nothing
             OnStateChange(New StateChangeEventArgs(ConnectionState.Open, ConnectionState.Closed))
         End Sub
 
@@ -113,11 +108,7 @@ Namespace System.Data.SqlServerCe
 
         Protected Overrides Function BeginDbTransaction(isolationLevel As IsolationLevel) As DbTransaction
             If State <> ConnectionState.Open Then Throw New InvalidOperationException("La connessione non è aperta.")
-            Try
-                Return New SqlCeTransaction(Me, _inner.BeginTransaction(), isolationLevel)
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex)
-            End Try
+            Return New SqlCeTransaction(Me, Run(Function() Inner.BeginTransaction()), isolationLevel)
         End Function
 
         Public Overrides Sub ChangeDatabase(databaseName As String)
@@ -138,48 +129,28 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeTransaction
         Inherits DbTransaction
 
-        Private ReadOnly _connection As SqlCeConnection
-        Private ReadOnly _level As IsolationLevel
         Friend ReadOnly Inner As SqliteTransaction
+        Public Shadows ReadOnly Property Connection As SqlCeConnection
+        Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
 
         Friend Sub New(connection As SqlCeConnection, inner As SqliteTransaction, level As IsolationLevel)
-            _connection = connection
+            Me.Connection = connection
             Me.Inner = inner
-            _level = level
+            IsolationLevel = level
         End Sub
-
-        Public Shadows ReadOnly Property Connection As SqlCeConnection
-            Get
-                Return _connection
-            End Get
-        End Property
 
         Protected Overrides ReadOnly Property DbConnection As DbConnection
             Get
-                Return _connection
-            End Get
-        End Property
-
-        Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
-            Get
-                Return _level
+                Return Connection
             End Get
         End Property
 
         Public Overrides Sub Commit()
-            Try
-                Inner.Commit()
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex)
-            End Try
+            Run(Sub() Inner.Commit())
         End Sub
 
         Public Overrides Sub Rollback()
-            Try
-                Inner.Rollback()
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex)
-            End Try
+            Run(Sub() Inner.Rollback())
         End Sub
 
         Protected Overrides Sub Dispose(disposing As Boolean)
@@ -195,30 +166,25 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeException
         Inherits DbException
 
-        Private ReadOnly _nativeError As Integer
         ''' <summary>SQLite's result code, when the error came from SQLite.</summary>
         Friend ReadOnly SqliteCode As SQLiteErrorCode = SQLiteErrorCode.Ok
 
         Public Sub New(message As String, nativeError As Integer)
             MyBase.New(message)
-            _nativeError = nativeError
+            Me.NativeError = nativeError
         End Sub
 
         Friend Sub New(ex As SqliteException)
             MyBase.New(ex.Message, ex)
             SqliteCode = ex.ErrorCode
             Select Case ex.ErrorCode
-                Case SQLiteErrorCode.Busy, SQLiteErrorCode.Locked : _nativeError = 25035
-                Case SQLiteErrorCode.Perm, SQLiteErrorCode.ReadOnly, SQLiteErrorCode.Auth, SQLiteErrorCode.CantOpen : _nativeError = 25039
-                Case Else : _nativeError = CInt(ex.ErrorCode)
+                Case SQLiteErrorCode.Busy, SQLiteErrorCode.Locked : NativeError = 25035
+                Case SQLiteErrorCode.Perm, SQLiteErrorCode.ReadOnly, SQLiteErrorCode.Auth, SQLiteErrorCode.CantOpen : NativeError = 25039
+                Case Else : NativeError = CInt(ex.ErrorCode)
             End Select
         End Sub
 
         Public ReadOnly Property NativeError As Integer
-            Get
-                Return _nativeError
-            End Get
-        End Property
 
     End Class
 

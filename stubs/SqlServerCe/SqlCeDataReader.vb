@@ -29,19 +29,11 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         Public Overrides Function Read() As Boolean
-            Try
-                Return _reader.Read()
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex)
-            End Try
+            Return Run(Function() _reader.Read())
         End Function
 
         Public Overrides Function NextResult() As Boolean
-            Try
-                Return _reader.NextResult()
-            Catch ex As SqliteException
-                Throw New SqlCeException(ex)
-            End Try
+            Return Run(Function() _reader.NextResult())
         End Function
 
         Public Overrides Sub Close()
@@ -124,14 +116,15 @@ Namespace System.Data.SqlServerCe
             End Get
         End Property
 
-        Public Overrides ReadOnly Property Depth As Integer
-            Get
-                Return 0
-            End Get
-        End Property
+        Public Overrides ReadOnly Property Depth As Integer = 0
 
+        ''' <summary>SQLite's schema table with each column's type as GetFieldType gives it (DataTable.Load reads it).</summary>
         Public Overrides Function GetSchemaTable() As DataTable
-            Return _reader.GetSchemaTable()
+            Dim t = _reader.GetSchemaTable()
+            For i = 0 To Math.Min(t.Rows.Count, FieldCount) - 1
+                t.Rows(i)("DataType") = GetFieldType(i)
+            Next
+            Return t
         End Function
 
         Public Overrides Function GetEnumerator() As IEnumerator
@@ -167,8 +160,7 @@ Namespace System.Data.SqlServerCe
         End Function
 
         Public Overrides Function GetGuid(ordinal As Integer) As Guid
-            Dim v = GetValue(ordinal)
-            Return If(TypeOf v Is Guid, CType(v, Guid), New Guid(v.ToString()))
+            Return New Guid(GetString(ordinal))
         End Function
 
         Public Overrides Function GetInt16(ordinal As Integer) As Short
@@ -187,20 +179,13 @@ Namespace System.Data.SqlServerCe
             Return Convert.ToString(GetValue(ordinal))
         End Function
 
+        ' Byte() and String columns are read whole through GetValue; reading them in pieces is not used.
         Public Overrides Function GetBytes(ordinal As Integer, dataOffset As Long, buffer() As Byte, bufferOffset As Integer, length As Integer) As Long
-            Return Copy(CType(GetValue(ordinal), Byte()), dataOffset, buffer, bufferOffset, length)
+            Throw New NotSupportedException()
         End Function
 
         Public Overrides Function GetChars(ordinal As Integer, dataOffset As Long, buffer() As Char, bufferOffset As Integer, length As Integer) As Long
-            Return Copy(GetString(ordinal).ToCharArray(), dataOffset, buffer, bufferOffset, length)
-        End Function
-
-        ''' <summary>GetBytes/GetChars: the whole length when buffer is Nothing, else the count copied.</summary>
-        Private Shared Function Copy(Of T)(src() As T, offset As Long, buffer() As T, bufferOffset As Integer, length As Integer) As Long
-            If buffer Is Nothing Then Return src.Length
-            Dim n = CInt(Math.Max(0, Math.Min(length, src.Length - offset)))
-            If n > 0 Then Array.Copy(src, offset, buffer, bufferOffset, n)
-            Return n
+            Throw New NotSupportedException()
         End Function
 
     End Class
@@ -215,39 +200,13 @@ Namespace System.Data.SqlServerCe
             SelectCommand = New SqlCeCommand(selectCommandText, selectConnection)
         End Sub
 
+        ' Insert/Update/DeleteCommand are the base class's (DbCommand); the typed adapters use only DbCommand's members on them.
         Public Shadows Property SelectCommand As SqlCeCommand
             Get
                 Return CType(MyBase.SelectCommand, SqlCeCommand)
             End Get
             Set(value As SqlCeCommand)
                 MyBase.SelectCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property InsertCommand As SqlCeCommand
-            Get
-                Return CType(MyBase.InsertCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.InsertCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property UpdateCommand As SqlCeCommand
-            Get
-                Return CType(MyBase.UpdateCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.UpdateCommand = value
-            End Set
-        End Property
-
-        Public Shadows Property DeleteCommand As SqlCeCommand
-            Get
-                Return CType(MyBase.DeleteCommand, SqlCeCommand)
-            End Get
-            Set(value As SqlCeCommand)
-                MyBase.DeleteCommand = value
             End Set
         End Property
 

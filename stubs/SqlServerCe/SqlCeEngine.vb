@@ -56,11 +56,7 @@ Namespace System.Data.SqlServerCe
                 c.Open()
                 Using cmd As New SqliteCommand(sql, c.Inner)
                     If file IsNot Nothing Then cmd.Parameters.Add(New SqliteParameter("@f", file))
-                    Try
-                        Return cmd.ExecuteScalar()
-                    Catch ex As SqliteException
-                        Throw New SqlCeException(ex)
-                    End Try
+                    Return Run(Function() cmd.ExecuteScalar())
                 End Using
             End Using
         End Function

@@ -19,6 +19,22 @@ Namespace System.Data.SqlServerCe
         Private ReadOnly AlterColumn As New Regex("^\s*ALTER\s+TABLE\s+\S+\s+ALTER\s+COLUMN\b", Opt)
         Private ReadOnly Top As New Regex("^\s*SELECT\s+TOP\s*\(?\s*(\d+)\s*\)?\s", Opt)
 
+        ''' <summary>Runs f; SQLite's errors come out as SqlCeException (a locked file as NativeError 25035).</summary>
+        Friend Function Run(Of T)(f As Func(Of T)) As T
+            Try
+                Return f()
+            Catch ex As Mono.Data.Sqlite.SqliteException
+                Throw New SqlCeException(ex)
+            End Try
+        End Function
+
+        Friend Sub Run(a As Action)
+            Run(Function()
+                    a()
+                    Return 0
+                End Function)
+        End Sub
+
         ''' <summary>T-SQL of the callers to SQLite: IDENTITY, ADD PRIMARY KEY, ALTER COLUMN, TOP,
         ''' @@IDENTITY, 'True'/'False' against bit columns; parameter names go to lower case.</summary>
         Friend Function Translate(sql As String) As String

@@ -6,7 +6,7 @@ Imports SmdrAppSupport.LoggingHelpers
 Namespace SMDRAppSvc
 ''' <summary>
 ''' Wraps one control connection. The constructor starts a background reader that raises
-''' dataReceived each time a chunk containing CRLF arrives.
+''' dataReceived for each CRLF-terminated line that arrives.
 ''' </summary>
 Public Class ConnectedClient
     Implements IDisposable
@@ -75,21 +75,23 @@ Public Class ConnectedClient
 
                         str = System.Text.Encoding.UTF8.GetString(buff, 0, bytesRead)
 
-                        ' Every CR and LF in the chunk is stripped, so text after the CRLF in the
-                        ' same read ends up in the same message.
-                        If str.IndexOf(vbCrLf) > -1 Then
-                            str = str.Replace(Chr(13), "")
-                            str = str.Replace(Chr(10), "")
-
+                        ' Each CRLF-terminated line is a message; text after the last CRLF waits
+                        ' in sbuf for the next read.
+                        sbuf.Append(str)
+                        Dim lines() As String = sbuf.ToString().Split({vbCrLf}, StringSplitOptions.None)
+                        If lines.Length > 1 Then
                             ' Only complete lines and sent replies count as activity; partial
                             ' reads leave lastAction unchanged.
                             Me.lastAction = DateTime.Now.Ticks
-                            sbuf.Append(str)
-                            RaiseEvent dataReceived(Me, sbuf.ToString())
-                            sbuf = New Text.StringBuilder()
-                        Else
-                            sbuf.Append(str)
+                            sbuf = New Text.StringBuilder(lines(lines.Length - 1))
+                            For i As Integer = 0 To lines.Length - 2
+                                RaiseEvent dataReceived(Me, lines(i))
+                            Next
                         End If
+                    Else
+                        ' Zero bytes: the peer closed the connection.
+                        removeClient(Me)
+                        Exit Do
                     End If
                 Else
                     removeClient(Me)

@@ -38,6 +38,7 @@ Public Class ServiceStartTests
     End Function
 End Class
 
+<Collection("Service")>
 Public Class CallDatabaseTests
 
     <Fact>
