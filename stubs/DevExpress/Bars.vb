@@ -34,12 +34,6 @@ Namespace DevExpress.XtraBars
         CaptionInMenu
         CaptionGlyph
     End Enum
-    Public Enum BarItemVisibility
-        Always
-        Never
-        OnlyInCustomizing
-        OnlyInRuntime
-    End Enum
 
     Public Class BarItemLink
         Public ReadOnly Property Item As BarItem
@@ -74,7 +68,6 @@ Namespace DevExpress.XtraBars
         Private _caption As String = ""
         Private _enabled As Boolean = True
         Private _glyph As Image
-        Private _visibility As BarItemVisibility = BarItemVisibility.Always
         Protected ReadOnly Views As New List(Of ToolStripItem)
 
         Public Event ItemClick As ItemClickEventHandler
@@ -88,7 +81,6 @@ Namespace DevExpress.XtraBars
         Public Property Alignment As BarItemLinkAlignment
         Public Property RibbonStyle As Ribbon.RibbonItemStyles = Ribbon.RibbonItemStyles.All
         Public Property SuperTip As SuperToolTip
-        Public Property Hint As String = ""
         Public Property AllowGlyphSkinning As DefaultBoolean = DefaultBoolean.Default
         Public ReadOnly Property ItemAppearance As New BarItemAppearance
         Public Property TextAlignment As StringAlignment
@@ -120,15 +112,6 @@ Namespace DevExpress.XtraBars
                 Refresh()
             End Set
         End Property
-        Public Property Visibility As BarItemVisibility
-            Get
-                Return _visibility
-            End Get
-            Set(ByVal value As BarItemVisibility)
-                _visibility = value
-                Refresh()
-            End Set
-        End Property
 
         ''' <summary>Fa come un clic dell'utente: solleva ItemClick.</summary>
         Public Sub PerformClick()
@@ -153,14 +136,20 @@ Namespace DevExpress.XtraBars
 
         Protected Overridable Function NewView(ByVal inMenu As Boolean) As ToolStripItem
             Dim v As ToolStripItem = If(inMenu, New ToolStripMenuItem(), CType(New ToolStripButton(), ToolStripItem))
-            AddHandler v.Click, Sub() PerformClick()
+            AddHandler v.Click, Sub()
+                                    ' Un clic su una barra non toglie il fuoco alle caselle: il testo scritto vi diventa valore prima dell'azione
+                                    For Each h As ToolStripControlHost In If(v.Owner?.Items.OfType(Of ToolStripControlHost)(), {})
+                                        TryCast(h.Control.Tag, BarEditItem)?.TakeText(h.Control)
+                                    Next
+                                    PerformClick()
+                                End Sub
             Return v
         End Function
 
         Protected Overridable Sub UpdateView(ByVal v As ToolStripItem)
-            If Not TypeOf v Is ToolStripControlHost Then v.Text = Caption
             v.Enabled = Enabled
-            v.Visible = Visibility <> BarItemVisibility.Never
+            If TypeOf v Is ToolStripControlHost Then Return
+            v.Text = Caption
             v.Image = If(TryCast(v.Tag, Image), If(Glyph, LargeGlyph))
             If ItemAppearance.Normal.Font IsNot Nothing Then v.Font = ItemAppearance.Normal.Font
             If ItemAppearance.Normal.Options.UseForeColor Then v.ForeColor = ItemAppearance.Normal.ForeColor
@@ -260,17 +249,18 @@ Namespace DevExpress.XtraBars
                 AddHandler cb.CheckedChanged, Sub() If Not _showing Then EditValue = cb.Checked
                 c = cb
             Else
-                Dim tb As New TextBox With {.Width = If(Width > 0, Width, 100)}
-                AddHandler tb.Validated, Sub() TakeText(tb.Text)
-                AddHandler tb.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then TakeText(tb.Text)
+                Dim tb As New TextBox With {.Width = If(Width > 0, Width, 100), .Tag = Me}
+                AddHandler tb.Validated, Sub() TakeText(tb)
+                AddHandler tb.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then TakeText(tb)
                 c = tb
             End If
             Return New ToolStripControlHost(c)
         End Function
 
         ''' <summary>Il testo scritto dall'utente diventa il valore: una data per un editor di date (il valore resta se il testo non è una data), Nothing se vuoto.</summary>
-        Private Sub TakeText(ByVal text As String)
-            If _showing Then Return
+        Friend Sub TakeText(ByVal box As Control)
+            Dim text As String = box.Text
+            If _showing OrElse Not TypeOf box Is TextBox OrElse text = ShownText() Then Return
             If text.Trim() = "" Then
                 EditValue = Nothing
             ElseIf TypeOf Edit Is RepositoryItemDateEdit Then
@@ -281,6 +271,11 @@ Namespace DevExpress.XtraBars
             End If
         End Sub
 
+        ''' <summary>Il valore come lo mostra la casella (formato di visualizzazione dell'editor).</summary>
+        Private Function ShownText() As String
+            Return If(Edit?.DisplayFormat, New FormatInfo()).Format(EditValue)
+        End Function
+
         Protected Overrides Sub UpdateView(ByVal v As ToolStripItem)
             MyBase.UpdateView(v)
             _showing = True
@@ -288,8 +283,7 @@ Namespace DevExpress.XtraBars
             If TypeOf host?.Control Is CheckBox Then
                 DirectCast(host.Control, CheckBox).Checked = EditValue IsNot Nothing AndAlso Not IsDBNull(EditValue) AndAlso CBool(EditValue)
             ElseIf host IsNot Nothing Then
-                Dim fmt As FormatInfo = If(TryCast(Edit, RepositoryItemTextEdit)?.DisplayFormat, New FormatInfo())
-                host.Control.Text = fmt.Format(EditValue)
+                host.Control.Text = ShownText()
                 host.ToolTipText = Caption
             Else
                 v.Text = If(EditValue Is Nothing, Caption, Convert.ToString(EditValue))

@@ -86,6 +86,16 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>Il testo assegnato passa dalla maschera ("0,015" diventa "0,0150").</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = Properties.Mask.Format(value)
+            End Set
+        End Property
+
         Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
             RaiseEvent EditValueChanged(Me, e)
         End Sub
@@ -105,11 +115,6 @@ Namespace DevExpress.XtraEditors
             If Not Properties.Mask.Accepts(candidate) Then e.Handled = True
         End Sub
 
-        Protected Overrides Sub OnLeave(ByVal e As EventArgs)
-            Dim shown As String = Properties.Mask.Format(Text)
-            If shown <> Text Then Text = shown
-            MyBase.OnLeave(e)
-        End Sub
     End Class
 
     ''' <summary>Elenco di voci.</summary>

@@ -27,11 +27,11 @@ Namespace System.ServiceProcess
             Me.New(name, ".")
         End Sub
 
-        Public Sub New(ByVal name As String, ByVal machineName As String)
-            If String.IsNullOrEmpty(machineName) Then Throw New ArgumentException("Valore '" & machineName & "' non valido per il parametro 'machineName'.")
+        Public Sub New(ByVal name As String, ByVal computer As String)
+            If String.IsNullOrEmpty(computer) Then Throw New ArgumentException("Valore '" & computer & "' non valido per il parametro 'machineName'.")
             _name = name
-            MachineName = machineName
-            _local = machineName = "." OrElse String.Equals(machineName, Environment.MachineName, StringComparison.OrdinalIgnoreCase)
+            MachineName = computer
+            _local = computer = "." OrElse String.Equals(computer, Environment.MachineName, StringComparison.OrdinalIgnoreCase)
             Refresh()
         End Sub
 
@@ -103,6 +103,8 @@ Namespace System.ServiceProcess
         Public Sub Start()
             If Not Exists Then Throw New InvalidOperationException("Impossibile trovare il servizio " & _name & " nel computer '" & MachineName & "'.")
             If RunningPid() > 0 Then Throw New InvalidOperationException("Il servizio " & _name & " è già in esecuzione.")
+            ' mono-service refuses to start while a lock file is left by a process that was killed
+            If File.Exists(LockPath) Then File.Delete(LockPath)
             Dim psi As New ProcessStartInfo("mono-service", "-l:""" & LockPath & """ -d:""" & Folder.TrimEnd("/"c) & """ """ & ExePath & """") With {
                 .WorkingDirectory = Folder, .UseShellExecute = False}
             Using p As Process = Process.Start(psi)

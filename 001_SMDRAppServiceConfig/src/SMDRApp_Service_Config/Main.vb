@@ -376,7 +376,12 @@ Public Class Main
         If Not Directory.Exists(Application.StartupPath.ToString & "\Logs") Then
             Directory.CreateDirectory(Application.StartupPath.ToString & "\Logs")
         End If
-        Process.Start(Application.StartupPath.ToString & "\Logs")
+        ' Mono's shell execute opens no folder on Linux, so the desktop's opener is called there.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Process.Start("xdg-open", """" & Path.Combine(Application.StartupPath, "Logs") & """")
+        Else
+            Process.Start(Application.StartupPath.ToString & "\Logs")
+        End If
     End Sub
 
     Private Sub btnSetCosts_Click(sender As Object, e As EventArgs) Handles SetCostsButton.Click

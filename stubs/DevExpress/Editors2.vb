@@ -1,0 +1,397 @@
+' Stands in for the DevExpress WinForms suite (not served): the XtraEditors controls and repository
+' items the client's forms use, as plain WinForms controls (labels, buttons, date and combo boxes,
+' picture boxes). Editors hold EditValue and raise EditValueChanged; look settings are only held.
+Imports System.ComponentModel
+Imports System.Drawing
+Imports System.Globalization
+Imports System.Windows.Forms
+Imports DevExpress.Utils
+
+Namespace DevExpress.XtraEditors
+    Public Enum ImageLocation
+        [Default]
+        TopLeft
+        TopCenter
+        TopRight
+        MiddleLeft
+        MiddleCenter
+        MiddleRight
+        BottomLeft
+        BottomCenter
+        BottomRight
+    End Enum
+    Public Enum LabelAutoSizeMode
+        [Default]
+        None
+        Horizontal
+        Vertical
+    End Enum
+
+    Public Class LabelControl
+        Inherits Label
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public Property AutoSizeMode As LabelAutoSizeMode
+    End Class
+
+    Public Class SimpleButton
+        Inherits Button
+    End Class
+
+    ''' <summary>Casella per una data: EditValue è la data scritta (Nothing se vuota), DateTime la legge.</summary>
+    Public Class DateEdit
+        Inherits TextEdit
+        Public Shadows ReadOnly Property Properties As New Repository.RepositoryItemDateEdit
+
+        ''' <summary>La data del valore; Date.MinValue se il valore non è una data.</summary>
+        <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+        Public Property DateTime As Date
+            Get
+                Dim d As Date
+                If TypeOf EditValue Is Date Then Return CDate(EditValue)
+                If EditValue IsNot Nothing AndAlso Date.TryParse(Convert.ToString(EditValue), CultureInfo.CurrentCulture, DateTimeStyles.None, d) Then Return d
+                Return Date.MinValue
+            End Get
+            Set(ByVal value As Date)
+                EditValue = value
+            End Set
+        End Property
+
+        ' Lasciando la casella, il testo diventa una data, o Nothing se vuoto
+        Protected Overrides Sub OnValidated(ByVal e As EventArgs)
+            MyBase.OnValidated(e)
+            Dim d As Date
+            If Text.Trim() = "" Then
+                If EditValue IsNot Nothing Then EditValue = Nothing
+            ElseIf Date.TryParse(Text, CultureInfo.CurrentCulture, DateTimeStyles.None, d) AndAlso Not Object.Equals(EditValue, d) Then
+                EditValue = d
+            End If
+        End Sub
+    End Class
+
+    ''' <summary>Elenco a discesa delle voci di Properties.Items; EditValue è la voce scelta.</summary>
+    Public Class ComboBoxEdit
+        Inherits ComboBox
+        Public ReadOnly Property Properties As New Repository.RepositoryItemComboBox
+        Public Event EditValueChanged As EventHandler
+
+        Public Sub New()
+            DropDownStyle = ComboBoxStyle.DropDownList
+            AddHandler Properties.Items.Changed, Sub()
+                                                     Items.Clear()
+                                                     Items.AddRange(Properties.Items.ToArray())
+                                                 End Sub
+        End Sub
+
+        <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
+        Public Property EditValue As Object
+            Get
+                Return SelectedItem
+            End Get
+            Set(ByVal value As Object)
+                If value Is Nothing Then SelectedIndex = -1 Else SelectedItem = value
+            End Set
+        End Property
+
+        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
+            MyBase.OnSelectedIndexChanged(e)
+            RaiseEvent EditValueChanged(Me, EventArgs.Empty)
+        End Sub
+    End Class
+
+    ''' <summary>Riquadro d'immagine; ImageChanged quando cambia l'immagine.</summary>
+    Public Class PictureEdit
+        Inherits PictureBox
+        Public ReadOnly Property Properties As New Repository.RepositoryItemPictureEdit
+        Public Event ImageChanged As EventHandler
+
+        Public Shadows Property Image As Image
+            Get
+                Return MyBase.Image
+            End Get
+            Set(ByVal value As Image)
+                MyBase.Image = value
+                SizeMode = If(Properties.SizeMode = DevExpress.XtraEditors.Controls.PictureSizeMode.Stretch, PictureBoxSizeMode.StretchImage, PictureBoxSizeMode.Zoom)
+                RaiseEvent ImageChanged(Me, EventArgs.Empty)
+            End Set
+        End Property
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraEditors.Controls
+    Public Enum ButtonPredefines
+        Ellipsis
+        Close
+        Right
+        Left
+        Up
+        Down
+        OK
+        Plus
+        Minus
+        Redo
+        Undo
+        Delete
+        Search
+        Clear
+        Combo
+        Glyph
+    End Enum
+    Public Enum TextEditStyles
+        Standard
+        DisableTextEditor
+        HideTextEditor
+    End Enum
+    Public Enum BorderStyles
+        [Default]
+        NoBorder
+        Simple
+        Flat
+        HotFlat
+        UltraFlat
+        Style3D
+        Office2003
+    End Enum
+    Public Enum PictureSizeMode
+        Clip
+        Stretch
+        Zoom
+        Squeeze
+        StretchHorizontal
+        StretchVertical
+    End Enum
+    Public Enum CheckStyles
+        Standard
+        Radio
+        UserDefined
+    End Enum
+
+    Public Class EditorButton
+        Public Property Kind As ButtonPredefines = ButtonPredefines.Ellipsis
+        Public Property Caption As String = ""
+        Public Property Enabled As Boolean = True
+        Public Property Visible As Boolean = True
+        Public Property Image As Image
+
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal kind As ButtonPredefines)
+            Me.Kind = kind
+        End Sub
+        Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, ByVal visible As Boolean,
+                       ByVal isLeft As Boolean, ByVal imageLocation As ImageLocation, ByVal image As Image, ByVal shortcut As KeyShortcut,
+                       ByVal appearance As AppearanceObject, ByVal toolTip As String, ByVal tag As Object, ByVal superTip As SuperToolTip,
+                       ByVal enableImageTransparency As Boolean)
+            Me.Kind = kind
+            Me.Caption = caption
+            Me.Enabled = enabled
+            Me.Visible = visible
+            Me.Image = image
+        End Sub
+    End Class
+
+    Public Class ButtonPressedEventArgs
+        Inherits EventArgs
+        Public ReadOnly Property Button As EditorButton
+        Public Sub New(ByVal button As EditorButton)
+            Me.Button = button
+        End Sub
+    End Class
+    Public Delegate Sub ButtonPressedEventHandler(ByVal sender As Object, ByVal e As ButtonPressedEventArgs)
+
+    Public Class ListBoxItem
+        Public Property Value As Object
+        Public Sub New(ByVal value As Object)
+            Me.Value = value
+        End Sub
+        Public Overrides Function ToString() As String
+            Return Convert.ToString(Value)
+        End Function
+    End Class
+
+    Public Class CheckedListBoxItem
+        Inherits ListBoxItem
+        Public Property CheckState As CheckState
+        Public Sub New(ByVal value As Object, ByVal isChecked As Boolean)
+            MyBase.New(value)
+            CheckState = If(isChecked, CheckState.Checked, CheckState.Unchecked)
+        End Sub
+    End Class
+
+    Public Class CheckedListBoxItemCollection
+        Inherits List(Of CheckedListBoxItem)
+        Public Overloads Sub Add(ByVal value As Object, ByVal isChecked As Boolean)
+            Add(New CheckedListBoxItem(value, isChecked))
+        End Sub
+        ''' <summary>I valori delle voci spuntate, nell'ordine dell'elenco.</summary>
+        Public Function GetCheckedValues() As List(Of Object)
+            Return Me.Where(Function(i) i.CheckState = CheckState.Checked).Select(Function(i) i.Value).ToList()
+        End Function
+    End Class
+
+    Public Class ImageComboBoxItem
+        Public Property Description As String = ""
+        Public Property Value As Object
+        Public Property ImageIndex As Integer = -1
+        Public Sub New()
+        End Sub
+        Public Sub New(ByVal description As String, ByVal value As Object, ByVal imageIndex As Integer)
+            Me.Description = description
+            Me.Value = value
+            Me.ImageIndex = imageIndex
+        End Sub
+        Public Overrides Function ToString() As String
+            Return Description
+        End Function
+    End Class
+
+    ''' <summary>Voci di un elenco a discesa; Changed a ogni modifica.</summary>
+    Public Class ComboBoxItemCollection
+        Inherits System.Collections.ObjectModel.Collection(Of Object)
+        Public Event Changed As EventHandler
+        Public Sub AddRange(ByVal values As IEnumerable)
+            For Each v As Object In values
+                Add(v)
+            Next
+        End Sub
+        Protected Overrides Sub InsertItem(ByVal index As Integer, ByVal item As Object)
+            MyBase.InsertItem(index, item)
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+        Protected Overrides Sub RemoveItem(ByVal index As Integer)
+            MyBase.RemoveItem(index)
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+        Protected Overrides Sub ClearItems()
+            MyBase.ClearItems()
+            RaiseEvent Changed(Me, EventArgs.Empty)
+        End Sub
+    End Class
+End Namespace
+
+Namespace DevExpress.XtraEditors.Repository
+    Public Enum CalendarView
+        [Default]
+        Classic
+        Vista
+        TouchUI
+    End Enum
+
+    ''' <summary>Impostazioni di un editor; il suo aspetto è solo tenuto.</summary>
+    Public Class RepositoryItem
+        Inherits Component
+        Implements ISupportInitialize
+        Public Property Name As String = ""
+        Public Property AutoHeight As Boolean = True
+        Public Property [ReadOnly] As Boolean
+        Public Property NullText As String = ""
+        Public ReadOnly Property DisplayFormat As New FormatInfo
+        Public ReadOnly Property EditFormat As New FormatInfo
+        Public ReadOnly Property Appearance As New AppearanceObject
+        Public ReadOnly Property AppearanceDisabled As New AppearanceObject
+        Public ReadOnly Property AppearanceFocused As New AppearanceObject
+        Public ReadOnly Property AppearanceReadOnly As New AppearanceObject
+        Public ReadOnly Property AppearanceDropDown As New AppearanceObject
+        Public ReadOnly Property LookAndFeel As New LookAndFeel.UserLookAndFeel
+        Private Sub BeginInitImpl() Implements ISupportInitialize.BeginInit
+        End Sub
+        Private Sub EndInitImpl() Implements ISupportInitialize.EndInit
+        End Sub
+    End Class
+
+    Public Class RepositoryItemCollection
+        Inherits List(Of RepositoryItem)
+    End Class
+
+    Partial Public Class RepositoryItemTextEdit
+        Inherits RepositoryItem
+    End Class
+
+    ''' <summary>Editor con pulsanti; ButtonClick al clic su uno di essi.</summary>
+    Public Class RepositoryItemButtonEdit
+        Inherits RepositoryItemTextEdit
+        Public ReadOnly Property Buttons As New List(Of Controls.EditorButton)
+        Public Property TextEditStyle As Controls.TextEditStyles
+        Public Property BorderStyle As Controls.BorderStyles
+        Public Event ButtonClick As Controls.ButtonPressedEventHandler
+
+        ''' <summary>Solleva ButtonClick per il pulsante dato (da chi mostra l'editor).</summary>
+        Public Sub PerformClick(ByVal sender As Object, ByVal button As Controls.EditorButton)
+            RaiseEvent ButtonClick(sender, New Controls.ButtonPressedEventArgs(button))
+        End Sub
+    End Class
+
+    Public Class RepositoryItemTimeEdit
+        Inherits RepositoryItemButtonEdit
+    End Class
+
+    Public Class RepositoryItemDateEdit
+        Inherits RepositoryItemButtonEdit
+        Public Property CalendarTimeEditing As DefaultBoolean = DefaultBoolean.Default
+        Public ReadOnly Property CalendarTimeProperties As New RepositoryItemTimeEdit
+        Public Property CalendarView As CalendarView
+        Public Property VistaDisplayMode As DefaultBoolean = DefaultBoolean.Default
+    End Class
+
+    Public Class RepositoryItemComboBox
+        Inherits RepositoryItemButtonEdit
+        Public ReadOnly Property Items As New Controls.ComboBoxItemCollection
+    End Class
+
+    ''' <summary>Elenco di voci con immagine: nella griglia una cella mostra la descrizione della voce del suo valore.</summary>
+    Public Class RepositoryItemImageComboBox
+        Inherits RepositoryItemComboBox
+        Public Property SmallImages As Object
+        Public Property GlyphAlignment As HorzAlignment
+        Public Property ButtonsStyle As Controls.BorderStyles
+
+        Friend Function Describe(ByVal value As Object) As String
+            For Each it As Controls.ImageComboBoxItem In Items.OfType(Of Controls.ImageComboBoxItem)()
+                If it.Value IsNot Nothing AndAlso value IsNot Nothing AndAlso Not IsDBNull(value) AndAlso Convert.ToString(it.Value) = Convert.ToString(value) Then Return it.Description
+            Next
+            Return Nothing
+        End Function
+    End Class
+
+    Public Class RepositoryItemCheckedComboBoxEdit
+        Inherits RepositoryItemButtonEdit
+        Public ReadOnly Property Items As New Controls.CheckedListBoxItemCollection
+        Public Property AllowMultiSelect As Boolean
+        Public Property SelectAllItemCaption As String = ""
+    End Class
+
+    Public Class RepositoryItemSearchControl
+        Inherits RepositoryItemButtonEdit
+        Public Property NullValuePrompt As String = ""
+    End Class
+
+    Public Class ClearButton
+        Inherits Controls.EditorButton
+        Public Sub New()
+            MyBase.New(Controls.ButtonPredefines.Clear)
+        End Sub
+    End Class
+
+    Public Class SearchButton
+        Inherits Controls.EditorButton
+        Public Sub New()
+            MyBase.New(Controls.ButtonPredefines.Search)
+        End Sub
+    End Class
+
+    Public Class RepositoryItemCheckEdit
+        Inherits RepositoryItem
+        Public Property Caption As String = ""
+        Public Property CheckStyle As Controls.CheckStyles
+        Public Property GlyphAlignment As HorzAlignment
+        Public Property PictureChecked As Image
+        Public Property PictureGrayed As Image
+        Public Property PictureUnchecked As Image
+    End Class
+
+    Public Class RepositoryItemPictureEdit
+        Inherits RepositoryItem
+        Public Property ErrorImage As Image
+        Public Property InitialImage As Image
+        Public Property SizeMode As Controls.PictureSizeMode
+    End Class
+End Namespace
