@@ -783,6 +783,8 @@ Public Class DataProcessor
                             ' Only outgoing calls are priced. Other types, and Unknow or Other
                             ' outgoing calls, keep this Cost.
                             CallReg.Cost = Nothing
+                            ' The TR flag is needed here: a TR call carries no fixed charge (SR).
+                            CallReg.IsTrunkCall = (tr = "TR")
 
                             If CallReg.Type1 = Type1.USCENTE Then
 

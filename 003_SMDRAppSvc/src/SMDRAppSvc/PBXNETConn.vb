@@ -201,6 +201,9 @@ Public Class PBXNETConn
                     ' blocked waiting for data.
                     _working = False
                     bytesReceivedData = PBXsocket.Receive(bytes)
+                    ' Zero bytes: the PBX closed the connection. Handled as a receive error, so the
+                    ' sentinel reconnects instead of this loop spinning on the closed socket.
+                    If bytesReceivedData = 0 Then Throw New SocketException(10054)
                     _working = True
 
                     'La connessione è valida e abbiamo letto con successo 
