@@ -1,3 +1,4 @@
+Imports SMDRApp.Main
 Imports System.Data.SqlServerCe
 Imports DevExpress.XtraGrid.Views.Grid
 Imports DevExpress.XtraGrid.Columns
@@ -135,7 +136,7 @@ Public Class CheckOutHistoryForm
         Dim checkIn As Date = GridViewChekOuts.GetFocusedRowCellValue("CheckIn")
         Dim checkOut As Date = GridViewChekOuts.GetFocusedRowCellValue("CheckOut")
 
-        If printCheckOutData(room, checkIn, checkOut, RuntimeDataSet) Then
+        If A.CFC.GenerateCheckOutReport(room, checkIn, checkOut, RuntimeDataSet) Then
 
             Try
 
@@ -150,8 +151,8 @@ Public Class CheckOutHistoryForm
 
                 printReport.DataSource = RuntimeDataSet
 
-                printReport.Parameters("durataTotaleChiamate").Value = durataTotaleChiamate
-                printReport.Parameters("costoTotaleChiamate").Value = costoTotaleChiamate
+                printReport.Parameters("durataTotaleChiamate").Value = A.CFC.TotalDuration
+                printReport.Parameters("costoTotaleChiamate").Value = A.CFC.TotalCost
 
                 Using printTool As ReportPrintTool = New ReportPrintTool(printReport)
 
@@ -172,8 +173,8 @@ Public Class CheckOutHistoryForm
         End If
 
         ' The totals are reset after every print so the next check-out does not reuse them.
-        durataTotaleChiamate = String.Empty
-        costoTotaleChiamate = 0
+        A.CFC.TotalDuration = String.Empty
+        A.CFC.TotalCost = 0
 
         Me.Cursor = Cursors.Default
         e.Button.Enabled = True
@@ -220,7 +221,7 @@ Public Class CheckOutHistoryForm
 
             deleteRoomActLogData(roomActLog)
 
-            ModHotelForm.updateData()
+            TryCast(Owner, ModHotelForm)?.updateData()
 
         Else
 

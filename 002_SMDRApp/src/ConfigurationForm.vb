@@ -208,7 +208,7 @@ Public Class ConfigurationForm
         Me.Cursor = Cursors.WaitCursor
 
         ' ImgList index 1 is check-ok and index 0 is check-fail, as keyed in the designer.
-        If TestDb(txtDBPath.Text, False) Then
+        If A.CFM.CheckDatabase(txtDBPath.Text, False) Then
             imgCheckDB.Image = ImgList.Images(1)
             DbOK = True
         Else
@@ -331,8 +331,8 @@ System.Net.Sockets.ProtocolType.Tcp)
 
         ' RivID and FMask are fetched from the service only when it answered the last test.
         If SvcOK Then
-            _RivID = RestoreRivID(txtSvcIP.Text, CInt(txtSvcPort.Text))
-            _fmask = RestoreFMask(txtSvcIP.Text, CInt(txtSvcPort.Text))
+            _RivID = CSC.GetRivfound(txtSvcIP.Text, CInt(txtSvcPort.Text))
+            _fmask = CSC.GetFmask(txtSvcIP.Text, CInt(txtSvcPort.Text))
         End If
 
         settings.WriteStartElement("RivID")

@@ -45,7 +45,7 @@ Public Class HotelDataForm
             ' The table holds a single record and only Rows(0) is ever edited; the first save
             ' creates that row.
             If DatabaseDataSet.HotelData.Rows.Count = 0 Then
-                DatabaseDataSet.HotelData.AddHotelDataRow(DatabaseDataSet.HotelData.NewRow)
+                DatabaseDataSet.HotelData.AddHotelDataRow(Me.txtName.Text, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing)
             End If
 
             Dim converter As New ImageConverter()
@@ -101,7 +101,7 @@ Public Class HotelDataForm
             ' Setting Image here raises this handler again, so FixedSize must return an image no
             ' larger than 300x300 or the handler keeps calling itself.
             If logoImage.Width > 300 Or logoImage.Height > 300 Then
-                Me.logoPicture.Image = FixedSize(logoImage, New Size(300, 300), True)
+                Me.logoPicture.Image = A.CFM.ResizeImage(logoImage, New Size(300, 300), True)
             End If
         End If
     End Sub

@@ -94,7 +94,7 @@ Public Class HotelMaintenanceForm
                 Me.AlertsTableAdapter.PurgeByDate(tmp_dt)
 
                 'Eliminazione effettuata: aggiornamento dei dati
-                Call FixDb()
+                Call FixDb(tmp_dt)
 
                 Call loadCmbData()
 
@@ -123,11 +123,11 @@ Public Class HotelMaintenanceForm
         Else
             Me.Cursor = Cursors.WaitCursor
             If chkSelAll.Checked Then
-                If DataGridView.DgRemoveAllExt() Then
+                If DgRemoveAllExt() Then
                     MessageBox.Show("Operazione conclusa con successo.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
-                If DataGridView.DgRemoveExt(CStr(cmbDelExt.EditValue)) Then
+                If DgRemoveExt(CStr(cmbDelExt.EditValue)) Then
                     MessageBox.Show("Operazione conclusa con successo.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If
@@ -135,7 +135,7 @@ Public Class HotelMaintenanceForm
             ' The combos and the hotel view reload whether or not the removal returned True.
             Call loadCmbData()
 
-            ModHotelForm.updateData()
+            TryCast(Owner, ModHotelForm)?.updateData()
             Me.Cursor = Cursors.Default
         End If
     End Sub
@@ -158,7 +158,7 @@ Public Class HotelMaintenanceForm
 
         Call loadCmbData()
 
-        ModHotelForm.updateData()
+        TryCast(Owner, ModHotelForm)?.updateData()
     End Sub
 
     ''' <summary>

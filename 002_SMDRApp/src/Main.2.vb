@@ -18,7 +18,7 @@ Partial Public Class Main
     Inherits Forms.Form
 
     Private Sub Main_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
-        ToolStripStatusLabel2.Text = "..."
+        StatusLabel.Text = "..."
 
         ' Charger le menu des reports personnalisés
         If Directory.Exists(Application.StartupPath & "\Reports" & "\Custom" & "\") Then
@@ -33,21 +33,21 @@ Partial Public Class Main
                         submenu = New BarSubItem()
                         submenu.Name = "custBut"
                         submenu.Caption = "Personalizzati"
-                        BarLinkContainerItem4.AddItem(submenu)
+                        btnReport.AddItem(submenu)
                     End If
 
                     Dim bbut As DevExpress.XtraBars.BarButtonItem = New BarButtonItem()
                     bbut.Caption = file.Name.Substring(0, file.Name.Length - 5)
                     AddHandler bbut.ItemClick, AddressOf Me._def_rep_click
-                    submenu = BarManager1.Items("custBut")
+                    submenu = RibbonControl1.Items("custBut")
                     submenu.AddItem(bbut)
                 End If
             Next
         End If
-        Dim cb As New System.Threading.TimerCallback(AddressOf Me.ind_lf_timer)
-        Me.timer_lf = New System.Threading.Timer(cb, Nothing, 0, -1)
+        Dim cb As New System.Threading.TimerCallback(AddressOf Me.Timer_Tick)
+        Me.UpdCallsTimer = New System.Threading.Timer(cb, Nothing, -1, -1)
 
-        Me.RefreshRange()
+        Me.UpdateCalls()
 
     End Sub
 
@@ -57,7 +57,7 @@ Partial Public Class Main
             Dim repName As Object = e.Link.Caption & ".repx"
             Dim reportPath As String = Application.StartupPath & "\Reports" & "\Custom" & "\" & repName
             Dim report As XtraReport = XtraReport.FromFile(reportPath, True)
-            report.DataSource = Me.getDataSetForReport(Me.currentFilter, True)
+            report.DataSource = Me.getDataSetForReport(Me.GridView1, True)
             Using printTool As ReportPrintTool = New ReportPrintTool(report)
                 printTool.ShowRibbonPreviewDialog()
             End Using
@@ -102,7 +102,7 @@ Partial Public Class Main
         End Get
     End Property
 
-    Private Shared ReadOnly _configPath As String
+    Private Shared _configPath As String
     Public Shared ReadOnly Property configPath As String
         Get
             Return Main._configPath
@@ -126,7 +126,7 @@ Partial Public Class Main
             Return Main._serverPort
         End Get
     End Property
-    Private Shared _statusConn As Boolean
+    Private Shared _statusConn As Integer
     Public Shared ReadOnly Property STATUS_CONN As String
         Get
             Return CStr(Main._statusConn)
@@ -156,7 +156,7 @@ Partial Public Class Main
         ' Se è presente lo file di configurazione carica il database
         If ReadConfiguration() Then
             ' Se non è possibile aprire il file DB presente
-            If Not OpenDatabase(Main._dbPath, False) Then
+            If Not A.CFM.CheckDatabase(Main._dbPath, False) Then
                 MessageBox.Show("Impossibile aprire il file di database " & _dbPath & ".", "ERRORE", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Si forza l'impostazione del DB
                 If ConfigurationForm Is Nothing Then
@@ -166,7 +166,7 @@ Partial Public Class Main
                 _rivId = ConfigurationForm.RIVID
                 ConfigurationForm = Nothing
                 If ReadConfiguration() Then
-                    If Not OpenDatabase(Main._dbPath, True) Then
+                    If Not A.CFM.CheckDatabase(Main._dbPath, True) Then
                         End
                     End If
                 Else
@@ -203,15 +203,15 @@ Partial Public Class Main
 
         Try
             ExtensionDatable = ExtensionsTableAdapter.GetExtList()
-            ExtensionCheckList.Items.Clear()
+            RepositoryItemCheckedComboBoxEdit1.Items.Clear()
 
             Dim ExtensionList As String = ""
             For Each row As DataRow In ExtensionDatable.Rows
-                ExtensionCheckList.Items.Add(row("Ext"), True)
+                RepositoryItemCheckedComboBoxEdit1.Items.Add(row("Ext"), True)
                 ExtensionList &= row("Ext") & ", "
             Next
             If ExtensionList.Length > 1 Then
-                ExtensionCheckListButtonEdit.EditValue = ExtensionList.Substring(0, ExtensionList.Length - 2)
+                listRicercaInterno.EditValue = ExtensionList.Substring(0, ExtensionList.Length - 2)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "ERRORE", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -268,13 +268,13 @@ Partial Public Class Main
 
         If (Not _fMask Is Nothing) Then
             Dim md5Hash As MD5 = MD5.Create()
-            Dim tmp1 As String = GetHardwareId() & "MODHOTELENABLED"
+            Dim tmp1 As String = A.CFM.GetMachineId() & "MODHOTELENABLED"
 
-            If VerifyMd5Hash(md5Hash, tmp1, _fMask) Then
+            If A.CFM.VerifyMd5Hash(md5Hash, tmp1, _fMask) Then
                 _modHotel = True
             End If
             If _modHotel Then
-                MHButton.Enabled = True
+                butModHotel.Enabled = True
             Else
                 If _modHotelForm Is Nothing Then
                 Else
@@ -285,7 +285,7 @@ Partial Public Class Main
 
                     End Try
                 End If
-                MHButton.Enabled = False
+                butModHotel.Enabled = False
             End If
         End If
     End Sub
@@ -299,14 +299,12 @@ Partial Public Class Main
     Friend WithEvents DetCallsRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents VisualizzazioneChiamateRibbonPage As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents RibbonStatusBar1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents ToolStripStatusLabel2 As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
     Friend WithEvents InRepositoryItemTimeEdit As DevExpress.XtraEditors.Repository.RepositoryItemTimeEdit
     Friend WithEvents BarEditItem3 As DevExpress.XtraBars.BarEditItem
     Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents SetupRibbonPageGroup As DevExpress.XtraBars.Ribbon.RibbonPageGroup
     Friend WithEvents ImageCollection1 As DevExpress.Utils.ImageCollection
-    Friend WithEvents MHButton As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents ImpostazioniPage As DevExpress.XtraBars.Ribbon.RibbonPage
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents BarButtonItem24 As DevExpress.XtraBars.BarButtonItem

@@ -16,7 +16,7 @@ Imports DevExpress.XtraReports.UI
 Partial Public Class Main
     Inherits System.Windows.Forms.Form
 
-    Private Sub gridView_CustomColumnDisplayText(ByVal sender As Object, ByVal e As CustomColumnDisplayTextEventArgs) Handles gridView.CustomColumnDisplayText
+    Private Sub gridView_CustomColumnDisplayText(ByVal sender As Object, ByVal e As CustomColumnDisplayTextEventArgs) Handles GridView1.CustomColumnDisplayText
         Dim view As ColumnView = TryCast(sender, ColumnView)
         ' Columns are matched by caption, not field name, so renaming a caption stops its mapping
         ' from being applied.
@@ -69,30 +69,30 @@ Partial Public Class Main
     ''' The filter bar image alternates between images 0 and 1, and the filter is applied again each
     ''' time the bar is shown.
     ''' </summary>
-    Private Sub showFilterButton_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles showFilterButton.ItemClick
+    Private Sub butAggiornaChiamate_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butAggiornaChiamate.ItemClick
         If isTopFilterBarVisible Then
-            showFilterButton.Glyph = imageCollection1.Images(0)
+            butAggiornaChiamate.Glyph = updateCallsIconCollection.Images(0)
             isTopFilterBarVisible = False
         Else
-            showFilterButton.Glyph = imageCollection1.Images(1)
-            filterGrid()
+            butAggiornaChiamate.Glyph = updateCallsIconCollection.Images(1)
+            UpdateFilters()
             isTopFilterBarVisible = True
         End If
     End Sub
 
-    Private Sub gridResetFilters_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles gridResetFilters.ItemClick
+    Private Sub gridResetFilters_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butApplicaFiltro.ItemClick
         Cursor = Cursors.WaitCursor
         gridUpdateHeaderFilters()
         ' Reset becomes available once filters are applied and is disabled again after a reset.
-        gridFilterReset.Enabled = True
+        butRimuoviFiltro.Enabled = True
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub gridFilterReset_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles gridFilterReset.ItemClick
+    Private Sub gridFilterReset_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butRimuoviFiltro.ItemClick
         Cursor = Cursors.WaitCursor
         resetDates()
         gridUpdateHeaderFilters()
-        gridFilterReset.Enabled = False
+        butRimuoviFiltro.Enabled = False
         Cursor = Cursors.Default
     End Sub
 
@@ -102,8 +102,8 @@ Partial Public Class Main
         ' The date filter is rebuilt only when a date editor changed. The flags are cleared here,
         ' so filterGrid runs once per change.
         If _isStartDateEnabled Then
-            If Not beginDate.EditValue Is Nothing Then
-                _startDate = CDate(beginDate.EditValue)
+            If Not dataDa.EditValue Is Nothing Then
+                _startDate = CDate(dataDa.EditValue)
             Else
                 _startDate = Nothing
             End If
@@ -115,8 +115,8 @@ Partial Public Class Main
         If _isEndDateEnabled Then
             ' CStr(Nothing) is an empty string, so both an empty and a Nothing end date clear
             ' _endDate.
-            If CStr(txtSearchEndDate.EditValue) <> String.Empty Then
-                _endDate = CDate(txtSearchEndDate.EditValue)
+            If CStr(DataA.EditValue) <> String.Empty Then
+                _endDate = CDate(DataA.EditValue)
             Else
                 _endDate = Nothing
             End If
@@ -125,7 +125,7 @@ Partial Public Class Main
         End If
 
         If _updateFilter Then
-            filterGrid()
+            UpdateFilters()
         End If
 
         Dim _Group As CriteriaOperator = Nothing
@@ -138,15 +138,15 @@ Partial Public Class Main
         Dim _fltU2 As CriteriaOperator = Nothing
         Dim _fltX As CriteriaOperator = Nothing
 
-        If CBool(isIn.EditValue) Then
+        If CBool(checkEntranti.EditValue) Then
             _fltI = New BinaryOperator("Type1", 1, BinaryOperatorType.Equal)
         End If
 
-        If CBool(isOut.EditValue) Then
+        If CBool(checkUscenti.EditValue) Then
             _fltU = New BinaryOperator("Type1", 2, BinaryOperatorType.Equal)
         End If
 
-        If CBool(isLost.EditValue) Then
+        If CBool(checkPerse.EditValue) Then
             _fltL = New BinaryOperator("Type1", 3, BinaryOperatorType.Equal)
         End If
 
@@ -162,30 +162,30 @@ Partial Public Class Main
         Dim _fltC5 As CriteriaOperator = Nothing
 
 
-        If CBool(isC1.EditValue) Then
+        If CBool(checkSconosciute.EditValue) Then
             _fltC1 = New BinaryOperator("Type2", -1, BinaryOperatorType.Equal)
         End If
-        If CBool(isC2.EditValue) Then
+        If CBool(checkUrbane.EditValue) Then
             _fltC2 = New BinaryOperator("Type2", 0, BinaryOperatorType.Equal)
         End If
-        If CBool(isC3.EditValue) Then
+        If CBool(checkInterurbane.EditValue) Then
             _fltC3 = New BinaryOperator("Type2", 1, BinaryOperatorType.Equal)
         End If
-        If CBool(isC4.EditValue) Then
+        If CBool(checkInternazionali.EditValue) Then
             _fltC4 = New BinaryOperator("Type2", 2, BinaryOperatorType.Equal)
         End If
-        If CBool(isC5.EditValue) Then
+        If CBool(checkCellulari.EditValue) Then
             _fltC5 = New BinaryOperator("Type2", 3, BinaryOperatorType.Equal)
         End If
-        If CBool(isC6.EditValue) Then
+        If CBool(checkAltre.EditValue) Then
             _fltX = New BinaryOperator("Type2", 4, BinaryOperatorType.Equal)
         End If
         _fltU2 = CriteriaOperator.Or(New CriteriaOperator() {_fltC1, _fltC2, _fltC3, _fltC4, _fltC5, _fltX})
 
-        If Not txtDialNumber.EditValue Is Nothing Then
+        If Not txtRicercaNumero.EditValue Is Nothing Then
             ' Matches the text anywhere in DialNumber. A % or _ typed by the user acts as a LIKE
             ' wildcard.
-            _DialNumberCriteria = New BinaryOperator("DialNumber", "%" & txtDialNumber.EditValue & "%", BinaryOperatorType.Like)
+            _DialNumberCriteria = New BinaryOperator("DialNumber", "%" & txtRicercaNumero.EditValue & "%", BinaryOperatorType.Like)
         End If
 
 
@@ -193,7 +193,7 @@ Partial Public Class Main
 
         ' The array grows by one slot per ticked extension, and Length - 1 is always the slot just
         ' added.
-        For Each elem As String In extensionsListCheck.Items.GetCheckedValues()
+        For Each elem As String In RepositoryItemCheckedComboBoxEdit1.Items.GetCheckedValues()
             If _arrCriteria Is Nothing Then
                 ReDim _arrCriteria(0)
             Else
@@ -205,15 +205,15 @@ Partial Public Class Main
 
         ' When every extension is ticked, rows with an empty Ext also pass, so calls without an
         ' extension are shown only in that case.
-        If extensionsListCheck.Items.Count > 0 AndAlso extensionsListCheck.Items.Count = extensionsListCheck.Items.GetCheckedValues().Count Then
+        If RepositoryItemCheckedComboBoxEdit1.Items.Count > 0 AndAlso RepositoryItemCheckedComboBoxEdit1.Items.Count = RepositoryItemCheckedComboBoxEdit1.Items.GetCheckedValues().Count Then
             ReDim Preserve _arrCriteria(_arrCriteria.Length)
             _arrCriteria(_arrCriteria.Length - 1) = New BinaryOperator("Ext", "", BinaryOperatorType.Equal)
         End If
 
         _ExtCriteria = CriteriaOperator.Or(_arrCriteria)
 
-        gridView.ActiveFilterCriteria = Nothing
-        gridView.ActiveFilterCriteria = CriteriaOperator.And(New CriteriaOperator() {_Group, _fltU2, _DialNumberCriteria, _ExtCriteria})
+        GridView1.ActiveFilterCriteria = Nothing
+        GridView1.ActiveFilterCriteria = CriteriaOperator.And(New CriteriaOperator() {_Group, _fltU2, _DialNumberCriteria, _ExtCriteria})
     End Sub
 
     ''' <summary>
@@ -222,43 +222,43 @@ Partial Public Class Main
     ''' </summary>
     Private Sub resetDates()
         If Not _endDate Is Nothing Then
-            txtSearchEndDate.EditValue = String.Empty
+            DataA.EditValue = String.Empty
             _isEndDateEnabled = True
         End If
 
         If Not _startDate Is Nothing Then
             If DateTime.Now.ToShortDateString() <> _startDate Then
-                beginDate.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
+                dataDa.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
                 _isStartDateEnabled = True
             End If
         Else
-            beginDate.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
+            dataDa.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
             _isStartDateEnabled = True
         End If
 
-        isIn.EditValue = True
-        isOut.EditValue = True
-        isLost.EditValue = True
-        isC1.EditValue = True
-        isC2.EditValue = True
-        isC3.EditValue = True
-        isC4.EditValue = True
-        isC5.EditValue = True
-        isC6.EditValue = True
-        txtDialNumber.EditValue = Nothing
-        txtListBoxExtensionFilter.EditValue = Nothing
-        txtListBoxExtensionFilter.EditValue = ""
+        checkEntranti.EditValue = True
+        checkUscenti.EditValue = True
+        checkPerse.EditValue = True
+        checkSconosciute.EditValue = True
+        checkUrbane.EditValue = True
+        checkInterurbane.EditValue = True
+        checkInternazionali.EditValue = True
+        checkCellulari.EditValue = True
+        checkAltre.EditValue = True
+        txtRicercaNumero.EditValue = Nothing
+        listRicercaInterno.EditValue = Nothing
+        listRicercaInterno.EditValue = ""
 
         ' Ticks every extension and builds the comma-separated summary shown in the filter box.
-        For Each elem As CheckedListBoxItem In extensionsListCheck.Items
+        For Each elem As CheckedListBoxItem In RepositoryItemCheckedComboBoxEdit1.Items
             elem.CheckState = CheckState.Checked
-            txtListBoxExtensionFilter.EditValue = txtListBoxExtensionFilter.EditValue & CType(elem, ListBoxItem).Value.ToString & ", "
+            listRicercaInterno.EditValue = listRicercaInterno.EditValue & CType(elem, ListBoxItem).Value.ToString & ", "
         Next
 
         ' Drops the trailing ", ". The length check leaves an empty summary unchanged when the
         ' list has no items.
-        If txtListBoxExtensionFilter.EditValue.ToString.Length > 1 Then
-            txtListBoxExtensionFilter.EditValue = txtListBoxExtensionFilter.EditValue.ToString.Substring(0, txtListBoxExtensionFilter.EditValue.ToString.Length - 2)
+        If listRicercaInterno.EditValue.ToString.Length > 1 Then
+            listRicercaInterno.EditValue = listRicercaInterno.EditValue.ToString.Substring(0, listRicercaInterno.EditValue.ToString.Length - 2)
         End If
 
         gridUpdateHeaderFilters()
@@ -274,10 +274,10 @@ Partial Public Class Main
         For i = 0 To gridView.RowCount - 1
             Dim _row As databaseDataSet.CallsRow
             ' A grid row whose ID is not found (-1) is skipped.
-            If calls.Find("ID", gridView.GetRowCellValue(i, "ID")) <> -1 Then
+            If BindingSource1.Find("ID", gridView.GetRowCellValue(i, "ID")) <> -1 Then
                 ' The position returned by calls.Find is used directly as an index into
-                ' _databaseDataSet.Calls.Rows, so both must list rows in the same order.
-                _row = CType(_databaseDataSet.Calls.Rows(calls.Find("ID", gridView.GetRowCellValue(i, "ID"))), databaseDataSet.CallsRow)
+                ' DatabaseDataSet.Calls.Rows, so both must list rows in the same order.
+                _row = CType(DatabaseDataSet.Calls.Rows(BindingSource1.Find("ID", gridView.GetRowCellValue(i, "ID"))), databaseDataSet.CallsRow)
                 ' A failed import is reported and the loop goes on with the next row.
                 Try
                     dataSetToPrint.Calls.ImportRow(_row)
@@ -404,30 +404,30 @@ Partial Public Class Main
 
     End Function
 
-    Private Sub btnPrintGrid_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnPrintGrid.ItemClick
+    Private Sub btnPrintGrid_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnDettaglioChiamate.ItemClick
         ' The link is created anew on each click, so the header and footer handlers added below
         ' are attached once per link and never stack.
-        printableComponentLink1 = New PrintableComponentLink(New PrintingSystem())
-        printableComponentLink1.Component = gridControl
+        reportLink = New PrintableComponentLink(New PrintingSystem())
+        reportLink.Component = Grid1
         ' This changes the grid view itself, so the on-screen grid keeps this indent after
         ' printing.
-        gridView.LevelIndent = 1
+        GridView1.LevelIndent = 1
 
-        printableComponentLink1.Landscape = True
-        printableComponentLink1.Margins = New System.Drawing.Printing.Margins(20, 20, 80, 60)
+        reportLink.Landscape = True
+        reportLink.Margins = New System.Drawing.Printing.Margins(20, 20, 80, 60)
 
-        gridView.AppearancePrint.FooterPanel.Font = New Font("Arial", 10, FontStyle.Bold)
-        gridView.AppearancePrint.FooterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.None
+        GridView1.AppearancePrint.FooterPanel.Font = New Font("Arial", 10, FontStyle.Bold)
+        GridView1.AppearancePrint.FooterPanel.TextOptions.Trimming = DevExpress.Utils.Trimming.None
 
-        AddHandler printableComponentLink1.CreateMarginalHeaderArea, AddressOf componentLink1_CreateMarginalHeaderArea
-        AddHandler printableComponentLink1.CreateMarginalFooterArea, AddressOf componentLink1_CreateMarginalFooterArea
+        AddHandler reportLink.CreateMarginalHeaderArea, AddressOf reportLink_CreateMarginalHeaderArea
+        AddHandler reportLink.CreateMarginalFooterArea, AddressOf reportLink_CreateMarginalFooterArea
 
-        printableComponentLink1.CreateDocument()
+        reportLink.CreateDocument()
 
-        printableComponentLink1.ShowPreview()
+        reportLink.ShowPreview()
     End Sub
 
-    Private Sub showReportCallAnalysis_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles showReportCallAnalysis.ItemClick
+    Private Sub showReportCallAnalysis_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnGraficoDistribuzionechiamate.ItemClick
         Try
             Cursor = Cursors.WaitCursor
             Dim _reportPath As String = Application.StartupPath & "\Reports\ReportStatistiche.repx"
@@ -439,7 +439,7 @@ Partial Public Class Main
 
             Dim _xtrReport As XtraReport = XtraReport.FromFile(_reportPath, True)
 
-            _xtrReport.DataSource = getDataSetForReport(gridView, True)
+            _xtrReport.DataSource = getDataSetForReport(GridView1, True)
 
             ' The preview dialog is modal, so the tool is disposed only after the user closes it.
             Using m As New ReportPrintTool(_xtrReport)
@@ -458,13 +458,13 @@ Partial Public Class Main
     ''' Raises the start-date flag when the start date is cleared or differs from the one last
     ''' applied. The filter itself is applied later by gridUpdateHeaderFilters.
     ''' </summary>
-    Private Sub isAtLeastOneDateSelected(ByVal sender As Object, ByVal e As EventArgs) Handles beginDate.EditValueChanged
-        If Not beginDate.EditValue Is Nothing Then
+    Private Sub isAtLeastOneDateSelected(ByVal sender As Object, ByVal e As EventArgs) Handles dataDa.EditValueChanged
+        If Not dataDa.EditValue Is Nothing Then
             If Not _startDate Is Nothing Then
-                If CStr(beginDate.EditValue) = String.Empty Then
+                If CStr(dataDa.EditValue) = String.Empty Then
                     _isStartDateEnabled = True
                 Else
-                    If CDate(beginDate.EditValue) <> _startDate Then
+                    If CDate(dataDa.EditValue) <> _startDate Then
                         _isStartDateEnabled = True
                     End If
                 End If
@@ -472,10 +472,10 @@ Partial Public Class Main
                 _isStartDateEnabled = True
             End If
 
-            If Not CStr(beginDate.EditValue) = String.Empty And Not CStr(txtSearchEndDate.EditValue) = String.Empty Then
+            If Not CStr(dataDa.EditValue) = String.Empty And Not CStr(DataA.EditValue) = String.Empty Then
                 ' Only a warning is shown. The dates are kept, and the resulting filter matches no
                 ' calls.
-                If CDate(beginDate.EditValue) > CDate(txtSearchEndDate.EditValue) Then
+                If CDate(dataDa.EditValue) > CDate(DataA.EditValue) Then
                     MessageBox.Show("Attenzione, la data di inizio ricerca è posteriore alla data di fine ricerca. Non verrà filtrata alcuna chiamata.", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If

@@ -31,94 +31,76 @@ Partial Public Class Main
     ''' <summary>
     ''' Shared fields hold one value for every Main instance.
     ''' </summary>
-    Shared serverDBPath As String 'Percorso al file di database sul server
-    Shared serverIP As String 'IP del server
-    Shared serverPort As String 'Porta sul server SVC SMDR
     Private startFirstTime As Boolean 'Prima esecuzione
-    Private rivid As Nullable(Of Integer) 'ID rilevatore centralino
-    Private fmask As String 'Maschera di formato dell'output RS232
-    Private MHAutoOpen As Boolean 'Apertura automatica MH all'avvio 
-    Private lastCall As Nullable(Of DateTime) 'Data chiamata più recente
-    Private updateFilter As Boolean 'Controllo cambiamento filtri
     Private initTwo As Boolean
     Private configurationForm As ConfigurationForm
     Private Infos As InfoForm
-    Private hotelForm As ModHotelForm ' Form per l'avanzamento mod Hotel
-    Private initTimer As System.Threading.Timer 'Timer specifica
     Private durataa As Integer ' durata relativa 
     Private reportLink As PrintableComponentLink 'componente di esportazione
-    Shared status As Integer 'Stato del servizio SMDR
-    Shared ModHotel As Boolean
 
-    Friend WithEvents CallsView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents txtFilterStart As DevExpress.XtraBars.BarEditItem
-    Friend WithEvents txtFilterEnd As DevExpress.XtraBars.BarEditItem
-    Friend WithEvents StatusStrip As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents btnAvanzata As DevExpress.XtraBars.BarButtonItem
-
-    Private Sub txtFilterEnd_EditValueChanged(sender As Object, e As EventArgs) Handles txtFilterEnd.EditValueChanged
-        If txtFilterEnd.EditValue IsNot Nothing Then
-            If lastCall.HasValue Then
+    Private Sub txtFilterEnd_EditValueChanged(sender As Object, e As EventArgs) Handles DataA.EditValueChanged
+        If DataA.EditValue IsNot Nothing Then
+            If _endDate.HasValue Then
                 ' An emptied end date, or one different from the newest call, marks the filters
-                ' for update; an end date equal to lastCall counts as unchanged.
-                If CStr(txtFilterEnd.EditValue) = String.Empty Then
-                    updateFilter = True
+                ' for update; an end date equal to _endDate counts as unchanged.
+                If CStr(DataA.EditValue) = String.Empty Then
+                    _isEndDateEnabled = True
                 Else
-                    If CDate(txtFilterEnd.EditValue) <> lastCall.Value Then
-                        updateFilter = True
+                    If CDate(DataA.EditValue) <> _endDate.Value Then
+                        _isEndDateEnabled = True
                     End If
                 End If
             Else
-                updateFilter = True
+                _isEndDateEnabled = True
             End If
 
             ' An empty or null start date skips the check; when start is after end the user is
             ' only warned and the filter is kept.
-            If CStr(txtFilterStart.EditValue) <> String.Empty Then
-                If CStr(txtFilterEnd.EditValue) <> String.Empty Then
-                    If CDate(txtFilterStart.EditValue) > CDate(txtFilterEnd.EditValue) Then
+            If CStr(dataDa.EditValue) <> String.Empty Then
+                If CStr(DataA.EditValue) <> String.Empty Then
+                    If CDate(dataDa.EditValue) > CDate(DataA.EditValue) Then
                         MessageBox.Show("Attenzione, la data di inizio ricerca è posteriore alla data di fine ricerca. Non verrà filtrata alcuna chiamata.", "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                     End If
                 End If
             End If
 
         Else
-            If lastCall.HasValue Then
-                updateFilter = True
+            If _endDate.HasValue Then
+                _isEndDateEnabled = True
             End If
         End If
     End Sub
 
-    Private Sub ModificaConfigurazioneToolStripButton_ItemClick(sender As Object, e As ItemClickEventArgs) Handles ModificaConfigurazioneToolStripButton.ItemClick
+    Private Sub ModificaConfigurazioneToolStripButton_ItemClick(sender As Object, e As ItemClickEventArgs) Handles butConfigurazione.ItemClick
         If configurationForm Is Nothing Then
-            configurationForm = New ConfigurationForm(rivid)
+            configurationForm = New ConfigurationForm(_rivId)
         End If
         configurationForm.ShowDialog()
 
         If configurationForm.SettingsChanged Then
-            serverDBPath = configurationForm.DBPath
-            serverIP = configurationForm.SVC_IP
-            serverPort = configurationForm.SVC_Port
-            rivid = configurationForm.RIVID
-            fmask = CType(configurationForm.FMASK, String)
+            _dbPath = configurationForm.DBPath
+            _serverIp = configurationForm.SVC_IP
+            _serverPort = configurationForm.SVC_Port
+            _rivId = configurationForm.RIVID
+            _fMask = CType(configurationForm.FMASK, String)
 
             ' The new settings are applied before the status is reset and before filters, columns
             ' and calls are reloaded from them.
             ApplyConfiguration()
-            StatusStrip.Image = Nothing
+            StatusLabel.Image = Nothing
             ' The placeholder stays until the next timer tick sets the real state.
-            StatusStrip.Text = "..."
+            StatusLabel.Text = "..."
             Me.Refresh()
 
             UpdateFilters()
             AdjustGridColumns()
             UpdateCalls()
-            If MHAutoOpen And hotelForm IsNot Nothing Then
-                hotelForm.updateData()
+            If _autoOpenMH And _modHotelForm IsNot Nothing Then
+                _modHotelForm.updateData()
             End If
 
         End If
-        ' The dialog is dropped after each use, so the next one is built with the current rivid.
+        ' The dialog is dropped after each use, so the next one is built with the current _rivId.
         configurationForm = Nothing
     End Sub
 
@@ -129,14 +111,14 @@ Partial Public Class Main
     Private Sub ChangeStatus(ByVal status As Integer)
         Select Case status
             Case 0 'Impossibile connettersi
-                StatusStrip.Image = StatusImageList.Images(0)
-                StatusStrip.Text = "Servizio non in esecuzione o non raggiungibile"
+                StatusLabel.Image = StatusImageList.Images(0)
+                StatusLabel.Text = "Servizio non in esecuzione o non raggiungibile"
             Case 1 'Servizio in esecuzione
-                StatusStrip.Image = StatusImageList.Images(1)
-                StatusStrip.Text = "Stato servizio: OK"
+                StatusLabel.Image = StatusImageList.Images(1)
+                StatusLabel.Text = "Stato servizio: OK"
             Case 2 'Servizio in esecuzione, centralino non connesso
-                StatusStrip.Image = StatusImageList.Images(2)
-                StatusStrip.Text = "Stato servizio: Non connesso al centralino"
+                StatusLabel.Image = StatusImageList.Images(2)
+                StatusLabel.Text = "Stato servizio: Non connesso al centralino"
 
         End Select
     End Sub
@@ -147,26 +129,28 @@ Partial Public Class Main
         Dim serverFmask As String ' Maschera formato RS232
         Dim datiCambiati As Boolean = False 'flag per variazione dati
         Dim results As List(Of Nullable(Of Long))
+        If Me.IsDisposed Then Exit Sub 'Finestra chiusa: il timer non si riarma
 
-        serviceStatus = CSC.CheckConnection(serverIP, serverPort)
+        serviceStatus = CSC.CheckConnection(_serverIp, _serverPort)
 
         If serviceStatus.HasValue Then
             If initTwo Then
                 'Controllo consistenza file di configurazione
                 If startFirstTime Then
-                    rivStatus = CSC.GetRivfound(serverIP, serverPort)
-                    serverFmask = CSC.GetFmask(serverIP, serverPort)
+                    rivStatus = CSC.GetRivfound(_serverIp, _serverPort)
+                    serverFmask = CSC.GetFmask(_serverIp, _serverPort)
                     Dim changes As Boolean = False
 
                     If rivStatus IsNot Nothing Then
-                        If rivStatus <> rivid Then 'controllo ID rilevatore	 
-                            rivid = rivStatus
+                        If _rivId Is Nothing OrElse rivStatus <> _rivId Then 'controllo ID rilevatore	 
+                            _rivId = rivStatus
                             changes = True
                         End If
                     End If
 
                     If serverFmask IsNot Nothing Then
-                        If serverFmask <> fmask Then
+                        If serverFmask <> _fMask Then
+                            _fMask = serverFmask
                             changes = True
                         End If
                     End If
@@ -177,7 +161,7 @@ Partial Public Class Main
                     End If
                 End If
 
-                results = CSC.NewCalls(serverIP, serverPort, ModHotel)
+                results = CSC.NewCalls(_serverIp, _serverPort, ModHotel)
                 If results IsNot Nothing Then
                     Dim id = results(0)
                     Dim rowID = results(1)
@@ -197,8 +181,8 @@ Partial Public Class Main
 
                     ' The hotel form gets the row id on every poll that returns one, even when no
                     ' new call id was seen.
-                    If ModHotel AndAlso rowID IsNot Nothing AndAlso hotelForm IsNot Nothing Then
-                        hotelForm.checkDataUpdate(CLng(rowID))
+                    If ModHotel AndAlso rowID IsNot Nothing AndAlso _modHotelForm IsNot Nothing Then
+                        _modHotelForm.checkDataUpdate(CLng(rowID))
                     End If
                 End If
             End If
@@ -206,12 +190,12 @@ Partial Public Class Main
 
         ' 0 means CheckConnection returned no value, 1 means the service is connected to the
         ' exchange, 2 means the service answered but is not connected.
-        status = 0
+        _statusConn = 0
         If serviceStatus.HasValue Then
             If serviceStatus.Value = True Then
-                status = 1 'Online e collegato
+                _statusConn = 1 'Online e collegato
             Else
-                status = 2 'Online ma non collegato
+                _statusConn = 2 'Online ma non collegato
             End If
         End If
 
@@ -220,7 +204,7 @@ Partial Public Class Main
         ' and the exception is swallowed.
         Dim x As New changeSatusBarDelegate(AddressOf ChangeStatus)
         Try
-            Me.Invoke(x, status)
+            Me.Invoke(x, _statusConn)
         Catch moreEx As Exception
             ' Handle ObjectDisposedException, PS. You 
             ' have to handle General exceptions too. 
@@ -230,7 +214,7 @@ Partial Public Class Main
         ' configuration consistency check above runs only if that first tick reached the service
         ' with initTwo set.
         If startFirstTime Then
-            If ModHotel And MHAutoOpen Then
+            If ModHotel And _autoOpenMH Then
                 Dim y As New OpenModHotelDelegate(AddressOf OpenModHotelForm)
                 Try
                     Me.Invoke(y)
@@ -243,8 +227,8 @@ Partial Public Class Main
             startFirstTime = False
         End If
 
-        If ModHotel AndAlso hotelForm IsNot Nothing Then
-            hotelForm.updateStatus()
+        If ModHotel AndAlso _modHotelForm IsNot Nothing Then
+            _modHotelForm.updateStatus()
         End If
 
         If datiCambiati Then
@@ -259,7 +243,7 @@ Partial Public Class Main
 
         ' The timer is re-armed only here, as a one-shot due 3000 ms after this tick finishes, so
         ' ticks never overlap and the gap is measured from the end of the previous tick.
-        initTimer.Change(3000, Threading.Timeout.Infinite)
+        UpdCallsTimer.Change(3000, Threading.Timeout.Infinite)
 
 
     End Sub
@@ -273,33 +257,33 @@ Partial Public Class Main
         xmlWriter.WriteStartElement("configuration")
 
         xmlWriter.WriteStartElement("Database")
-        xmlWriter.WriteString(serverDBPath)
+        xmlWriter.WriteString(_dbPath)
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteStartElement("ServerIP")
-        xmlWriter.WriteString(serverIP)
+        xmlWriter.WriteString(_serverIp)
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteStartElement("ServerPort")
-        xmlWriter.WriteString(serverPort)
+        xmlWriter.WriteString(_serverPort)
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteStartElement("RivID")
         ' RivID and FMask are written as empty elements when they have no value.
-        If rivid IsNot Nothing Then
-            xmlWriter.WriteString(CStr(CInt(rivid)))
+        If _rivId IsNot Nothing Then
+            xmlWriter.WriteString(CStr(CInt(_rivId)))
         End If
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteStartElement("FMask")
-        If fmask IsNot Nothing Then
-            xmlWriter.WriteString(fmask)
+        If _fMask IsNot Nothing Then
+            xmlWriter.WriteString(_fMask)
         End If
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteStartElement("AutoOpenMH")
         ' CStr writes the Boolean as True or False.
-        xmlWriter.WriteString(CStr(MHAutoOpen))
+        xmlWriter.WriteString(CStr(_autoOpenMH))
         xmlWriter.WriteEndElement()
 
         xmlWriter.WriteEndElement()
@@ -308,42 +292,42 @@ Partial Public Class Main
         xmlWriter = Nothing
     End Sub
 
-    Private Sub ReadInfo(sender As Object, e As ItemClickEventArgs) Handles btnInfo.ItemClick
+    Private Sub ReadInfo(sender As Object, e As ItemClickEventArgs) Handles BarInfo.ItemClick
         If Infos Is Nothing Then
-            Infos = New InfoForm(rivid)
+            Infos = New InfoForm(_rivId)
         End If
         Infos.ShowDialog()
 
         Infos = Nothing
     End Sub
 
-    Private Sub ApriMH_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnAvanzata.ItemClick
-        btnAvanzata.Enabled = False
+    Private Sub ApriMH_ItemClick(sender As Object, e As ItemClickEventArgs) Handles butModHotel.ItemClick
+        butModHotel.Enabled = False
         ' The button stays disabled for one double-click interval while DoEvents drains queued
         ' clicks, so a double click opens the window only once.
         System.Threading.Thread.Sleep(SystemInformation.DoubleClickTime)
         Application.DoEvents()
-        btnAvanzata.Enabled = True
+        butModHotel.Enabled = True
         OpenModHotelForm()
     End Sub
     Sub OpenModHotelForm()
-        If hotelForm Is Nothing Then
-            hotelForm = New ModHotelForm()
+        If _modHotelForm Is Nothing Then
+            _modHotelForm = New ModHotelForm()
         End If
 
-        AddHandler hotelForm.FormClosed, AddressOf ChiudiModHotel
-        hotelForm.Show()
-        hotelForm.BringToFront()
+        AddHandler _modHotelForm.FormClosed, AddressOf ChiudiModHotel
+        _modHotelForm.Show()
+        _modHotelForm.BringToFront()
 
     End Sub
     ''' <summary>
     ''' Clearing the reference on close makes the next open build a new window.
     ''' </summary>
     Private Sub ChiudiModHotel() 'Form avanzamento mod hotel
-        hotelForm = Nothing
+        _modHotelForm = Nothing
     End Sub
 
-    Private Sub GridView_CustomSummaryCalculate(sender As Object, e As DevExpress.Data.CustomSummaryEventArgs) Handles CallsView.CustomSummaryCalculate
+    Private Sub GridView_CustomSummaryCalculate(sender As Object, e As DevExpress.Data.CustomSummaryEventArgs) Handles GridView1.CustomSummaryCalculate
 
 
 
@@ -401,19 +385,93 @@ Partial Public Class Main
         Return xrPictureBox1
     End Function
 
-    Private Sub ExportaTutto_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnEsporta.ItemClick
+    Private Sub ExportaTutto_ItemClick(sender As Object, e As ItemClickEventArgs) Handles butExportCsv.ItemClick
 
         SaveFileDialog1.Filter = "CSV File|*.csv"
         SaveFileDialog1.ShowDialog()
         ' An empty file name means no file was chosen.
         If SaveFileDialog1.FileName <> "" Then
-            CallsView.ExportToCsv(SaveFileDialog1.FileName)
+            GridView1.ExportToCsv(SaveFileDialog1.FileName)
             MessageBox.Show("Esportazione completata", "", MessageBoxButtons.OK)
         End If
     End Sub
 
     Private Sub Main_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
         Init()
+    End Sub
+
+    Private connString As String 'Stringa di connessione al database
+    Private _startDate As Nullable(Of DateTime) 'Data di inizio applicata al caricamento delle chiamate
+    Private _endDate As Nullable(Of DateTime) 'Data di fine applicata al caricamento delle chiamate
+    Private _isStartDateEnabled As Boolean 'Data di inizio cambiata, da applicare
+    Private _isEndDateEnabled As Boolean 'Data di fine cambiata, da applicare
+    Private isTopFilterBarVisible As Boolean 'Stato del pulsante "Aggiorna chiamate"
+
+    ''' <summary>
+    ''' Alla prima visualizzazione i filtri tornano allo stato iniziale (dal giorno corrente, tutto
+    ''' spuntato), il che carica le chiamate; poi parte il timer, il cui primo giro controlla anche
+    ''' RivID e FMask col servizio.
+    ''' </summary>
+    Private Sub Init()
+        resetDates()
+        AdjustGridColumns()
+        startFirstTime = True
+        initTwo = True
+        UpdCallsTimer.Change(0, Threading.Timeout.Infinite)
+    End Sub
+
+    ''' <summary>
+    ''' Applica la configurazione: il database indicato diventa quello di tutte le letture (con il suo
+    ''' elenco di interni) e la maschera FMask decide il modulo hotel. Dal timer cambiano solo RivID e
+    ''' FMask, quindi il database e gli interni restano quelli caricati.
+    ''' </summary>
+    Private Sub ApplyConfiguration()
+        If Not InvokeRequired Then LoadExtensions()
+        CheckModHotel()
+    End Sub
+
+    ''' <summary>
+    ''' Carica dal database le chiamate dell'intervallo di date applicato: senza date tutte, con una
+    ''' sola data da quella in poi o fino a quella. False se il database non si è potuto leggere.
+    ''' </summary>
+    Private Function UpdateFilters() As Boolean
+        Try
+            If _startDate.HasValue AndAlso _endDate.HasValue Then
+                CallsTableAdapter.FillByDataDaDataA(DatabaseDataSet.Calls, _startDate, _endDate)
+            ElseIf _startDate.HasValue Then
+                CallsTableAdapter.FillByDataDa(DatabaseDataSet.Calls, _startDate)
+            ElseIf _endDate.HasValue Then
+                CallsTableAdapter.FillByDataA(DatabaseDataSet.Calls, _endDate)
+            Else
+                CallsTableAdapter.Fill(DatabaseDataSet.Calls)
+            End If
+            Return True
+        Catch ex As Exception
+            StatusLabel.Text = "Lettura del database non riuscita: " & ex.Message
+            Return False
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Ricarica le chiamate quando il servizio ne segnala di nuove. Se il database non si legge (ad
+    ''' esempio perché il servizio lo sta scrivendo) LastID si azzera e il controllo seguente riprova.
+    ''' </summary>
+    Private Sub UpdateCalls()
+        If Not UpdateFilters() Then LastID = Nothing
+    End Sub
+
+    ''' <summary>
+    ''' Adatta la larghezza delle colonne al loro contenuto.
+    ''' </summary>
+    Private Sub AdjustGridColumns()
+        GridView1.BestFitColumns()
+    End Sub
+
+    ''' <summary>
+    ''' Intestazione della stampa della griglia: il titolo in alto a sinistra.
+    ''' </summary>
+    Private Sub reportLink_CreateMarginalHeaderArea(sender As Object, e As CreateAreaEventArgs)
+        e.Graph.DrawString("SMDRApp - Dettaglio chiamate", e.Graph.ForeColor, New RectangleF(0, 0, e.Graph.ClientPageSize.Width, 20), BorderSide.None)
     End Sub
 
     Private Delegate Sub OpenModHotelDelegate()

@@ -8,7 +8,7 @@ Partial Public Class Main
     Private components As System.ComponentModel.IContainer
     Friend WithEvents RibbonControl1 As DevExpress.XtraBars.Ribbon.RibbonControl
     Friend WithEvents RibbonPage1 As DevExpress.XtraBars.Ribbon.RibbonPage
-    Friend WithEvents CallsBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents BindingSource1 As System.Windows.Forms.BindingSource
     Friend WithEvents Grid1 As DevExpress.XtraGrid.GridControl
     Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
     Friend WithEvents colID As DevExpress.XtraGrid.Columns.GridColumn
@@ -82,7 +82,6 @@ Partial Public Class Main
 
     Dim vShowBusyPanel As Boolean = True
 
-    Dim vCurrentRicercainterno As Nullable(Of Integer) = Nothing
 
     Dim vCurrentRicercaUscenti As String = Nothing
     Dim vCurrentRicercaNumero As Boolean = False
@@ -94,8 +93,6 @@ Partial Public Class Main
 
     Private Shared vElencoArgs As String
 
-    Dim cnfige As ConfigurationForm
-    Dim infs As InfoForm
     Dim UpdCallsTimer As Threading.Timer
 
     Dim vThreadSender As Object = New Object()
@@ -103,7 +100,7 @@ Partial Public Class Main
     Dim vLastACCCode As Integer = 0
     Dim ar As DevExpress.XtraPrinting.PrintableComponentLink
 
-    Private Shared LastID As Integer = 0
+    Private Shared LastID As Integer? = Nothing
 
     Private Shared StartThreadCalls As Boolean = False
 
@@ -111,8 +108,6 @@ Partial Public Class Main
     ''' Starts as True and is only replaced at the end of the constructor, after InizializzaSQL.
     ''' </summary>
     Private Shared vIsDebugMode As Boolean = True
-
-    Private Shared configfile As String = ""
 
     Private Shared vConfigRivId As Nullable(Of Integer) = Nothing
     Private Shared prgId As Nullable(Of Long) = Nothing
@@ -137,20 +132,20 @@ Partial Public Class Main
                 End
             End Try
         End If
-        ' configfile is Shared, so this path is what every instance and Shared member sees. It is
+        ' _configPath is Shared, so this path is what every instance and Shared member sees. It is
         ' empty until the first Main is constructed.
-        configfile = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Lansavo\SMDRApp\config.xml"
+        _configPath = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "\Lansavo\SMDRApp\config.xml"
 
         ' A config.xml beside the executable is moved into the per-user folder once. After that,
         ' the per-user copy is the one checked on every start.
-        If File.Exists(configfile) = False Then
+        If File.Exists(_configPath) = False Then
             Dim vDefaultExePath As String = Application.StartupPath
             If File.Exists(vDefaultExePath & "\config.xml") Then
                 Try
                     ' Copy comes before Delete in the same Try. If the copy throws, the delete is
                     ' skipped and the file beside the executable is kept. File.Copy without
                     ' overwrite cannot clash here because the target was just found missing.
-                    File.Copy(vDefaultExePath & "\config.xml", Main.configfile)
+                    File.Copy(vDefaultExePath & "\config.xml", Main._configPath)
                     File.Delete(vDefaultExePath & "\config.xml")
                 Catch ex As Exception
 
@@ -161,17 +156,17 @@ Partial Public Class Main
                 GoTo finelabel
             End If
             MessageBox.Show("Impostazioni di configurazione mancanti. Immettere i dati e salvare.", "", MessageBoxButtons.OK)
-            If Me.cnfige Is Nothing Then Me.cnfige = New ConfigurationForm(vCurrentRicercainterno)
+            If Me.configurationForm Is Nothing Then Me.configurationForm = New ConfigurationForm(_rivId)
             ' ShowDialog is modal, so RIVID is read only after the user closes the form. The
             ' reference is then cleared so a later open builds a fresh form.
-            Me.cnfige.ShowDialog()
-            Me.vCurrentRicercainterno = Me.cnfige.RIVID
-            Me.cnfige = Nothing
+            Me.configurationForm.ShowDialog()
+            Me._rivId = Me.configurationForm.RIVID
+            Me.configurationForm = Nothing
         End If
 ' All three paths meet here: config already present, config moved from the executable folder, or
 ' config entered in the dialog.
 finelabel:
-        InizializzaSQL()
+        InitDatabase()
         ' vIsDebugMode keeps its initial True until this line. Anything that reads it during
         ' InizializzaSQL sees True, whatever IsDebugEnabled later returns.
         vIsDebugMode = UtilityFunctions.IsDebugEnabled()

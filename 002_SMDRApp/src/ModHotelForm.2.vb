@@ -1,3 +1,4 @@
+Imports SMDRApp.Main
 Partial Public Class ModHotelForm
     Inherits System.Windows.Forms.Form
 
@@ -5,16 +6,9 @@ Partial Public Class ModHotelForm
     Private WithEvents hotelMaintenanceFrm As HotelMaintenanceForm
 
     Private lastStateDetection As Nullable(Of Integer)
-    Private cLockFormUpdate As Object
-    Private cLockDataUpdate As Object
+    Private cLockFormUpdate As New Object
+    Private cLockDataUpdate As New Object
 
-    Friend WithEvents CheckOutGridView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents RoomsLayout As DevExpress.XtraGrid.Views.Layout.LayoutView
-    Friend WithEvents StatoStrip As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents DeltaHistoryGridView As DevExpress.XtraGrid.Views.Grid.GridView
-    Friend WithEvents LogoImg As System.Windows.Forms.PictureBox
-    Friend WithEvents LogoImg2 As System.Windows.Forms.PictureBox
-    Friend WithEvents LogoImg3 As System.Windows.Forms.PictureBox
     Friend WithEvents HotelDataTableAdapter1 As SMDRApp.databaseDataSetTableAdapters.HotelDataTableAdapter
 
     Private Event updateDataEvent As updateDataDelegate
@@ -24,7 +18,7 @@ Partial Public Class ModHotelForm
 
         ' The connection string must be set before Fill.
         HotelDataTableAdapter1.Connection.ConnectionString = My.Settings.ConnectionString
-        StatoStrip.Text = "..."
+        StatusLabel.Text = "..."
 
         Me.HotelDataTableAdapter1.Fill(Me.databaseDataSet.HotelData)
 
@@ -37,10 +31,10 @@ Partial Public Class ModHotelForm
             HotelDataTableAdapter1.Update(databaseDataSet.HotelData)
         End If
 
-        Me.RoomsLayout.Columns("Camera").SortOrder = DevExpress.Data.ColumnSortOrder.Ascending
+        Me.LayoutViewRooms.Columns("Camera").SortOrder = DevExpress.Data.ColumnSortOrder.Ascending
         Me.LayoutViewRoomsLight.Columns("Camera").SortOrder = DevExpress.Data.ColumnSortOrder.Ascending
-        Me.CheckOutGridView.Columns("CheckOut").SortOrder = DevExpress.Data.ColumnSortOrder.Descending
-        Me.DeltaHistoryGridView.Columns("DateTime").SortOrder = DevExpress.Data.ColumnSortOrder.Descending
+        Me.GridViewChekOuts.Columns("CheckOut").SortOrder = DevExpress.Data.ColumnSortOrder.Descending
+        Me.GridViewAlerts.Columns("DateTime").SortOrder = DevExpress.Data.ColumnSortOrder.Descending
 
         Call updateOnForm()
 
@@ -118,17 +112,17 @@ Partial Public Class ModHotelForm
     Private Sub updateSubFrmDelegate()
         Dim n As Integer
         Dim retry As Boolean
-        Dim topEx1 As databaseNotInitializedException
-        Dim topEx2 As databaseNotInitializedException
-        Dim topEx3 As databaseNotInitializedException
+        Dim topEx1 As A.CFM.FileSharingViolationException
+        Dim topEx2 As A.CFM.FileSharingViolationException
+        Dim topEx3 As A.CFM.FileSharingViolationException
 
         SyncLock cLockFormUpdate
 
             ' The logos are shown and painted before the retry loops. Those loops sleep on the UI
             ' thread, and the window does not repaint on its own until they end.
-            Me.LogoImg.Visible = True
-            Me.LogoImg2.Visible = True
-            Me.LogoImg3.Visible = True
+            Me.waitGifRooms.Visible = True
+            Me.waitGifCheckOuts.Visible = True
+            Me.waitGifAlerts.Visible = True
             Me.Refresh()
 
             'L'inizializzazione del database va fatta immediatamente a questo sottossitema
@@ -138,9 +132,9 @@ Partial Public Class ModHotelForm
             n = 10
             Do
                 Try
-                    IinitializeDatabaseCheckOutError()
+                    RefreshCheckOuts()
                     retry = False
-                Catch ex As databaseNotInitializedException
+                Catch ex As A.CFM.FileSharingViolationException
                     topEx1 = ex
                     n = n - 1
                     retry = True
@@ -155,9 +149,9 @@ Partial Public Class ModHotelForm
             n = 10
             Do
                 Try
-                    IinitializeDatabaseDelta()
+                    RefreshAlerts()
                     retry = False
-                Catch ex As databaseNotInitializedException
+                Catch ex As A.CFM.FileSharingViolationException
                     topEx2 = ex
                     n = n - 1
                     retry = True
@@ -172,9 +166,9 @@ Partial Public Class ModHotelForm
             n = 10
             Do
                 Try
-                    initializeDatabaseAbSveglia()
+                    CreateRooms()
                     retry = False
-                Catch ex As databaseNotInitializedException
+                Catch ex As A.CFM.FileSharingViolationException
                     topEx3 = ex
                     n = n - 1
                     retry = True
@@ -194,14 +188,14 @@ Partial Public Class ModHotelForm
     Private Sub changeStatusBar(state As Integer)
         Select Case state
             Case 0
-                StatoStrip.Image = StatoImageCollection.Images(0)
-                StatoStrip.Text = "Servizio non in esecuzione o non raggiungibile"
+                StatusLabel.Image = StatoImageCollection.Images(0)
+                StatusLabel.Text = "Servizio non in esecuzione o non raggiungibile"
             Case 1
-                StatoStrip.Image = StatoImageCollection.Images(1)
-                StatoStrip.Text = "Stato servizio: OK"
+                StatusLabel.Image = StatoImageCollection.Images(1)
+                StatusLabel.Text = "Stato servizio: OK"
             Case 2
-                StatoStrip.Image = StatoImageCollection.Images(2)
-                StatoStrip.Text = "Stato servizio: Non connesso al centralino"
+                StatusLabel.Image = StatoImageCollection.Images(2)
+                StatusLabel.Text = "Stato servizio: Non connesso al centralino"
         End Select
 
     End Sub

@@ -2,6 +2,7 @@ Imports System.Data.SqlServerCe
 Imports DevExpress.XtraBars
 Imports DevExpress.XtraEditors.Controls
 Imports SMDRApp.databaseDataSetTableAdapters
+Imports SMDRApp.Main
 
 Partial Public Class ModHotelForm
     Inherits System.Windows.Forms.Form
@@ -9,8 +10,8 @@ Partial Public Class ModHotelForm
     Private Sub CreateRooms()
         ' Both grids stay frozen until the Finally block, so the whole sync appears as a single
         ' repaint even when an error occurs.
-        RoomsGridView.BeginUpdate()
-        OnTimersGridView.BeginUpdate()
+        LayoutViewRooms.BeginUpdate()
+        LayoutViewRoomsLight.BeginUpdate()
         Try
             Dim conn = New SqlCeConnection(My.Settings.ConnectionString)
             Dim rooms As databaseDataSet.RoomsDataTable
@@ -43,7 +44,7 @@ Partial Public Class ModHotelForm
                         Dim found As Boolean = False
                         ' Runtime rows are matched to rooms by Camera = Ext: an existing row is
                         ' updated in place, otherwise a new one is added below.
-                        For Each hr As DataRow In DsRuntime.Tables("Rooms").Rows
+                        For Each hr As DataRow In RuntimeDataSet.Tables("Rooms").Rows
                             If hr("Camera") = ext Then
                                 found = True
                                 hr("Stato") = rm("Status")
@@ -65,7 +66,7 @@ Partial Public Class ModHotelForm
                             End If
                         Next
                         If Not found Then
-                            Dim newOnTimer As DataRow = DsRuntime.Tables("Rooms").NewRow
+                            Dim newOnTimer As DataRow = RuntimeDataSet.Tables("Rooms").NewRow
                             newOnTimer("Camera") = ext
                             newOnTimer("Stato") = rm("Status")
                             newOnTimer("CheckIn") = rm("CheckIn")
@@ -80,7 +81,7 @@ Partial Public Class ModHotelForm
                                 newOnTimer("ID Sveglia") = DBNull.Value
                                 newOnTimer("ImgRecord") = 0
                             End If
-                            DsRuntime.Tables("Rooms").Rows.Add(newOnTimer)
+                            RuntimeDataSet.Tables("Rooms").Rows.Add(newOnTimer)
                         End If
                     Catch ex As Exception
                         MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -95,7 +96,7 @@ Partial Public Class ModHotelForm
             ' the Rooms table came back empty, every runtime row is removed.
             Do
                 NonExitiRooms = True
-                For Each hr As DataRow In DsRuntime.Tables("Rooms").Rows
+                For Each hr As DataRow In RuntimeDataSet.Tables("Rooms").Rows
                     Dim found As Boolean = False
                     For Each r As DataRow In rooms.Rows
                         If hr("Camera") = r("Ext") Then
@@ -104,7 +105,7 @@ Partial Public Class ModHotelForm
                         End If
                     Next
                     If Not found Then
-                        DsRuntime.Tables("Rooms").Rows.Remove(hr)
+                        RuntimeDataSet.Tables("Rooms").Rows.Remove(hr)
                         NonExitiRooms = False
                         Exit For
                     End If
@@ -114,16 +115,16 @@ Partial Public Class ModHotelForm
             ' Error 25035 is rethrown as DBMaskException for the caller to handle instead of being
             ' shown; the Finally block still ends the grid updates and hides the loading panel.
             If sex.NativeError = 25035 Then
-                Throw New DBMaskException
+                Throw New A.CFM.FileSharingViolationException
             Else
                 MessageBox.Show(sex.Message)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message)
         Finally
-            RoomsGridView.EndUpdate()
-            OnTimersGridView.EndUpdate()
-            LoadingPanel1.Visible = False
+            LayoutViewRooms.EndUpdate()
+            LayoutViewRoomsLight.EndUpdate()
+            waitGifRooms.Visible = False
         End Try
     End Sub
 
@@ -137,20 +138,20 @@ Partial Public Class ModHotelForm
             scmd.Fill(sdt)
             ' The table is cleared before importing so removed or archived check-outs disappear;
             ' only rows with a CheckOut date are listed, newest first.
-            DsRuntime.Tables("CheckOuts").Clear()
+            RuntimeDataSet.Tables("CheckOuts").Clear()
             For Each dr As DataRow In sdt.Rows
-                DsRuntime.Tables("CheckOuts").ImportRow(dr)
+                RuntimeDataSet.Tables("CheckOuts").ImportRow(dr)
             Next
         Catch sex As SqlCeException
             If sex.NativeError = 25035 Then
-                Throw New DBMaskException
+                Throw New A.CFM.FileSharingViolationException
             Else
                 MessageBox.Show(sex.Message)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            CheckOutHDTimer.Visible = False
+            waitGifCheckOuts.Visible = False
         End Try
     End Sub
 
@@ -162,20 +163,20 @@ Partial Public Class ModHotelForm
             Dim scmd = New SqlCeDataAdapter(sql, scon)
             Dim sdt = New DataTable
             scmd.Fill(sdt)
-            DsRuntime.Tables("Alerts").Clear()
+            RuntimeDataSet.Tables("Alerts").Clear()
             For Each dr As DataRow In sdt.Rows
-                DsRuntime.Tables("Alerts").ImportRow(dr)
+                RuntimeDataSet.Tables("Alerts").ImportRow(dr)
             Next
             ' The first load marks every current alert as seen without notifying, so the backlog
             ' that exists at startup never pops up; only IDs that appear in later refreshes raise
             ' a notification.
             If FirstAlertViewer Then
                 FirstAlertViewer = False
-                For Each aRow As runtimeDataSet.AlertsRow In DsRuntime.Alerts.Rows
+                For Each aRow As runtimeDataSet.AlertsRow In RuntimeDataSet.Alerts.Rows
                     LastAlertsViewed.Add(aRow.ID)
                 Next
             Else
-                For Each aRow As runtimeDataSet.AlertsRow In DsRuntime.Alerts.Rows
+                For Each aRow As runtimeDataSet.AlertsRow In RuntimeDataSet.Alerts.Rows
                     If Not LastAlertsViewed.Contains(aRow.ID) Then
                         Select Case aRow.Type
                             Case 0
@@ -200,88 +201,88 @@ Partial Public Class ModHotelForm
 
         Catch sex As SqlCeException
             If sex.NativeError = 25035 Then
-                Throw New DBMaskException
+                Throw New A.CFM.FileSharingViolationException
             Else
                 MessageBox.Show(sex.Message)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         Finally
-            AlertsTimer.Visible = False
+            waitGifAlerts.Visible = False
         End Try
     End Sub
 
     Private Sub RefreshHotelData()
         Try
             ' datiSocietari is cleared first so it always holds at most one row.
-            DsRuntime.Tables("datiSocietari").Clear()
-            DbDataSet.HotelData.Clear()
-            HotelDataTA.Fill(DbDataSet.HotelData)
-            Dim uRow As DataRow = DsRuntime.Tables("datiSocietari").NewRow
+            RuntimeDataSet.Tables("datiSocietari").Clear()
+            DatabaseDataSet.HotelData.Clear()
+            HotelDataTableAdapter1.Fill(DatabaseDataSet.HotelData)
+            Dim uRow As DataRow = RuntimeDataSet.Tables("datiSocietari").NewRow
             ' Only the first HotelData row is used; with no row, Rows(0) throws, the message is
             ' shown and datiSocietari stays empty.
-            uRow("ragioneSociale") = DbDataSet.HotelData.Rows(0)("Name")
-            uRow("indirizzo") = DbDataSet.HotelData.Rows(0)("Address")
-            uRow("cap") = DbDataSet.HotelData.Rows(0)("ZIPCode")
-            uRow("localita") = DbDataSet.HotelData.Rows(0)("City")
-            uRow("provincia") = DbDataSet.HotelData.Rows(0)("State")
-            uRow("telefono") = DbDataSet.HotelData.Rows(0)("Phone")
-            uRow("mail") = DbDataSet.HotelData.Rows(0)("EMail")
-            uRow("logo") = DbDataSet.HotelData.Rows(0)("Logo")
-            DsRuntime.Tables("datiSocietari").Rows.Add(uRow)
+            uRow("ragioneSociale") = DatabaseDataSet.HotelData.Rows(0)("Name")
+            uRow("indirizzo") = DatabaseDataSet.HotelData.Rows(0)("Address")
+            uRow("cap") = DatabaseDataSet.HotelData.Rows(0)("ZIPCode")
+            uRow("localita") = DatabaseDataSet.HotelData.Rows(0)("City")
+            uRow("provincia") = DatabaseDataSet.HotelData.Rows(0)("State")
+            uRow("telefono") = DatabaseDataSet.HotelData.Rows(0)("Phone")
+            uRow("mail") = DatabaseDataSet.HotelData.Rows(0)("EMail")
+            uRow("logo") = DatabaseDataSet.HotelData.Rows(0)("Logo")
+            RuntimeDataSet.Tables("datiSocietari").Rows.Add(uRow)
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
-    Private Sub WakeUpDone(sender As Object, e As ButtonPressedEventArgs) Handles RepItemWakeUpDone.ButtonClick
+    Private Sub WakeUpDone(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaCheckOutButtonEdit.ButtonClick
         e.Button.Enabled = False
         Cursor = Cursors.WaitCursor
-        Dim ID As Integer = CheckOutsGridView.GetFocusedRowCellValue("ID")
+        Dim ID As Integer = GridViewChekOuts.GetFocusedRowCellValue("ID")
         SetWakeUpIsExecuted(ID)
-        RefreshRooms()
+        CreateRooms()
         Cursor = Cursors.Default
     End Sub
 
-    Private Sub RestoreWakeUp(sender As Object, e As ButtonPressedEventArgs) Handles RepItemRestoreWakeUp.ButtonClick
+    Private Sub RestoreWakeUp(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaAlertsButtonEdit.ButtonClick
         e.Button.Enabled = False
-        Dim ID As Integer = AlertsGridView.GetFocusedRowCellValue("ID")
+        Dim ID As Integer = GridViewAlerts.GetFocusedRowCellValue("ID")
         Dim RefID As Integer? = Nothing
         Dim WefType As Short? = Nothing
         ' RefID and Type may be DBNull in the grid, and assigning DBNull to a nullable would
         ' throw, so they stay Nothing in that case.
-        If Not AlertsGridView.GetFocusedRowCellValue("RefID").Equals(DBNull.Value) Then
-            RefID = AlertsGridView.GetFocusedRowCellValue("RefID")
+        If Not GridViewAlerts.GetFocusedRowCellValue("RefID").Equals(DBNull.Value) Then
+            RefID = GridViewAlerts.GetFocusedRowCellValue("RefID")
         End If
-        If Not AlertsGridView.GetFocusedRowCellValue("Type").Equals(DBNull.Value) Then
-            WefType = AlertsGridView.GetFocusedRowCellValue("Type")
+        If Not GridViewAlerts.GetFocusedRowCellValue("Type").Equals(DBNull.Value) Then
+            WefType = GridViewAlerts.GetFocusedRowCellValue("Type")
         End If
         RestoreWakeUpReminder(ID, RefID, WefType)
-        RefreshRooms()
+        CreateRooms()
     End Sub
 
-    Private Sub RestoreTwicecall(sender As Object, e As ButtonPressedEventArgs) Handles RepItemRestoreTwicecall.ButtonClick
+    Private Sub RestoreTwicecall(sender As Object, e As ButtonPressedEventArgs) Handles btnArchiviaSvegliaCamera.ButtonClick
         e.Button.Enabled = False
         Cursor = Cursors.WaitCursor
         ' Nothing happens for a room with no reminder, since ID Sveglia is DBNull then.
-        If Not RoomsGridView.GetFocusedRowCellValue("ID Sveglia").Equals(DBNull.Value) Then
-            Dim ID As Integer = RoomsGridView.GetFocusedRowCellValue("ID Sveglia")
+        If Not LayoutViewRooms.GetFocusedRowCellValue("ID Sveglia").Equals(DBNull.Value) Then
+            Dim ID As Integer = LayoutViewRooms.GetFocusedRowCellValue("ID Sveglia")
             RestoreTwicecallReminder(ID)
-            RefreshRooms()
+            CreateRooms()
         End If
         Cursor = Cursors.Default
         e.Button.Enabled = True
     End Sub
 
-    Private Sub PrintReport(sender As Object, e As ButtonPressedEventArgs) Handles RepItemPrintReport.ButtonClick
+    Private Sub PrintReport(sender As Object, e As ButtonPressedEventArgs) Handles StampaCheckOutButtonEdit.ButtonClick
         e.Button.Enabled = False
         Cursor = Cursors.WaitCursor
         'refresh daticliente
         RefreshHotelData()
-        Dim room As String = CheckOutsGridView.GetFocusedRowCellValue("Room")
-        Dim checkIn As DateTime = CheckOutsGridView.GetFocusedRowCellValue("CheckIn")
-        Dim checkOut As DateTime = CheckOutsGridView.GetFocusedRowCellValue("CheckOut")
-        If PopulateReportCheckOut(room, checkIn, checkOut, DsRuntime) Then
+        Dim room As String = GridViewChekOuts.GetFocusedRowCellValue("Room")
+        Dim checkIn As DateTime = GridViewChekOuts.GetFocusedRowCellValue("CheckIn")
+        Dim checkOut As DateTime = GridViewChekOuts.GetFocusedRowCellValue("CheckOut")
+        If A.CFC.GenerateCheckOutReport(room, checkIn, checkOut, RuntimeDataSet) Then
             Try
                 Dim fileToOpen As String = Application.StartupPath & "\Reports\ReportCheckOut.repx"
                 ' A report in Reports\Custom takes precedence over the default layout.
@@ -289,9 +290,9 @@ Partial Public Class ModHotelForm
                     fileToOpen = Application.StartupPath & "\Reports\Custom\ReportCheckOut.repx"
                 End If
                 Dim report As DevExpress.XtraReports.UI.XtraReport = DevExpress.XtraReports.UI.XtraReport.FromFile(fileToOpen, True)
-                report.DataSource = DsRuntime
-                report.Parameters("durataTotaleChiamate").Value = durataTotaleChiamate
-                report.Parameters("costoTotaleChiamate").Value = costoTotaleChiamate
+                report.DataSource = RuntimeDataSet
+                report.Parameters("durataTotaleChiamate").Value = A.CFC.TotalDuration
+                report.Parameters("costoTotaleChiamate").Value = A.CFC.TotalCost
                 Using printTool As New DevExpress.XtraReports.UI.ReportPrintTool(report)
                     printTool.ShowRibbonPreviewDialog()
                 End Using
@@ -303,76 +304,76 @@ Partial Public Class ModHotelForm
         End If
         ' Totals are cleared after every attempt, successful or not, so they never carry over into
         ' the next report.
-        durataTotaleChiamate = String.Empty
-        costoTotaleChiamate = Nothing
+        A.CFC.TotalDuration = String.Empty
+        A.CFC.TotalCost = Nothing
         Cursor = Cursors.Default
         e.Button.Enabled = True
     End Sub
 
-    Private Sub ShowHotelData(sender As Object, e As ItemClickEventArgs) Handles HotelDataBarButton.ItemClick
-        If FrmHotelData Is Nothing Then
-            FrmHotelData = New HotelDataForm
+    Private Sub ShowHotelData(sender As Object, e As ItemClickEventArgs) Handles btnEditData.ItemClick
+        If hotelDataFrm Is Nothing Then
+            hotelDataFrm = New HotelDataForm
         End If
-        FrmHotelData.ShowDialog()
-        If FrmHotelData.DialogResult = DialogResult.OK Then
+        hotelDataFrm.ShowDialog()
+        If hotelDataFrm.DialogResult = DialogResult.OK Then
             MessageBox.Show("Impostazioni salvate.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
         ' The modal window is discarded after each use, so the next open starts from a new
         ' instance.
-        FrmHotelData = Nothing
+        hotelDataFrm = Nothing
     End Sub
 
-    Private Sub ShowCheckOutsHistory(sender As Object, e As ItemClickEventArgs) Handles CheckOutsHistoryBarButton.ItemClick
+    Private Sub ShowCheckOutsHistory(sender As Object, e As ItemClickEventArgs) Handles btnStoricoCheckOut.ItemClick
         ' Only one history window exists at a time; a second click brings the open one to the
         ' front.
-        If FrmCheckOutsHistory Is Nothing Then
-            FrmCheckOutsHistory = New CheckOutHistoryForm
+        If hotelCheckOutFrm Is Nothing Then
+            hotelCheckOutFrm = New CheckOutHistoryForm
         End If
-        FrmCheckOutsHistory.Show()
-        FrmCheckOutsHistory.BringToFront()
+        hotelCheckOutFrm.Show(Me)
+        hotelCheckOutFrm.BringToFront()
     End Sub
 
-    Private Sub CloseCheckOutsHistory()
+    Private Sub CloseCheckOutsHistory() Handles hotelCheckOutFrm.FormClosed
         ' Clearing the reference makes the next click create a new window.
-        FrmCheckOutsHistory = Nothing
+        hotelCheckOutFrm = Nothing
     End Sub
 
-    Private Sub CloseModHotel(sender As Object, e As ItemClickEventArgs) Handles CloseBarButton.ItemClick
+    Private Sub CloseModHotel(sender As Object, e As ItemClickEventArgs) Handles btnEsci.ItemClick
         Close()
     End Sub
 
-    Private Sub ShowHotelMaintenance(sender As Object, e As ItemClickEventArgs) Handles HotelMaintenanceBarButton.ItemClick
-        If FrmHotelMaintenance Is Nothing Then
-            FrmHotelMaintenance = New HotelMaintenanceForm
+    Private Sub ShowHotelMaintenance(sender As Object, e As ItemClickEventArgs) Handles btnMaintenance.ItemClick
+        If hotelMaintenanceFrm Is Nothing Then
+            hotelMaintenanceFrm = New HotelMaintenanceForm
         End If
-        FrmHotelMaintenance.Show()
-        FrmHotelMaintenance.BringToFront()
+        hotelMaintenanceFrm.Show(Me)
+        hotelMaintenanceFrm.BringToFront()
     End Sub
 
-    Private Sub CloseHotelMaintenance()
-        FrmHotelMaintenance = Nothing
+    Private Sub CloseHotelMaintenance() Handles hotelMaintenanceFrm.FormClosed
+        hotelMaintenanceFrm = Nothing
     End Sub
 
-    Private Sub RoomsPopupMenu_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles RoomsPopupMenu.Opening
-        Dim stato As Short = DsRuntime.Rooms.Rows(RoomsBindingSource.Position)("Stato")
+    Private Sub RoomsContextMenu_Opening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles RoomsContextMenu.Opening
+        Dim stato As Short = RuntimeDataSet.Rooms.Rows(RoomsBindingSource.Position)("Stato")
         ' The menu opens only for rooms whose Stato is 2.
         If stato <> 2 Then
             e.Cancel = True
         End If
     End Sub
 
-    Private Sub CheckInMenu_Click(sender As Object, e As EventArgs) Handles CheckInMenu.Click
+    Private Sub CheckInMenu_Click(sender As Object, e As EventArgs) Handles ImpostaCameraProntaToolStripMenuItem.Click
         Try
             Dim dbt As New SMDRApp.databaseDataSetTableAdapters.RoomsTableAdapter
             dbt.Connection.ConnectionString = My.Settings.ConnectionString
             ' The rows are reloaded from the database before the change so the update works on
             ' current data.
-            dbt.Fill(DbDataSet.Rooms)
-            ' The grid Position is also used on DbDataSet.Rooms, so both tables must list rooms in
+            dbt.Fill(DatabaseDataSet.Rooms)
+            ' The grid Position is also used on DatabaseDataSet.Rooms, so both tables must list rooms in
             ' the same order.
-            DbDataSet.Rooms.Rows(RoomsBindingSource.Position)("Status") = 1
-            dbt.Update(DbDataSet.Rooms)
-            RefreshRooms()
+            DatabaseDataSet.Rooms.Rows(RoomsBindingSource.Position)("Status") = 1
+            dbt.Update(DatabaseDataSet.Rooms)
+            CreateRooms()
             ResetFromToDate()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Warning)

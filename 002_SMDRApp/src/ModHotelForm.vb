@@ -109,7 +109,7 @@ Partial Public Class ModHotelForm
     Friend WithEvents StatoImageCollection24 As DevExpress.Utils.ImageCollection
     Friend WithEvents layoutViewField_colStato1 As DevExpress.XtraGrid.Views.Layout.LayoutViewField
     Friend WithEvents layoutViewField_colCamera1 As DevExpress.XtraGrid.Views.Layout.LayoutViewField
-    Friend WithEvents LayoutViewCard2 As DevExpress.XtraGrid.Views.Layout.LayoutViewCard
+    Friend WithEvents layoutViewTemplateCard As DevExpress.XtraGrid.Views.Layout.LayoutViewCard
 
     ''' <summary>
     ''' Declared without WithEvents, so its events cannot be bound with Handles clauses; any

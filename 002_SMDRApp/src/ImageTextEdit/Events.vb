@@ -14,3 +14,12 @@ Namespace ImageTextEdit
 
     Public Delegate Sub OnIconSelectionEventHandler(ByVal sender As Object, ByVal e As OnIconSelectionEventArgs)
 End Namespace
+
+Namespace ImageTextEdit
+    ''' <summary>
+    ''' Argomenti dell'evento OnIconSelection.
+    ''' </summary>
+    Public Class OnIconSelectionEventArgs
+        Inherits EventArgs
+    End Class
+End Namespace
