@@ -432,9 +432,11 @@ Partial Public Class Main
 
     ''' <summary>
     ''' Carica dal database le chiamate dell'intervallo di date applicato: senza date tutte, con una
-    ''' sola data da quella in poi o fino a quella. False se il database non si è potuto leggere.
+    ''' sola data da quella in poi o fino a quella, con la griglia sospesa durante il caricamento. False se
+    ''' il database non si è potuto leggere.
     ''' </summary>
     Private Function UpdateFilters() As Boolean
+        GridView1.BeginUpdate()
         Try
             If _startDate.HasValue AndAlso _endDate.HasValue Then
                 CallsTableAdapter.FillByDataDaDataA(DatabaseDataSet.Calls, _startDate, _endDate)
@@ -449,6 +451,8 @@ Partial Public Class Main
         Catch ex As Exception
             StatusLabel.Text = "Lettura del database non riuscita: " & ex.Message
             Return False
+        Finally
+            GridView1.EndUpdate()
         End Try
     End Function
 

@@ -105,7 +105,7 @@ Partial Public Class Main
     Private Shared StartThreadCalls As Boolean = False
 
     ''' <summary>
-    ''' Starts as True and is only replaced at the end of the constructor, after InizializzaSQL.
+    ''' Starts as True and is only replaced at the end of the constructor, after InitDatabase.
     ''' </summary>
     Private Shared vIsDebugMode As Boolean = True
 
@@ -113,7 +113,7 @@ Partial Public Class Main
     Private Shared prgId As Nullable(Of Long) = Nothing
 
     ''' <summary>
-    ''' Makes sure the per-user folder and config file exist before InizializzaSQL runs. A missing
+    ''' Makes sure the per-user folder and config file exist before InitDatabase runs. A missing
     ''' folder that cannot be created ends the process here.
     ''' </summary>
     Sub New()
@@ -168,7 +168,7 @@ Partial Public Class Main
 finelabel:
         InitDatabase()
         ' vIsDebugMode keeps its initial True until this line. Anything that reads it during
-        ' InizializzaSQL sees True, whatever IsDebugEnabled later returns.
+        ' InitDatabase sees True, whatever IsDebugEnabled later returns.
         vIsDebugMode = UtilityFunctions.IsDebugEnabled()
     End Sub
 
