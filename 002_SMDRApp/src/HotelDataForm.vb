@@ -56,7 +56,7 @@ Public Class HotelDataForm
             DatabaseDataSet.HotelData.Rows(0).Item("State") = Me.txtState.Text
             DatabaseDataSet.HotelData.Rows(0).Item("Phone") = Me.txtPhone.Text
             DatabaseDataSet.HotelData.Rows(0).Item("Email") = Me.txtEmail.Text
-            DatabaseDataSet.HotelData.Rows(0).Item("Logo") = converter.ConvertTo(Me.logoPicture.Image, GetType(Byte()))
+            DatabaseDataSet.HotelData.Rows(0).Item("Logo") = If(Me.logoPicture.Image Is Nothing, DBNull.Value, converter.ConvertTo(Me.logoPicture.Image, GetType(Byte())))
 
             Me.Validate()
 

@@ -242,6 +242,7 @@ Partial Public Class ModHotelForm
         SetWakeUpIsExecuted(ID)
         CreateRooms()
         Cursor = Cursors.Default
+        e.Button.Enabled = True
     End Sub
 
     Private Sub RestoreWakeUp(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaAlertsButtonEdit.ButtonClick
@@ -259,6 +260,7 @@ Partial Public Class ModHotelForm
         End If
         RestoreWakeUpReminder(ID, RefID, WefType)
         CreateRooms()
+        e.Button.Enabled = True
     End Sub
 
     Private Sub RestoreTwicecall(sender As Object, e As ButtonPressedEventArgs) Handles btnArchiviaSvegliaCamera.ButtonClick

@@ -182,7 +182,7 @@ Partial Public Class runtimeDataSet
             MyBase.Columns.Add("Gravity", GetType(Short))
             Me.columnExt = MyBase.Columns.Add("Ext", GetType(String))
             Me.columnMessage = MyBase.Columns.Add("Message", GetType(String))
-            Me.columnType = MyBase.Columns.Add("Type", GetType(Integer))
+            Me.columnType = MyBase.Columns.Add("Type", GetType(Short))
             MyBase.Columns.Add("RefID", GetType(Integer))
         End Sub
         
@@ -243,10 +243,10 @@ Partial Public Class runtimeDataSet
             End Set
         End Property
         
-        Public Property Type() As Integer
+        Public Property Type() As Short
             Get
                 Try 
-                    Return CType(Me(Me.tableAlerts.TypeColumn),Integer)
+                    Return CType(Me(Me.tableAlerts.TypeColumn),Short)
                 Catch e As Global.System.InvalidCastException
                     Throw New Global.System.Data.StrongTypingException("Il valore della colonna 'Type' nella tabella 'Alerts' è DBNull.", e)
                 End Try

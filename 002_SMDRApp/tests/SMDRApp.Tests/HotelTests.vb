@@ -36,7 +36,8 @@ Friend Class HotelSession
             Dim box As Boolean = f.GetType().Name = "MessageBoxForm"
             If (box OrElse f.Modal) AndAlso _seen.Add(f) Then
                 Shown.Add(If(box, "MessageBox", f.GetType().Name))
-                If box Then OnMessage?.Invoke() Else OnForm?.Invoke(f)
+                ' Fuori dal Tick: una finestra modale aperta dentro il Tick fermerebbe il timer.
+                If box Then OnMessage?.Invoke() Else f.BeginInvoke(Sub() OnForm?.Invoke(f))
             End If
             If box Then CType(f.AcceptButton, Button).PerformClick()
         Next
@@ -62,6 +63,15 @@ Friend Class HotelSession
             c.Open()
             Return New Data.SqlServerCe.SqlCeCommand(sql, c).ExecuteScalar()
         End Using
+    End Function
+
+    ''' <summary>I soggiorni della camera nel database: "check-in check-out archiviato", per check-in.</summary>
+    Public Shared Function Stays(room As String) As String()
+        Dim t As New DataTable()
+        Using a As New Data.SqlServerCe.SqlCeDataAdapter("SELECT CheckIn, CheckOut, Archived FROM RoomsActLog WHERE Ext = '" & room & "' ORDER BY CheckIn", New Data.SqlServerCe.SqlCeConnection("Data Source=""" & ServiceFixture.DbPath & """"))
+            a.Fill(t)
+        End Using
+        Return t.Rows.Cast(Of DataRow).Select(Function(r) String.Join(" ", r.ItemArray)).ToArray()
     End Function
 
     Public Shared Function Rows(t As DataTable, column As String, value As Object) As List(Of DataRow)
@@ -180,7 +190,7 @@ Public Class HotelTests
             HotelSession.Click(h.GridViewChekOuts, h.DeleteCheckOutButtonEdit, Function(r) r("CheckOut").Equals(New Date(2026, 11, 10, 18, 0, 0)))
             Assert.Equal({"501", "501"}, printed)
             Assert.Equal(1, listed())
-            Assert.Equal(1, CInt(HotelSession.Scalar("SELECT COUNT(*) FROM RoomsActLog WHERE Ext = '501'")))
+            Assert.Equal({"11/11/2026 08:00:00 11/11/2026 18:00:00 False"}, HotelSession.Stays("501"))
             h.Close()
             s.Window.btnStoricoCheckOut.PerformClick()
             Assert.Equal(1, Application.OpenForms.OfType(Of CheckOutHistoryForm).Count())
@@ -192,6 +202,7 @@ Public Class HotelTests
     Public Sub C11_MaintenanceEditsStaysPurgesByDateAndRemovesExtensions()
         HotelSession.Feed("01/10/26 08:00 601 CHECK IN", "02/10/26 10:00 601 CHECK OUT", "01/10/26 09:00 602 CHECK IN", "01/10/26 09:00 603 CHECK IN")
         Using s As New HotelSession()
+            Assert.True(SetWakeUpIsExecuted(CInt(HotelSession.Scalar("SELECT ID FROM RoomsActLog WHERE Ext = '601'"))))
             s.Window.btnMaintenance.PerformClick()
             Dim m = Application.OpenForms.OfType(Of HotelMaintenanceForm).Single()
             s.OnForm = Sub(f)
@@ -207,11 +218,11 @@ Public Class HotelTests
                        End Sub
             m.cmbEditData.EditValue = "603"
             m.btnEdit.PerformClick()
-            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM RoomsActLog WHERE Ext = '603' AND CheckOut = '2026-09-21 10:00:00'")))
+            Assert.Equal({"20/09/2026 10:00:00 21/09/2026 10:00:00 True", "01/10/2026 09:00:00  False"}, HotelSession.Stays("603"))
             m.datePurge.EditValue = New Date(2026, 10, 15)
             m.btnPurge.PerformClick()
-            Assert.Equal(0, CInt(HotelSession.Scalar("SELECT COUNT(*) FROM RoomsActLog WHERE Ext IN ('601', '603') AND Archived = 1")))
-            Assert.Equal(1, CInt(HotelSession.Scalar("SELECT COUNT(*) FROM RoomsActLog WHERE Ext = '603'")))
+            Assert.Empty(HotelSession.Stays("601"))
+            Assert.Equal({"01/10/2026 09:00:00  False"}, HotelSession.Stays("603"))
             m.cmbDelExt.EditValue = "602"
             m.btnRemove.PerformClick()
             Assert.Equal(0, CInt(HotelSession.Scalar("SELECT COUNT(*) FROM Rooms WHERE Ext = '602'")))

@@ -1,0 +1,147 @@
+Imports Xunit
+Imports Svc = SMDRAppSvc.SMDRAppSvc
+
+''' <summary>Le regole su cui poggiano i lavori del modulo hotel.</summary>
+Public Class HotelRulesTests
+
+    Private Shared Function Room(w As ModHotelForm, ext As String) As DataRow
+        Return HotelSession.Rows(w.RuntimeDataSet.Rooms, "Camera", ext).Single()
+    End Function
+
+    ' --- Comandi al socket di controllo ---
+
+    <Fact>
+    Public Sub Commands_ReportAServiceRefusalOrAnUnreachableService()
+        Using s As New HotelSession()
+            Assert.False(RestoreTwicecallReminder(0))
+            Assert.Equal({"MessageBox"}, s.Shown)
+        End Using
+        ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=ServiceFixture.FreePort()))
+        Using s As New HotelSession(openWindow:=False), m As New Main()
+            Assert.False(DgRemoveAllExt())
+            Assert.Equal({"MessageBox"}, s.Shown)
+        End Using
+    End Sub
+
+    ' --- Finestra hotel: aggiornamento, stato, avvisi, sveglie, camera pronta ---
+
+    <Fact>
+    Public Sub Window_RefreshesOnlyWhenTheHotelTimestampGrows_AndShowsTheServiceState()
+        HotelSession.Feed("01/12/26 08:00 801 CHECK IN")
+        Svc.PBXCONNECTED = False
+        Try
+            Using s As New HotelSession()
+                Assert.True(DialogDriver.Pump(Function() s.Window.StatusLabel.Text = "Stato servizio: Non connesso al centralino"))
+                Svc.PBXCONNECTED = True
+                Assert.True(DialogDriver.Pump(Function() s.Window.StatusLabel.Text = "Stato servizio: OK"))
+                HotelSession.Scalar("UPDATE Rooms SET Status = 2 WHERE Ext = '801'")
+                s.Window.checkDataUpdate(Main.LastHTS.Value)
+                Assert.Equal(0S, Room(s.Window, "801")("Stato"))
+                s.Window.checkDataUpdate(Main.LastHTS.Value + 1)
+                Assert.Equal(2S, Room(s.Window, "801")("Stato"))
+            End Using
+        Finally
+            Svc.PBXCONNECTED = True
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Alerts_EachNewAlertIsNotifiedOnce()
+        HotelSession.Feed("01/12/26 08:00 802 CHECK IN", "01/12/26 21:00 802 TIMED REMINDER/START")
+        Dim notices = Function() Application.OpenForms.Cast(Of Form).Count(Function(f) f.Text = "Camera: 802")
+        Using s As New HotelSession()
+            HotelSession.Feed("02/12/26 07:00 802 TIMED REMINDER/NO ANSWER")
+            Assert.True(DialogDriver.Pump(Function() notices() = 1))
+            Assert.True(RefreshDatabaseViews())
+            DialogDriver.Pump(Function() False, 4000)
+            Assert.Equal(1, notices())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WakeUps_AnUnansweredWakeUpAlertArchivesItsReminderToo_TheRoomCardArchivesTheReminder()
+        HotelSession.Feed("01/12/26 08:00 803 CHECK IN", "01/12/26 21:00 803 TIMED REMINDER/START", "02/12/26 07:00 803 TIMED REMINDER/NO ANSWER",
+                          "01/12/26 08:00 804 CHECK IN", "02/12/26 21:00 804 TIMED REMINDER/START")
+        Using s As New HotelSession()
+            Dim w = s.Window
+            Assert.Equal(2S, Room(w, "803")("Stato Sveglia"))
+            HotelSession.Click(w.GridViewAlerts, w.ArchiviaAlertsButtonEdit, Function(r) r("Ext").Equals("803"))
+            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM Alerts WHERE Ext = '803'")))
+            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM TimedReminders WHERE Ext = '803'")))
+            Assert.Equal(DBNull.Value, Room(w, "803")("Stato Sveglia"))
+            Assert.Equal(0S, Room(w, "804")("Stato Sveglia"))
+            HotelSession.Click(w.LayoutViewRooms, w.btnArchiviaSvegliaCamera, Function(r) r("Camera").Equals("804"))
+            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM TimedReminders WHERE Ext = '804'")))
+            Assert.Equal(DBNull.Value, Room(w, "804")("Stato Sveglia"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RoomReady_OnlyForARoomToPrepare()
+        HotelSession.Feed("01/12/26 08:00 805 CHECK IN", "01/12/26 08:00 806 CHECK IN", "02/12/26 10:00 806 CHECK OUT")
+        Using s As New HotelSession()
+            Dim w = s.Window
+            For Each ext In {"805", "806"}
+                w.RoomsBindingSource.Position = w.RuntimeDataSet.Rooms.Rows.IndexOf(Room(w, ext))
+                w.RoomsContextMenu.Show(w, Drawing.Point.Empty)
+                Assert.Equal(ext = "806", w.RoomsContextMenu.Visible)
+                w.RoomsContextMenu.Close()
+            Next
+            w.ImpostaCameraProntaToolStripMenuItem.PerformClick()
+            Assert.Equal(1, CInt(HotelSession.Scalar("SELECT Status FROM Rooms WHERE Ext = '806'")))
+            Assert.Equal(1S, Room(w, "806")("Stato"))
+        End Using
+    End Sub
+
+    ' --- Dati dell'hotel e report del conto ---
+
+    <Fact>
+    Public Sub HotelData_NeedsAName_AndTheFirstSaveCreatesTheRow()
+        Using s As New HotelSession(), h As New HotelDataForm()
+            HotelSession.Scalar("DELETE FROM HotelData")
+            h.Show()
+            h.btnSave.PerformClick()
+            Assert.Equal({"MessageBox"}, s.Shown)
+            Assert.False(h.IsDisposed)
+            h.txtName.EditValue = "Albergo Nuovo"
+            h.btnSave.PerformClick()
+            Assert.Equal("Albergo Nuovo", HotelSession.Scalar("SELECT Name FROM HotelData"))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CheckOutReport_TheShippedLayoutHasTheTotalsTheBillSets()
+        Dim r = DevExpress.XtraReports.UI.XtraReport.FromFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "ReportCheckOut.repx"), True)
+        Assert.NotNull(r.Parameters("durataTotaleChiamate"))
+        Assert.NotNull(r.Parameters("costoTotaleChiamate"))
+    End Sub
+
+    ' --- Soggiorni: nuovo e modifica ---
+
+    <Fact>
+    Public Sub Stays_ANewStayMustFitInAGap_AnEditedCheckOutCannotPrecedeTheCheckIn()
+        HotelSession.Feed("01/09/26 08:00 807 CHECK IN", "03/09/26 10:00 807 CHECK OUT", "10/09/26 08:00 807 CHECK IN", "12/09/26 10:00 807 CHECK OUT")
+        Using s As New HotelSession(), ed As New HotelDataEditForm("807")
+            ed.Show()
+            Using n As New HotelNewCheckOutForm(ed.GridViewRoomsActLog)
+                n.Show()
+                n.dateCheckIn.EditValue = New Date(2026, 9, 2)
+                Assert.Null(n.dateCheckIn.EditValue)
+                n.dateCheckIn.EditValue = New Date(2026, 9, 5)
+                n.dateCheckOut.EditValue = New Date(2026, 9, 11)
+                Assert.False(n.btnAccept.Enabled)
+                n.dateCheckOut.EditValue = New Date(2026, 9, 8)
+                Assert.True(n.btnAccept.Enabled)
+                Assert.Equal({New Date(2026, 9, 5), New Date(2026, 9, 8)}, {n.CheckIn.Value, n.CheckOut.Value})
+            End Using
+            Using c As New HotelCheckOutEditForm(New Date(2026, 9, 10, 8, 0, 0), New Date(2026, 9, 12, 10, 0, 0), New Date(2026, 9, 3, 10, 0, 0))
+                c.Show()
+                c.dateCheckOut.EditValue = New Date(2026, 9, 9)
+                Assert.Equal(New Date(2026, 9, 12, 10, 0, 0), c.CheckOut.Value)
+                c.dateCheckOut.EditValue = New Date(2026, 9, 13)
+                Assert.Equal(New Date(2026, 9, 13), c.CheckOut.Value)
+            End Using
+            Assert.Equal(3, s.Shown.Count)
+        End Using
+    End Sub
+End Class
