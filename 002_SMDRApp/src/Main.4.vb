@@ -388,6 +388,7 @@ Partial Public Class Main
     Private Sub ExportaTutto_ItemClick(sender As Object, e As ItemClickEventArgs) Handles butExportCsv.ItemClick
 
         SaveFileDialog1.Filter = "CSV File|*.csv"
+        SaveFileDialog1.FileName = ""
         SaveFileDialog1.ShowDialog()
         ' An empty file name means no file was chosen.
         If SaveFileDialog1.FileName <> "" Then

@@ -249,7 +249,7 @@ Namespace DevExpress.XtraBars
                 AddHandler cb.CheckedChanged, Sub() If Not _showing Then EditValue = cb.Checked
                 c = cb
             Else
-                Dim tb As New TextBox With {.Width = If(Width > 0, Width, 100), .Tag = Me}
+                Dim tb As New WideTextBox With {.Width = If(Width > 0, Width, 100), .Tag = Me}
                 AddHandler tb.Validated, Sub() TakeText(tb)
                 AddHandler tb.KeyDown, Sub(s, e) If e.KeyCode = Keys.Enter Then TakeText(tb)
                 c = tb
@@ -290,6 +290,14 @@ Namespace DevExpress.XtraBars
             End If
             _showing = False
         End Sub
+    End Class
+
+    ''' <summary>Casella che chiede alla barra la sua larghezza (in Mono una TextBox chiede quella del suo testo).</summary>
+    Friend Class WideTextBox
+        Inherits TextBox
+        Public Overrides Function GetPreferredSize(ByVal proposedSize As Size) As Size
+            Return New Size(Width, MyBase.GetPreferredSize(proposedSize).Height)
+        End Function
     End Class
 
     Public Class LinkPersistInfo

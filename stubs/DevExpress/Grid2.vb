@@ -341,6 +341,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Set(ByVal value As CriteriaOperator)
                 _filter = value
                 ApplyListView()
+                If _footer IsNot Nothing Then _footer.Text = FooterText()
             End Set
         End Property
 

@@ -103,8 +103,15 @@ Namespace DevExpress.XtraGrid
         Public ReadOnly Property ViewCollection As New ViewRepositoryCollection
         Private _mainView As Views.Base.BaseView
 
+        Private _source As Object
+        Private WithEvents _bs As BindingSource
+        Private _cm As CurrencyManager
+        Private _syncing As Boolean
+
         Public Sub New()
             Controls.Add(Table)
+            AddHandler Table.BindingContextChanged, AddressOf HookPosition
+            AddHandler Table.DataSourceChanged, AddressOf HookPosition
         End Sub
 
         Public Property MainView As Views.Base.BaseView
@@ -120,12 +127,60 @@ Namespace DevExpress.XtraGrid
         <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
         Public Property DataSource As Object
             Get
-                Return Table.DataSource
+                Return If(_source, Table.DataSource)
             End Get
             Set(ByVal value As Object)
-                Table.DataSource = value
+                _source = value
+                _bs = TryCast(value, BindingSource)
+                Table.DataSource = Shown()
             End Set
         End Property
+
+        ''' <summary>
+        ''' Come nella griglia vera, filtro e ordinamento della vista non toccano il BindingSource: su una sua
+        ''' DataView la griglia mostra una DataView propria della stessa tabella, e la riga corrente dell'una
+        ''' segue quella dell'altro.
+        ''' </summary>
+        Private Function Shown() As Object
+            Dim dv = TryCast(_bs?.List, DataView)
+            If dv Is Nothing Then Return _source
+            Dim mine = TryCast(Table.DataSource, DataView)
+            Return If(mine IsNot Nothing AndAlso mine.Table Is dv.Table, mine, New DataView(dv.Table))
+        End Function
+
+        Private Sub SourceReset(ByVal sender As Object, ByVal e As ListChangedEventArgs) Handles _bs.ListChanged
+            If e.ListChangedType <> ListChangedType.Reset Then Return
+            Dim l As Object = Shown()
+            If l IsNot Table.DataSource Then Table.DataSource = l
+        End Sub
+
+        Private Sub HookPosition(ByVal sender As Object, ByVal e As EventArgs)
+            Dim cm = If(Table.DataSource Is Nothing OrElse Table.BindingContext Is Nothing, Nothing, TryCast(Table.BindingContext(Table.DataSource, Table.DataMember), CurrencyManager))
+            If cm Is _cm Then Return
+            If _cm IsNot Nothing Then RemoveHandler _cm.PositionChanged, AddressOf GridPosition
+            _cm = cm
+            If _cm IsNot Nothing Then AddHandler _cm.PositionChanged, AddressOf GridPosition
+        End Sub
+
+        ' La riga corrente passa dalla griglia al BindingSource e viceversa (la stessa riga della tabella)
+        Private Sub GridPosition(ByVal sender As Object, ByVal e As EventArgs)
+            If _bs IsNot Nothing AndAlso _cm.List IsNot _bs Then MovePosition(_cm, _bs.CurrencyManager)
+        End Sub
+        Private Sub SourcePosition(ByVal sender As Object, ByVal e As EventArgs) Handles _bs.PositionChanged
+            If _cm IsNot Nothing AndAlso _cm.List IsNot _bs Then MovePosition(_bs.CurrencyManager, _cm)
+        End Sub
+        Private Sub MovePosition(ByVal source As CurrencyManager, ByVal target As CurrencyManager)
+            If _syncing OrElse source.Position < 0 OrElse source.Position >= source.Count Then Return
+            Dim row As DataRow = TryCast(source.List(source.Position), DataRowView)?.Row
+            For i As Integer = 0 To target.Count - 1
+                If TryCast(target.List(i), DataRowView)?.Row Is row Then
+                    _syncing = True
+                    target.Position = i
+                    _syncing = False
+                    Return
+                End If
+            Next
+        End Sub
 
         ''' <summary>Rilegge le righe dalla sorgente dati.</summary>
         Public Sub RefreshDataSource()
