@@ -78,6 +78,17 @@ Public Module CSC
     End Function
 
     ''' <summary>
+    ''' Impostazione di privacy del servizio (PRIVACYMASK): True se i numeri vanno mascherati,
+    ''' Nothing se il servizio non risponde.
+    ''' </summary>
+    Public Function GetPrivacyMask(ByVal ip As String, ByVal port As String) As Boolean?
+        Dim r As List(Of String) = SendCommands(ip, port, "PRIVACYMASK")
+        Dim v As String = If(r Is Nothing, Nothing, ReplyValue(r(0), "239"))
+        If v Is Nothing Then Return Nothing
+        Return CBool(v)
+    End Function
+
+    ''' <summary>
     ''' {ultimo ID di chiamata nel database, ultimo timestamp dei dati hotel (solo con il modulo
     ''' hotel)}; Nothing se il servizio non è raggiungibile.
     ''' </summary>

@@ -139,6 +139,8 @@ Partial Public Class Main
                 If startFirstTime Then
                     rivStatus = CSC.GetRivfound(_serverIp, _serverPort)
                     serverFmask = CSC.GetFmask(_serverIp, _serverPort)
+                    Dim privacy As Boolean? = CSC.GetPrivacyMask(_serverIp, _serverPort)
+                    If privacy.HasValue Then _privacyMask = privacy.Value
                     Dim changes As Boolean = False
 
                     If rivStatus IsNot Nothing Then

@@ -371,9 +371,12 @@ Partial Public Class ModHotelForm
             ' The rows are reloaded from the database before the change so the update works on
             ' current data.
             dbt.Fill(DatabaseDataSet.Rooms)
-            ' The grid Position is also used on DatabaseDataSet.Rooms, so both tables must list rooms in
-            ' the same order.
-            DatabaseDataSet.Rooms.Rows(RoomsBindingSource.Position)("Status") = 1
+            ' The grid Position indexes RuntimeDataSet.Rooms, whose order differs from DatabaseDataSet.Rooms
+            ' (ordered by Ext): the database row is the one whose Ext is the selected room.
+            Dim camera As String = RuntimeDataSet.Rooms.Rows(RoomsBindingSource.Position)("Camera")
+            For Each row As DataRow In DatabaseDataSet.Rooms.Rows
+                If row("Ext") = camera Then row("Status") = 1
+            Next
             dbt.Update(DatabaseDataSet.Rooms)
             CreateRooms()
             ResetFromToDate()

@@ -182,7 +182,7 @@ Public Class CTRLSocket
                 End If
             Case CInt(commandObject.commandType.CMD_REMOVEEXTFROMHOTEL)
                 result.Action = responseObject.responseTypes.REPLY_MSG
-                Dim _d As Integer = cmd.params(0)
+                Dim _d As String = cmd.params(0)
                 If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteRoom2(_d) Then
                     result.Message = "245 " & SMDRAppSvc.updateTimeStamp()
                 Else
