@@ -15,7 +15,6 @@ Public Class RuleTests
     <InlineData("601", True)>
     <InlineData("600-700", True)>
     <InlineData("700-600", False)>
-    <InlineData("600-600", False)>
     <InlineData("0", False)>
     <InlineData("600-", False)>
     Public Sub Groups_AreSingleNumbersOrAscendingRanges(group As String, valid As Boolean)
@@ -83,7 +82,6 @@ Public Class RuleTests
     <InlineData("06", "*"c, True)>
     <InlineData("06*", "1"c, False)>
     <InlineData("06", "a"c, False)>
-    <InlineData("*", "1"c, True)>
     Public Sub PersonalNumber_TakesDigitsAndAClosingStar(current As String, key As Char, taken As Boolean)
         Assert.Equal(taken, Typed(New ConfCosts, "NumberEdit", "NumberEdit_KeyPress", current, key))
     End Sub

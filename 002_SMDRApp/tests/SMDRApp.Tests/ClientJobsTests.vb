@@ -20,11 +20,8 @@ Public Class ClientJobsTests
             Assert.Equal({"MessageBox", "ConfigurationForm", "MessageBox"}, d.Forms)
         End Using
         Assert.Equal(cfgPath, Main.configPath.Replace("\", "/"))
-        Dim cfg As New DataSet()
-        cfg.ReadXml(cfgPath)
-        Dim row As DataRow = cfg.Tables("configuration").Rows(0)
-        Assert.Equal("42", row("RivID"))
-        Assert.True(A.CFM.VerifyMd5Hash(Security.Cryptography.MD5.Create(), A.CFM.GetMachineId() & "NOFEATURES", CStr(row("FMask"))))
+        Assert.Equal("42", ServiceFixture.Saved(cfgPath, "RivID"))
+        Assert.True(A.CFM.VerifyMd5Hash(Security.Cryptography.MD5.Create(), A.CFM.GetMachineId() & "NOFEATURES", ServiceFixture.Saved(cfgPath, "FMask")))
         Assert.Equal(ServiceFixture.DbPath, Main.DB_PATH)
         m.Dispose()
         Using d As New DialogDriver()
@@ -44,9 +41,9 @@ Public Class ClientJobsTests
         ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml())
         Using d As New DialogDriver(), m As New Main()
             m.Show()
-            Dim today As Integer = CallsInDb(Date.Today)
+            Dim today As Integer = CInt(Rows(ServiceFixture.DbPath, "SELECT COUNT(*) FROM Calls WHERE DateTime >= @p0", Date.Today).Rows(0)(0))
             Assert.True(DialogDriver.Pump(Function() m.GridView1.RowCount = today AndAlso m.StatusLabel.Text = "Stato servizio: OK"), m.StatusLabel.Text)
-            Assert.True(today < CallsInDb(Date.MinValue))
+            Assert.True(today < CInt(Rows(ServiceFixture.DbPath, "SELECT COUNT(*) FROM Calls").Rows(0)(0)))
             Assert.Equal("3331234567", m.GridView1.GetRowCellValue(0, "DialNumber"))
             ServiceFixture.AddCall("201", "0612345678", 2, 1)
             Assert.True(DialogDriver.Pump(Function() m.GridView1.RowCount = today + 1))
@@ -68,13 +65,4 @@ Public Class ClientJobsTests
         Assert.Contains("SMDRApp Client - versione " & GetType(Main).Assembly.GetName().Version.ToString(), texts)
         Assert.Contains("Codice rivenditore: 42", texts)
     End Sub
-
-    Friend Shared Function CallsInDb(from As Date) As Integer
-        Using c As New Data.SqlServerCe.SqlCeConnection("Data Source=""" & ServiceFixture.DbPath & """")
-            c.Open()
-            Dim cmd As New Data.SqlServerCe.SqlCeCommand("SELECT COUNT(*) FROM Calls WHERE DateTime >= @d", c)
-            cmd.Parameters.AddWithValue("@d", from)
-            Return CInt(cmd.ExecuteScalar())
-        End Using
-    End Function
 End Class

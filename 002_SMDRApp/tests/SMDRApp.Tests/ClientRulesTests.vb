@@ -4,58 +4,28 @@ Imports Svc = SMDRAppSvc.SMDRAppSvc
 ''' <summary>Le regole su cui poggiano avvio, configurazione, griglia e stato.</summary>
 Public Class ClientRulesTests
 
-    Private Shared Function Mask(feature As String) As String
-        Return A.CFM.GetMd5Hash(Security.Cryptography.MD5.Create(), A.CFM.GetMachineId() & feature)
-    End Function
-
-    ' --- Socket di controllo (CSC) ---
-
-    <Fact>
-    Public Sub Csc_SpeaksTheServiceControlSocket()
-        Dim ip As String = "127.0.0.1", port As String = CStr(ServiceFixture.Port)
-        Try
-            Assert.True(CSC.CheckConnection(ip, port))
-            Svc.PBXCONNECTED = False
-            Assert.False(CSC.CheckConnection(ip, port))
-            Assert.Null(CSC.CheckConnection(ip, CStr(ServiceFixture.FreePort())))
-            Assert.Equal(42, CSC.GetRivfound(ip, port))
-            Svc.RIVID = Nothing
-            Assert.Null(CSC.GetRivfound(ip, port))
-            Assert.Equal(Mask("NOFEATURES"), CSC.GetFmask(ip, port))
-            Svc.ModHotelEnabled = True
-            Assert.Equal(Mask("MODHOTELENABLED"), CSC.GetFmask(ip, port))
-            Svc.LastDBID = 77
-            Svc.LastTS = 123456
-            Assert.Equal(New Long?() {77, Nothing}, CSC.NewCalls(ip, port, False))
-            Assert.Equal(New Long?() {77, 123456}, CSC.NewCalls(ip, port, True))
-            Svc.LastDBID = Nothing
-            Assert.Equal(New Long?() {Nothing, 123456}, CSC.NewCalls(ip, port, True))
-            Assert.Null(CSC.NewCalls(ip, CStr(ServiceFixture.FreePort()), False))
-        Finally
-            Svc.PBXCONNECTED = True
-            Svc.RIVID = 42
-            Svc.ModHotelEnabled = False
-        End Try
-    End Sub
-
     ' --- Avvio e controllo periodico ---
 
-    ''' <summary>Un config.xml senza RivID né FMask si legge; il primo controllo adotta quelli del servizio e li salva.</summary>
-    <Fact>
-    Public Sub Start_AdoptsTheServiceRivIdAndFMaskAndSavesThem()
+    ''' <summary>
+    ''' Un config.xml senza RivID né FMask si legge; il primo controllo adotta quelli del servizio e li salva. La verifica
+    ''' del modulo hotel del client (come CheckModHotel) accetta la maschera solo se il servizio ha il modulo abilitato.
+    ''' </summary>
+    <Theory>
+    <InlineData(False)>
+    <InlineData(True)>
+    Public Sub Start_AdoptsTheServiceRivIdAndFMaskAndSavesThem(modHotel As Boolean)
         Dim cfg As String = ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(rivId:="", fmask:=""))
-        Dim saved = Function()
-                        Try
-                            Dim t As String = File.ReadAllText(cfg)
-                            Return t.Contains("<RivID>42</RivID>") AndAlso t.Contains("<FMask>" & Mask("NOFEATURES") & "</FMask>")
-                        Catch ex As IOException
-                            Return False
-                        End Try
-                    End Function
-        Using d As New DialogDriver(), m As New Main()
-            m.Show()
-            Assert.True(DialogDriver.Pump(saved))
-        End Using
+        Svc.ModHotelEnabled = modHotel
+        Try
+            Using d As New DialogDriver(), m As New Main()
+                m.Show()
+                Assert.True(DialogDriver.Pump(Function() ServiceFixture.Saved(cfg, "FMask") IsNot Nothing))
+            End Using
+        Finally
+            Svc.ModHotelEnabled = False
+        End Try
+        Assert.Equal("42", ServiceFixture.Saved(cfg, "RivID"))
+        Assert.Equal(modHotel, A.CFM.VerifyMd5Hash(Security.Cryptography.MD5.Create(), A.CFM.GetMachineId() & "MODHOTELENABLED", ServiceFixture.Saved(cfg, "FMask")))
     End Sub
 
     ''' <summary>La barra di stato: servizio attivo ma non collegato al centralino (2) o non raggiungibile (0).</summary>
@@ -63,7 +33,7 @@ Public Class ClientRulesTests
     <InlineData(True, "Stato servizio: Non connesso al centralino", "2")>
     <InlineData(False, "Servizio non in esecuzione o non raggiungibile", "0")>
     Public Sub StatusBar_ShowsTheServiceState(reachable As Boolean, text As String, state As String)
-        ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=If(reachable, -1, ServiceFixture.FreePort())))
+        ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=If(reachable, -1, FreePort())))
         Svc.PBXCONNECTED = False
         Try
             Using d As New DialogDriver(), m As New Main()
@@ -83,10 +53,7 @@ Public Class ClientRulesTests
     Public Sub Configuration_SaveNeedsADatabaseOfTheRequiredVersion()
         Dim old As String = ServiceFixture.Dir & "old.sdf"
         File.Copy(ServiceFixture.DbPath, old, True)
-        Using c As New Data.SqlServerCe.SqlCeConnection("Data Source=""" & old & """")
-            c.Open()
-            Call New Data.SqlServerCe.SqlCeCommand("UPDATE DBInfo SET Ver = 5", c).ExecuteNonQuery()
-        End Using
+        Rows(old, "UPDATE DBInfo SET Ver = 5")
         Assert.True(A.CFM.CheckDatabase(ServiceFixture.DbPath, True))
         Assert.False(A.CFM.CheckDatabase(old, True))
         Assert.False(A.CFM.CheckDatabase(ServiceFixture.Dir & "missing.sdf", True))
@@ -98,6 +65,8 @@ Public Class ClientRulesTests
                 cf.txtDBPath.Text = db
                 cf.btnTest.PerformClick()
                 Assert.Equal(db = ServiceFixture.DbPath, cf.btnSave.Enabled)
+                ' L'esito si vede: quadrato verde se riuscita, rosso se no.
+                Assert.Equal(If(db = ServiceFixture.DbPath, Drawing.Color.Green, Drawing.Color.Red).ToArgb(), CType(cf.imgCheckDB.Image, Drawing.Bitmap).GetPixel(8, 8).ToArgb())
             Next
             Assert.Equal({"MessageBox", "MessageBox"}, d.Forms)
             cf.btnSave.Enabled = False

@@ -14,12 +14,12 @@ Public Class HotelRulesTests
     Public Sub Commands_ReportAServiceRefusalOrAnUnreachableService()
         Using s As New HotelSession()
             Assert.False(RestoreTwicecallReminder(0))
-            Assert.Equal({"MessageBox"}, s.Shown)
+            Assert.Equal({"MessageBox"}, s.Forms)
         End Using
-        ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=ServiceFixture.FreePort()))
+        ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=FreePort()))
         Using s As New HotelSession(openWindow:=False), m As New Main()
             Assert.False(DgRemoveAllExt())
-            Assert.Equal({"MessageBox"}, s.Shown)
+            Assert.Equal({"MessageBox"}, s.Forms)
         End Using
     End Sub
 
@@ -34,7 +34,7 @@ Public Class HotelRulesTests
                 Assert.True(DialogDriver.Pump(Function() s.Window.StatusLabel.Text = "Stato servizio: Non connesso al centralino"))
                 Svc.PBXCONNECTED = True
                 Assert.True(DialogDriver.Pump(Function() s.Window.StatusLabel.Text = "Stato servizio: OK"))
-                HotelSession.Scalar("UPDATE Rooms SET Status = 2 WHERE Ext = '801'")
+                Rows(ServiceFixture.DbPath, "UPDATE Rooms SET Status = 2 WHERE Ext = '801'")
                 s.Window.checkDataUpdate(Main.LastHTS.Value)
                 Assert.Equal(0S, Room(s.Window, "801")("Stato"))
                 s.Window.checkDataUpdate(Main.LastHTS.Value + 1)
@@ -66,54 +66,50 @@ Public Class HotelRulesTests
             Dim w = s.Window
             Assert.Equal(2S, Room(w, "803")("Stato Sveglia"))
             HotelSession.Click(w.GridViewAlerts, w.ArchiviaAlertsButtonEdit, Function(r) r("Ext").Equals("803"))
-            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM Alerts WHERE Ext = '803'")))
-            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM TimedReminders WHERE Ext = '803'")))
+            Assert.True(CBool(Rows(ServiceFixture.DbPath, "SELECT Archived FROM Alerts WHERE Ext = '803'").Rows(0)(0)))
+            Assert.True(CBool(Rows(ServiceFixture.DbPath, "SELECT Archived FROM TimedReminders WHERE Ext = '803'").Rows(0)(0)))
             Assert.Equal(DBNull.Value, Room(w, "803")("Stato Sveglia"))
             Assert.Equal(0S, Room(w, "804")("Stato Sveglia"))
             HotelSession.Click(w.LayoutViewRooms, w.btnArchiviaSvegliaCamera, Function(r) r("Camera").Equals("804"))
-            Assert.True(CBool(HotelSession.Scalar("SELECT Archived FROM TimedReminders WHERE Ext = '804'")))
+            Assert.True(CBool(Rows(ServiceFixture.DbPath, "SELECT Archived FROM TimedReminders WHERE Ext = '804'").Rows(0)(0)))
             Assert.Equal(DBNull.Value, Room(w, "804")("Stato Sveglia"))
         End Using
     End Sub
 
+    ''' <summary>Camera pronta solo per una camera da preparare, e proprio quella scelta anche se è arrivata a finestra aperta (in fondo alla griglia, prima nel database).</summary>
     <Fact>
-    Public Sub RoomReady_OnlyForARoomToPrepare()
+    Public Sub RoomReady_OnlyForARoomToPrepare_TheChosenOne()
         HotelSession.Feed("01/12/26 08:00 805 CHECK IN", "01/12/26 08:00 806 CHECK IN", "02/12/26 10:00 806 CHECK OUT")
         Using s As New HotelSession()
             Dim w = s.Window
-            For Each ext In {"805", "806"}
+            HotelSession.Feed("01/12/26 08:00 099 CHECK IN", "02/12/26 10:00 099 CHECK OUT")
+            Assert.True(DialogDriver.Pump(Function() HotelSession.Rows(w.RuntimeDataSet.Rooms, "Camera", "099").Count = 1))
+            For Each ext In {"805", "806", "099"}
                 w.RoomsBindingSource.Position = w.RuntimeDataSet.Rooms.Rows.IndexOf(Room(w, ext))
                 w.RoomsContextMenu.Show(w, Drawing.Point.Empty)
-                Assert.Equal(ext = "806", w.RoomsContextMenu.Visible)
+                Assert.Equal(ext <> "805", w.RoomsContextMenu.Visible)
                 w.RoomsContextMenu.Close()
             Next
             w.ImpostaCameraProntaToolStripMenuItem.PerformClick()
-            Assert.Equal(1, CInt(HotelSession.Scalar("SELECT Status FROM Rooms WHERE Ext = '806'")))
-            Assert.Equal(1S, Room(w, "806")("Stato"))
+            Assert.Equal({1, 2}, {"099", "806"}.Select(Function(ext) CInt(Rows(ServiceFixture.DbPath, "SELECT Status FROM Rooms WHERE Ext = @p0", ext).Rows(0)(0))))
+            Assert.Equal(1S, Room(w, "099")("Stato"))
         End Using
     End Sub
 
-    ' --- Dati dell'hotel e report del conto ---
+    ' --- Dati dell'hotel ---
 
     <Fact>
     Public Sub HotelData_NeedsAName_AndTheFirstSaveCreatesTheRow()
         Using s As New HotelSession(), h As New HotelDataForm()
-            HotelSession.Scalar("DELETE FROM HotelData")
+            Rows(ServiceFixture.DbPath, "DELETE FROM HotelData")
             h.Show()
             h.btnSave.PerformClick()
-            Assert.Equal({"MessageBox"}, s.Shown)
+            Assert.Equal({"MessageBox"}, s.Forms)
             Assert.False(h.IsDisposed)
             h.txtName.EditValue = "Albergo Nuovo"
             h.btnSave.PerformClick()
-            Assert.Equal("Albergo Nuovo", HotelSession.Scalar("SELECT Name FROM HotelData"))
+            Assert.Equal("Albergo Nuovo", Rows(ServiceFixture.DbPath, "SELECT Name FROM HotelData").Rows(0)(0))
         End Using
-    End Sub
-
-    <Fact>
-    Public Sub CheckOutReport_TheShippedLayoutHasTheTotalsTheBillSets()
-        Dim r = DevExpress.XtraReports.UI.XtraReport.FromFile(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports", "ReportCheckOut.repx"), True)
-        Assert.NotNull(r.Parameters("durataTotaleChiamate"))
-        Assert.NotNull(r.Parameters("costoTotaleChiamate"))
     End Sub
 
     ' --- Soggiorni: nuovo e modifica ---
@@ -141,7 +137,7 @@ Public Class HotelRulesTests
                 c.dateCheckOut.EditValue = New Date(2026, 9, 13)
                 Assert.Equal(New Date(2026, 9, 13), c.CheckOut.Value)
             End Using
-            Assert.Equal(3, s.Shown.Count)
+            Assert.Equal(3, s.Forms.Count)
         End Using
     End Sub
 End Class

@@ -7,7 +7,9 @@ Imports SMDRAppSvc.Module1
 
 ''' <summary>
 ''' Il lato servizio, da dietro la sua licenza: il database scritto da CallDatabase e il socket di
-''' controllo di CTRLSocket su una porta libera (uno per processo, come nel servizio).
+''' controllo di CTRLSocket su una porta libera (uno per processo, come nel servizio). Il client cerca i report in
+''' Application.StartupPath\Reports, che sotto dotnet test è la cartella dell'host dei test: vi si copiano quelli che la
+''' compilazione mette accanto ai test.
 ''' </summary>
 Public Class ServiceFixture
     Public Shared ReadOnly Dir As String = Path.Combine(Path.GetTempPath(), "smdrapp_" & Guid.NewGuid().ToString("N")) & "/"
@@ -16,6 +18,10 @@ Public Class ServiceFixture
 
     Shared Sub New()
         Directory.CreateDirectory(Dir)
+        Directory.CreateDirectory(Application.StartupPath & "/Reports")
+        For Each repx In Directory.GetFiles(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Reports"))
+            File.Copy(repx, Application.StartupPath & "/Reports/" & Path.GetFileName(repx), True)
+        Next
         GetType(Global.SMDRAppSvc.SMDRAppSvc).GetField("appPath", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Dir)
         Assert.True(CallDatabase.InitDatabase(DbPath, New String() {}))
         Assert.True(Global.SMDRAppSvc.CTRLSocket.Init("127.0.0.1", CStr(Port)))
@@ -44,39 +50,45 @@ Public Class ServiceFixture
             If(port < 0, ServiceFixture.Port, port) & "</ServerPort><RivID>" & rivId & "</RivID><FMask>" & fmask & "</FMask><AutoOpenMH>False</AutoOpenMH></configuration>"
     End Function
 
-    Public Shared Function FreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
+    ''' <summary>Un valore del config.xml del client; Nothing se vuoto o mentre il file si scrive.</summary>
+    Public Shared Function Saved(cfg As String, name As String) As String
+        Try
+            Dim ds As New DataSet()
+            ds.ReadXml(cfg)
+            Dim v As String = CStr(ds.Tables("configuration").Rows(0)(name))
+            Return If(v = "", Nothing, v)
+        Catch ex As Exception
+            Return Nothing
+        End Try
     End Function
 End Class
 
 ''' <summary>
-''' Risponde alle finestre modali mentre il test attende: chiude i MessageBox (con OK o Sì) e passa le
-''' altre finestre modali, una volta ciascuna, a onForm (dopo il giro del timer, che in Mono non rientra). Pump fa girare i messaggi finché la condizione vale.
+''' Risponde alle finestre modali mentre il test attende: preme il pulsante predefinito dei MessageBox (OK o Sì)
+''' e passa le altre finestre modali, una volta ciascuna, a OnForm; Forms le elenca. Pump fa girare i messaggi
+''' finché la condizione vale.
 ''' </summary>
 Public Class DialogDriver
     Implements IDisposable
     Private WithEvents _timer As New Windows.Forms.Timer With {.Interval = 150}
     Private ReadOnly _seen As New HashSet(Of Form)
-    Private ReadOnly _onForm As Action(Of Form)
+    Public OnForm As Action(Of Form)
     Public ReadOnly Forms As New List(Of String)
 
     Public Sub New(Optional onForm As Action(Of Form) = Nothing)
-        _onForm = onForm
+        Me.OnForm = onForm
         _timer.Start()
     End Sub
 
     Private Sub Tick(sender As Object, e As EventArgs) Handles _timer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If f.GetType().Name = "MessageBoxForm" Then
-                Forms.Add("MessageBox")
-                f.DialogResult = If(f.AcceptButton IsNot Nothing AndAlso CType(f.AcceptButton, Button).DialogResult = DialogResult.Yes, DialogResult.Yes, DialogResult.OK)
-            ElseIf f.Modal AndAlso _seen.Add(f) Then
-                Forms.Add(f.GetType().Name)
-                If _onForm IsNot Nothing Then f.BeginInvoke(_onForm, f)
+            Dim box As Boolean = f.GetType().Name = "MessageBoxForm"
+            If (box OrElse f.Modal) AndAlso _seen.Add(f) Then
+                Forms.Add(If(box, "MessageBox", f.GetType().Name))
+                ' Fuori dal Tick: una finestra modale aperta dentro il Tick fermerebbe il timer.
+                If Not box Then f.BeginInvoke(Sub() OnForm?.Invoke(f))
             End If
+            If box Then CType(f.AcceptButton, Button).PerformClick()
         Next
     End Sub
 
@@ -90,7 +102,7 @@ Public Class DialogDriver
         Return cond()
     End Function
 
-    Public Sub Dispose() Implements IDisposable.Dispose
+    Public Overridable Sub Dispose() Implements IDisposable.Dispose
         _timer.Dispose()
     End Sub
 End Class

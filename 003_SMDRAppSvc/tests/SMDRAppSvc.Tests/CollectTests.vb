@@ -27,12 +27,12 @@ Public Class CollectTests
     End Sub
 
     Private Shared Function Calls(r As ServiceRun) As String()
-        Return r.Rows("SELECT DialNumber FROM Calls ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))).ToArray()
+        Return Rows(r.Dir.Db, "SELECT DialNumber FROM Calls ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))).ToArray()
     End Function
 
     <Fact>
     Public Sub NetConnectorLogsInReceivesAndReconnectsThroughTheSentinel()
-        Using r As New ServiceRun(pbxPort:=ServiceStartTests.FreePort())
+        Using r As New ServiceRun(pbxPort:=FreePort())
             File.WriteAllLines(r.Dir.Path & "a.smdr", Recs.Take(2))
             File.WriteAllLines(r.Dir.Path & "b.smdr", Recs.Skip(2))
             Dim pbx As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "PbxSim.exe") & " " & CStr(r.Field("PBXPortStr")) & " "
@@ -82,28 +82,4 @@ Public Class CollectTests
         End Using
     End Sub
 
-    ''' <summary>S3: il connettore seriale legge da una coppia di pty creata da socat; l'altro capo fa da centrale.</summary>
-    <Fact(Skip:="Il SerialPort di Mono 6.8 non apre una pty: imposta DTR e l'ioctl TIOCMGET su una pty dà ENOTTY (Mono tollera solo EINVAL).")>
-    Public Sub SerialConnectorReadsFromAPty()
-        Dim tty As String = IO.Path.GetTempPath() & "ttyPBX" & Guid.NewGuid().ToString("N")
-        Using r = SerialRun(tty)
-            Dim socat As Process = Started("socat", "pty,raw,echo=0,link=" & tty & " pty,raw,echo=0,link=" & tty & "sim")
-            Dim conn As New PBXSERIALConn()
-            Try
-                WaitFor(Function() File.Exists(tty) AndAlso File.Exists(tty & "sim"))
-                conn.init(CType(r.Field("mConfigDataSet"), DataSet))
-                r.InitDataProcessor(conn)
-                conn.start()
-                Using pbx As New FileStream(tty & "sim", FileMode.Open, FileAccess.Write)
-                    Dim b As Byte() = Text.Encoding.ASCII.GetBytes(String.Join(vbCrLf, Recs) & vbCrLf)
-                    pbx.Write(b, 0, b.Length)
-                End Using
-                WaitFor(Function() Calls(r).Length = 3)
-                Assert.Equal({"0583123456", "3331234567", "0212345678"}, Calls(r))
-            Finally
-                conn.kill()
-                If Not socat.HasExited Then socat.Kill()
-            End Try
-        End Using
-    End Sub
 End Class

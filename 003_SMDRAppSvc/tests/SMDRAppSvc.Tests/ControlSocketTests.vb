@@ -20,9 +20,9 @@ Public Class ControlSocketTests
     Private ReadOnly wr As StreamWriter
 
     Public Sub New()
-        Assert.True(CallDatabase.InitDatabase(dir.Path & "calls.sdf", {"200-209"}))
+        Assert.True(CallDatabase.InitDatabase(dir.Db, {"200-209"}))
         If port = 0 Then
-            port = ServiceStartTests.FreePort()
+            port = FreePort()
             Assert.True(CTRLSocket.Init("127.0.0.1", port))
         End If
         tc = New TcpClient("127.0.0.1", port) With {.ReceiveTimeout = 10000}
@@ -41,13 +41,6 @@ Public Class ControlSocketTests
         Return rd.ReadLine()
     End Function
 
-    Private Function Scalar(sql As String) As Object
-        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & dir.Path & "calls.sdf")
-            cn.Open()
-            Return New System.Data.SqlServerCe.SqlCeCommand(sql, cn).ExecuteScalar()
-        End Using
-    End Function
-
     <Fact>
     Public Sub AnswersTheClientsCommandsUntilExit()
         Svc.PBXCONNECTED = False : Svc.RIVID = Nothing : Svc.LastDBID = 42 : Svc.ModHotelEnabled = True
@@ -57,9 +50,9 @@ Public Class ControlSocketTests
             Assert.Equal("230 OK", Ask("getconnstatus"))
             Assert.Equal("233 Nothing", Ask("GETRIVID"))
             Assert.Equal("234 42", Ask("GETLASTID"))
-            ' Il client verifica md5(hwid & "MODHOTELENABLED") in esadecimale minuscolo.
-            Dim md5 As String = String.Concat(Security.Cryptography.MD5.Create().ComputeHash(Text.Encoding.UTF8.GetBytes("PC01AB12MODHOTELENABLED")).Select(Function(b) b.ToString("x2")))
-            Assert.Equal("237 " & md5, Ask("GETFTMASK PC01AB12"))
+            ' La maschera la verifica il client (ClientRulesTests): qui la sua forma, diversa per ogni ID hardware.
+            Assert.Matches("^237 [0-9a-f]{32}$", Ask("GETFTMASK PC01AB12"))
+            Assert.NotEqual(Ask("GETFTMASK PC01AB12"), Ask("GETFTMASK PC01AB13"))
             Dim ts As String = Ask("UPDATEHTS")
             Assert.StartsWith("280 ", ts)
             Assert.Equal("238 " & ts.Substring(4), Ask("GETLASTHTS"))
@@ -82,7 +75,7 @@ Public Class ControlSocketTests
         Assert.Equal("504 Bad ID", Ask("ARCHIVECHECKOUT abc"))
         Assert.Equal("503 ID cannot be zero", Ask("DELETECHECKOUT 0"))
         Assert.Equal("505 Bad date format", Ask("PURGEHOTELDATA 31/12/2026"))
-        Scalar("DROP TABLE [Alerts]")
+        Rows(dir.Db, "DROP TABLE [Alerts]")
         Assert.Equal("502 DB Update error", Ask("ARCHIVEALERT 1"))
         ' Un client che chiude senza EXIT viene tolto dall'elenco.
         tc.Close()
@@ -96,12 +89,14 @@ Public Class ControlSocketTests
     <Fact>
     Public Sub HotelCommandsChangeTheDatabase()
         Assert.True(CallDatabase.InsertAlert(Date.Now.AddDays(-2), 1, 1, "101", "Sveglia non risposta"))
-        Dim id As Integer = CInt(Scalar("SELECT MAX(ID) FROM [Alerts]"))
+        Dim id As Integer = CInt(Rows(dir.Db, "SELECT MAX(ID) FROM [Alerts]").Rows(0)(0))
         Assert.Matches("^241 \d+$", Ask("ARCHIVEALERT " & id))
-        Assert.True(CBool(Scalar("SELECT Archived FROM [Alerts] WHERE ID = " & id)))
+        Assert.True(CBool(Rows(dir.Db, "SELECT Archived FROM [Alerts] WHERE ID = @p0", id).Rows(0)(0)))
         ' Il client manda la data come Date.ToBinary: si eliminano i dati archiviati precedenti.
         Assert.Matches("^244 \d+$", Ask("PURGEHOTELDATA " & Date.Now.AddDays(-1).ToBinary()))
-        Assert.Equal(0, CInt(Scalar("SELECT COUNT(*) FROM [Alerts]")))
+        Assert.Equal(0, CInt(Rows(dir.Db, "SELECT COUNT(*) FROM [Alerts]").Rows(0)(0)))
+        ' L'interno è testo: uno non numerico non trova camere ma ha la sua risposta.
+        Assert.Matches("^245 \d+$", Ask("REMOVEEXTFROMHOTEL abc"))
     End Sub
 
     ''' <summary>Il sentinella chiude con 421 un client inattivo oltre il Timeout della configurazione.</summary>

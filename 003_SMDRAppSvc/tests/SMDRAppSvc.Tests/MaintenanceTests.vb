@@ -30,9 +30,9 @@ Public Class MaintenanceTests
             r.Call("CheckDatabaseSubRoutine")
             r.Call("PurgeSubRoutine")
             r.Call("CompactDatabaseSubRoutine")
-            Assert.Equal({recent}, r.Rows("SELECT DateTime FROM Calls").Rows.Cast(Of DataRow).Select(Function(w) CDate(w(0))))
+            Assert.Equal({recent}, Rows(r.Dir.Db, "SELECT DateTime FROM Calls").Rows.Cast(Of DataRow).Select(Function(w) CDate(w(0))))
             ' Degli allarmi vecchi sparisce solo quello archiviato.
-            Assert.Equal({2, 3}, r.Rows("SELECT ID FROM Alerts ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(w) CInt(w(0))))
+            Assert.Equal({2, 3}, Rows(r.Dir.Db, "SELECT ID FROM Alerts ORDER BY ID").Rows.Cast(Of DataRow).Select(Function(w) CInt(w(0))))
             Assert.Equal({"SMDRLog_" & recent.ToString("yyyyMMdd") & ".log", "current.log"}, Directory.GetFiles(r.Dir.Path & "Logs").Select(AddressOf Path.GetFileName).OrderBy(Function(f) f, StringComparer.Ordinal))
             Assert.DoesNotContain("ERRO", r.Log())
             Assert.Contains("PurgeDB - Eliminati 1 record.", r.Log())
@@ -68,10 +68,10 @@ Public Class MaintenanceTests
             writeData(b, b.Length)
             ' Start in DEBUG: il connettore è creato ma non collegato, poi InitDataProcessor.
             r.InitDataProcessor(New PBXNETConn())
-            Assert.Equal({"0212345678"}, r.Rows("SELECT DialNumber FROM Calls").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))))
+            Assert.Equal({"0212345678"}, Rows(r.Dir.Db, "SELECT DialNumber FROM Calls").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))))
             Assert.Empty(Directory.GetFiles(r.Dir.Path, "PBXData*"))
             Assert.Contains("Processing: (0,80) [" & line & "]", r.Log())
-            Assert.Equal({"201", "203"}, r.Rows("SELECT Ext FROM Extensions ORDER BY Ext").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))))
+            Assert.Equal({"201", "203"}, Rows(r.Dir.Db, "SELECT Ext FROM Extensions ORDER BY Ext").Rows.Cast(Of DataRow).Select(Function(w) CStr(w(0))))
         End Using
     End Sub
 End Class

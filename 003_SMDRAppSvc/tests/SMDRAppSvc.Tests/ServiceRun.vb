@@ -57,21 +57,8 @@ Friend Class ServiceRun
         GetType(Global.SMDRAppSvc.DataProcessor).GetMethod("ProcessData", Flags).Invoke(Nothing, Nothing)
     End Sub
 
-    Public Function Rows(sql As String) As DataTable
-        Rows = New DataTable()
-        Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & Dir.Path & "calls.sdf")
-            cn.Open()
-            Rows.Load(New System.Data.SqlServerCe.SqlCeCommand(sql, cn).ExecuteReader())
-        End Using
-    End Function
-
     Public Function Log() As String
         Return File.ReadAllText(Dir.Path & "Logs/current.log")
-    End Function
-
-    ''' <summary>Una riga SMDR di 80 colonne: data e ora "dd/MM/yy HH:mm", interno, CO, numero, durata "hh:mm'ss", TR.</summary>
-    Public Shared Function Rec(dt As String, ext As String, co As String, num As String, dur As String, Optional tr As String = "") As String
-        Return String.Format("{0,-8} {1,-7} {2,5} {3,-2} {4,-25} {5,4} {6,-8} {7,-10} {8,-3}", dt.Substring(0, 8), dt.Substring(9), ext, co, num, "", dur, "", tr)
     End Function
 
     ''' <summary>Riporta lo stato condiviso a quello di un processo nuovo (log spento, niente DEBUG né modulo hotel).</summary>

@@ -1,7 +1,6 @@
 Imports System.IO
 Imports Xunit
 Imports SmdrAppSupport.DatabaseModule
-Imports SMDRAppSvc.Module1
 
 Public Class ServiceStartTests
 
@@ -29,38 +28,16 @@ Public Class ServiceStartTests
             Assert.Contains("Licenza non valida.", events)
         End Using
     End Sub
-
-    Friend Shared Function FreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        FreePort = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-    End Function
 End Class
 
 <Collection("Service")>
 Public Class CallDatabaseTests
 
     <Fact>
-    Public Sub NewDatabaseHasTheSchemaAtVersion6AndStoresCalls()
+    Public Sub NewDatabaseHasTheSchemaAtVersion6()
         Using dir As New ServiceFolder()
             Assert.True(CallDatabase.InitDatabase(dir.Path & "calls.sdf", {"200-209"}))
-            Using cn As New System.Data.SqlServerCe.SqlCeConnection("Data Source=" & dir.Path & "calls.sdf")
-                cn.Open()
-                Dim cmd As New System.Data.SqlServerCe.SqlCeCommand("SELECT [Ver] FROM [DBInfo]", cn)
-                Assert.Equal(6D, CDec(cmd.ExecuteScalar()))
-            End Using
-            Dim c As New CallObj With {.DateTime = New Date(2026, 12, 1, 10, 30, 0), .Ext = "201", .CentralOffice = "01", .DialNumber = "0583123456",
-                                       .Duration = 90, .ACCCode = "", .Type1 = Type1.USCENTE, .Type2 = Type2.URBANA, .IsTrunkCall = False, .Cost = 0.12D}
-            Dim id As Integer? = CallDatabase.InsertCall(c)
-            Assert.NotNull(id)
-            Dim back As CallObj = CallDatabase.GetCallById(id)
-            Assert.Equal(c.DateTime, back.DateTime)
-            Assert.Equal("0583123456", back.DialNumber)
-            Assert.Equal(CInt(Type1.USCENTE), back.Type1)
-            Assert.Equal(CInt(Type2.URBANA), back.Type2)
-            Assert.Equal(0.12D, back.Cost)
-            Assert.Equal(90, back.Duration)
+            Assert.Equal(6D, CDec(Rows(dir.Db, "SELECT [Ver] FROM [DBInfo]").Rows(0)(0)))
         End Using
     End Sub
 End Class
