@@ -535,9 +535,10 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Sub BeginUpdate()
             GridControl?.Table.SuspendLayout()
         End Sub
+        ''' <summary>Riprende il disegno e riapplica filtro, ordinamento e piede; le colonne già fatte restano (rifarle toglierebbe la cella corrente a un clic in corso).</summary>
         Public Sub EndUpdate()
             GridControl?.Table.ResumeLayout()
-            InvalidateColumns()
+            If GridControl?.Table.DataSource IsNot Nothing Then SyncColumns()
         End Sub
 
         Friend Sub InvalidateColumns()
@@ -565,6 +566,7 @@ Namespace DevExpress.XtraGrid.Views.Base
                         dc = New DataGridViewTextBoxColumn With {.DataPropertyName = c.FieldName}
                     End If
                     dc.HeaderText = c.HeaderText
+                    If Not c.OptionsColumn.AllowEdit OrElse c.OptionsColumn.ReadOnly Then dc.ReadOnly = True
                     If c.FieldName = "" Then dc.SortMode = DataGridViewColumnSortMode.NotSortable
                     dc.Name = If(c.Name <> "", c.Name, c.FieldName)
                     dc.Tag = c
