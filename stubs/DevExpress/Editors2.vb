@@ -56,9 +56,35 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
-        ' Lasciando la casella, il testo diventa una data, o Nothing se vuoto
+        ''' <summary>Il formato delle date scritte e mostrate (EditFormat dell'editor, "g" nei moduli: 01/11/2026 08:00).</summary>
+        Private ReadOnly Property Format As String
+            Get
+                Return If(Properties.EditFormat.FormatString <> "", Properties.EditFormat.FormatString, "d")
+            End Get
+        End Property
+
+        Protected Overrides Function ValueText(ByVal value As Object) As String
+            Return If(TypeOf value Is Date, CDate(value).ToString(Format, CultureInfo.CurrentCulture), MyBase.ValueText(value))
+        End Function
+
+        ' Un tasto non cambia il valore: lo cambia solo un testo che è già una data intera nel formato dell'editor
+        Protected Overrides Sub TextTyped()
+            Dim d As Date
+            If Date.TryParseExact(Text, Format, CultureInfo.CurrentCulture, DateTimeStyles.None, d) AndAlso Not Object.Equals(EditValue, d) Then EditValue = d
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.KeyCode = Keys.Enter Then TakeText()
+        End Sub
+
         Protected Overrides Sub OnValidated(ByVal e As EventArgs)
             MyBase.OnValidated(e)
+            TakeText()
+        End Sub
+
+        ' Lasciando la casella o con Invio, il testo diventa una data, o Nothing se vuoto
+        Private Sub TakeText()
             Dim d As Date
             If Text.Trim() = "" Then
                 If EditValue IsNot Nothing Then EditValue = Nothing

@@ -78,7 +78,7 @@ Namespace DevExpress.XtraEditors
                 _setting = True
                 Try
                     _editValue = value
-                    MyBase.Text = Properties.Mask.Format(If(value Is Nothing, "", Convert.ToString(value, CultureInfo.CurrentCulture)))
+                    MyBase.Text = ValueText(value)
                 Finally
                     _setting = False
                 End Try
@@ -96,13 +96,22 @@ Namespace DevExpress.XtraEditors
             End Set
         End Property
 
+        ''' <summary>Il valore come lo mostra la casella.</summary>
+        Protected Overridable Function ValueText(ByVal value As Object) As String
+            Return Properties.Mask.Format(If(value Is Nothing, "", Convert.ToString(value, CultureInfo.CurrentCulture)))
+        End Function
+
         Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
             RaiseEvent EditValueChanged(Me, e)
         End Sub
 
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
             MyBase.OnTextChanged(e)
-            If _setting Then Return
+            If Not _setting Then TextTyped()
+        End Sub
+
+        ''' <summary>Il testo scritto dall'utente diventa il valore.</summary>
+        Protected Overridable Sub TextTyped()
             _editValue = Text
             OnEditValueChanged(EventArgs.Empty)
         End Sub
