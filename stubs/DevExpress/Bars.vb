@@ -128,7 +128,8 @@ Namespace DevExpress.XtraBars
                 v.TextImageRelation = TextImageRelation.ImageAboveText
                 v.Tag = LargeGlyph
             End If
-            If Alignment = BarItemLinkAlignment.Right Then v.Alignment = ToolStripItemAlignment.Right
+            ' A destra della barra; nel ribbon (large) la voce resta nel suo gruppo, al suo posto
+            If Alignment = BarItemLinkAlignment.Right AndAlso Not large Then v.Alignment = ToolStripItemAlignment.Right
             Views.Add(v)
             UpdateView(v)
             Return v
@@ -324,6 +325,8 @@ Namespace DevExpress.XtraBars
             For Each l As LinkPersistInfo In Me
                 If l.Item Is Nothing Then Continue For
                 If l.BeginGroup AndAlso items.Count > 0 Then items.Add(New ToolStripSeparator())
+                ' Un editor ha la sua didascalia accanto
+                If TypeOf l.Item Is BarEditItem AndAlso l.Item.Caption <> "" Then items.Add(New ToolStripLabel(l.Item.Caption))
                 items.Add(l.Item.CreateView(False, large))
             Next
         End Sub
