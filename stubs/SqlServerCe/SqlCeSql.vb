@@ -108,7 +108,8 @@ Namespace System.Data.SqlServerCe
             If t Is GetType(Byte()) Then Return If(TypeOf v Is Byte(), v, Text.Encoding.UTF8.GetBytes(Convert.ToString(v, inv)))
             If t Is GetType(String) AndAlso TypeOf v Is Date Then Return CDate(v).ToString(DateFormat, inv)
             Dim r = If(v.GetType() Is t, v, Convert.ChangeType(v, t, inv))
-            If t Is GetType(Decimal) AndAlso scale >= 0 Then r = Math.Round(CDec(r), scale, MidpointRounding.AwayFromZero)
+            ' With the column's declared scale, as SQL Server Compact gives it (numeric(7,2): 0.1 comes back as 0.10)
+            If t Is GetType(Decimal) AndAlso scale >= 0 Then r = Decimal.Parse(Math.Round(CDec(r), scale, MidpointRounding.AwayFromZero).ToString("F" & scale, inv), inv)
             Return r
         End Function
 
