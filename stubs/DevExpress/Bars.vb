@@ -10,34 +10,23 @@ Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 
 Namespace DevExpress.XtraBars
+    ' Right non vale 0: senza valore la voce resta al suo posto
     Public Enum BarItemLinkAlignment
-        [Default]
-        Left
-        Right
+        Right = 2
     End Enum
     Public Enum BarDockStyle
-        None
-        Left
         Top
-        Right
-        Bottom
-        Standalone
     End Enum
     Public Enum BarLinkUserDefines
-        None
         PaintStyle
     End Enum
     Public Enum BarItemPaintStyle
-        [Default]
         Standard
-        Caption
-        CaptionInMenu
-        CaptionGlyph
     End Enum
 
     Public Class BarItemLink
-        Public ReadOnly Property Item As BarItem
-        Public Sub New(ByVal item As BarItem)
+        Private ReadOnly Property Item As BarItem
+        Friend Sub New(ByVal item As BarItem)
             Me.Item = item
         End Sub
         Public ReadOnly Property Caption As String
@@ -49,10 +38,8 @@ Namespace DevExpress.XtraBars
 
     Public Class ItemClickEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Item As BarItem
         Public ReadOnly Property Link As BarItemLink
-        Public Sub New(ByVal item As BarItem, ByVal link As BarItemLink)
-            Me.Item = item
+        Friend Sub New(ByVal link As BarItemLink)
             Me.Link = link
         End Sub
     End Class
@@ -79,9 +66,9 @@ Namespace DevExpress.XtraBars
         Public Property LargeWidth As Integer
         Public Property Width As Integer
         Public Property Alignment As BarItemLinkAlignment
-        Public Property RibbonStyle As Ribbon.RibbonItemStyles = Ribbon.RibbonItemStyles.All
+        Public Property RibbonStyle As Ribbon.RibbonItemStyles
         Public Property SuperTip As SuperToolTip
-        Public Property AllowGlyphSkinning As DefaultBoolean = DefaultBoolean.Default
+        Public Property AllowGlyphSkinning As DefaultBoolean
         Public ReadOnly Property ItemAppearance As New BarItemAppearance
         Public Property TextAlignment As StringAlignment
 
@@ -115,16 +102,16 @@ Namespace DevExpress.XtraBars
 
         ''' <summary>Fa come un clic dell'utente: solleva ItemClick.</summary>
         Public Sub PerformClick()
-            If Enabled Then OnItemClick(New ItemClickEventArgs(Me, New BarItemLink(Me)))
+            If Enabled Then OnItemClick(New ItemClickEventArgs(New BarItemLink(Me)))
         End Sub
-        Protected Overridable Sub OnItemClick(ByVal e As ItemClickEventArgs)
+        Private Sub OnItemClick(ByVal e As ItemClickEventArgs)
             RaiseEvent ItemClick(Me, e)
         End Sub
 
         ''' <summary>Un nuovo ToolStripItem per un posto della voce (in un menu se inMenu).</summary>
         Friend Function CreateView(ByVal inMenu As Boolean, ByVal large As Boolean) As ToolStripItem
             Dim v As ToolStripItem = NewView(inMenu)
-            If large AndAlso Not inMenu AndAlso (RibbonStyle And Ribbon.RibbonItemStyles.Large) <> 0 Then
+            If large AndAlso Not inMenu Then
                 v.TextImageRelation = TextImageRelation.ImageAboveText
                 v.Tag = LargeGlyph
             End If
@@ -184,7 +171,7 @@ Namespace DevExpress.XtraBars
     Public Class BarSubItem
         Inherits BarItem
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
-        Public ReadOnly Property ItemLinks As IEnumerable(Of BarItem)
+        Friend ReadOnly Property ItemLinks As IEnumerable(Of BarItem)
             Get
                 Return LinksPersistInfo.Select(Function(l) l.Item)
             End Get
@@ -302,10 +289,8 @@ Namespace DevExpress.XtraBars
     End Class
 
     Public Class LinkPersistInfo
-        Public ReadOnly Property Item As BarItem
-        Public Property BeginGroup As Boolean
-        Public Sub New()
-        End Sub
+        Friend ReadOnly Property Item As BarItem
+        Friend ReadOnly Property BeginGroup As Boolean
         Public Sub New(ByVal item As BarItem)
             Me.Item = item
         End Sub
@@ -364,7 +349,7 @@ Namespace DevExpress.XtraBars
         Public Property Text As String = ""
         Public Property DockCol As Integer
         Public Property DockRow As Integer
-        Public Property DockStyle As BarDockStyle = BarDockStyle.Top
+        Public Property DockStyle As BarDockStyle
         Public ReadOnly Property LinksPersistInfo As New LinksInfo
         Public ReadOnly Property OptionsBar As New BarOptions
     End Class
@@ -385,8 +370,6 @@ Namespace DevExpress.XtraBars
         Public Property MainMenu As Bar
         Public Property MaxItemId As Integer
 
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container?.Add(Me)
         End Sub
@@ -395,10 +378,9 @@ Namespace DevExpress.XtraBars
         End Sub
         Private Sub EndInitImpl() Implements ISupportInitialize.EndInit
             For Each b As Bar In Bars
-                Dim side As DockStyle = CType([Enum].Parse(GetType(DockStyle), If(b.DockStyle = BarDockStyle.Standalone OrElse b.DockStyle = BarDockStyle.None, "Top", b.DockStyle.ToString())), DockStyle)
-                Dim host As Control = If(DockControls.FirstOrDefault(Function(d) d.Dock = side), Form)
+                Dim host As Control = If(DockControls.FirstOrDefault(Function(d) d.Dock = DockStyle.Top), Form)
                 If host Is Nothing Then Continue For
-                Dim strip As New ToolStrip With {.Dock = If(host Is Form, side, DockStyle.Fill), .GripStyle = ToolStripGripStyle.Hidden}
+                Dim strip As New ToolStrip With {.Dock = If(host Is Form, DockStyle.Top, DockStyle.Fill), .GripStyle = ToolStripGripStyle.Hidden}
                 b.LinksPersistInfo.Fill(strip.Items, False)
                 host.Controls.Add(strip)
             Next
@@ -407,27 +389,15 @@ Namespace DevExpress.XtraBars
 End Namespace
 
 Namespace DevExpress.XtraBars.Ribbon
-    <Flags>
+    ''' <summary>Qui ogni voce del ribbon è grande: lo stile è solo tenuto.</summary>
     Public Enum RibbonItemStyles
-        [Default] = 0
-        Large = 1
-        SmallWithText = 2
-        SmallWithoutText = 4
-        All = 7
+        Large
     End Enum
     Public Enum RibbonQuickAccessToolbarLocation
-        [Default]
-        Above
-        Below
         Hidden
     End Enum
     Public Enum RibbonControlColorScheme
         [Default]
-        Yellow
-        Blue
-        Green
-        Orange
-        Purple
     End Enum
 
     Public Class RibbonPageGroup
@@ -445,9 +415,6 @@ Namespace DevExpress.XtraBars.Ribbon
         Inherits LinksInfo
         Public Overloads Sub Add(ByVal item As BarItem)
             Add(New LinkPersistInfo(item))
-        End Sub
-        Public Overloads Sub Add(ByVal item As BarItem, ByVal beginGroup As Boolean)
-            Add(New LinkPersistInfo(item, beginGroup))
         End Sub
     End Class
 
@@ -475,7 +442,7 @@ Namespace DevExpress.XtraBars.Ribbon
         Public Property AllowMinimizeRibbon As Boolean = True
         Public Property ItemsVertAlign As VertAlignment
         Public Property MaxItemId As Integer
-        Public Property ShowFullScreenButton As DefaultBoolean = DefaultBoolean.Default
+        Public Property ShowFullScreenButton As DefaultBoolean
         Public Property ShowToolbarCustomizeItem As Boolean = True
         Public Property ToolbarLocation As RibbonQuickAccessToolbarLocation
         Public Property ToolTipController As ToolTipController
@@ -485,7 +452,7 @@ Namespace DevExpress.XtraBars.Ribbon
         End Sub
 
         ''' <summary>Crea le schede delle pagine (una volta sola).</summary>
-        Public Sub Build()
+        Private Sub Build()
             If _built Then Return
             _built = True
             For Each p As RibbonPage In Pages
@@ -537,7 +504,7 @@ End Namespace
 
 Namespace DevExpress.XtraBars.Alerter
     Public Class AlertButton
-        Public Property Image As Image
+        Friend ReadOnly Property Image As Image
         Public Property Hint As String = ""
         Public Property Name As String = ""
         Public Sub New(ByVal image As Image)
@@ -546,8 +513,8 @@ Namespace DevExpress.XtraBars.Alerter
     End Class
 
     Public Class AlertInfo
-        Public Property Caption As String
-        Public Property Text As String
+        Friend ReadOnly Property Caption As String
+        Friend ReadOnly Property Text As String
         Public Sub New(ByVal caption As String, ByVal text As String)
             Me.Caption = caption
             Me.Text = text

@@ -9,22 +9,10 @@ Imports DevExpress.Utils
 
 Namespace DevExpress.XtraEditors
     Public Enum ImageLocation
-        [Default]
-        TopLeft
-        TopCenter
-        TopRight
-        MiddleLeft
         MiddleCenter
-        MiddleRight
-        BottomLeft
-        BottomCenter
-        BottomRight
     End Enum
     Public Enum LabelAutoSizeMode
-        [Default]
-        None
         Horizontal
-        Vertical
     End Enum
 
     Public Class LabelControl
@@ -98,7 +86,6 @@ Namespace DevExpress.XtraEditors
     Public Class ComboBoxEdit
         Inherits ComboBox
         Public ReadOnly Property Properties As New Repository.RepositoryItemComboBox
-        Public Event EditValueChanged As EventHandler
 
         Public Sub New()
             DropDownStyle = ComboBoxStyle.DropDownList
@@ -117,11 +104,6 @@ Namespace DevExpress.XtraEditors
                 If value Is Nothing Then SelectedIndex = -1 Else SelectedItem = value
             End Set
         End Property
-
-        Protected Overrides Sub OnSelectedIndexChanged(ByVal e As EventArgs)
-            MyBase.OnSelectedIndexChanged(e)
-            RaiseEvent EditValueChanged(Me, EventArgs.Empty)
-        End Sub
     End Class
 
     ''' <summary>Riquadro d'immagine; ImageChanged quando cambia l'immagine.</summary>
@@ -145,73 +127,39 @@ End Namespace
 
 Namespace DevExpress.XtraEditors.Controls
     Public Enum ButtonPredefines
-        Ellipsis
-        Close
-        Right
-        Left
-        Up
-        Down
-        OK
-        Plus
-        Minus
-        Redo
-        Undo
-        Delete
-        Search
-        Clear
         Combo
         Glyph
     End Enum
     Public Enum TextEditStyles
-        Standard
         DisableTextEditor
         HideTextEditor
     End Enum
     Public Enum BorderStyles
-        [Default]
         NoBorder
-        Simple
-        Flat
-        HotFlat
-        UltraFlat
-        Style3D
-        Office2003
     End Enum
+    ' Stretch non vale 0: senza valore l'immagine si adatta (Zoom)
     Public Enum PictureSizeMode
-        Clip
-        Stretch
-        Zoom
-        Squeeze
-        StretchHorizontal
-        StretchVertical
+        Stretch = 1
     End Enum
     Public Enum CheckStyles
-        Standard
-        Radio
         UserDefined
     End Enum
 
+    ''' <summary>Pulsante di un editor; la didascalia è il testo del pulsante di cella nella griglia.</summary>
     Public Class EditorButton
-        Public Property Kind As ButtonPredefines = ButtonPredefines.Ellipsis
-        Public Property Caption As String = ""
+        Friend Property Caption As String = ""
         Public Property Enabled As Boolean = True
-        Public Property Visible As Boolean = True
-        Public Property Image As Image
 
         Public Sub New()
         End Sub
         Public Sub New(ByVal kind As ButtonPredefines)
-            Me.Kind = kind
         End Sub
         Public Sub New(ByVal kind As ButtonPredefines, ByVal caption As String, ByVal width As Integer, ByVal enabled As Boolean, ByVal visible As Boolean,
                        ByVal isLeft As Boolean, ByVal imageLocation As ImageLocation, ByVal image As Image, ByVal shortcut As KeyShortcut,
                        ByVal appearance As AppearanceObject, ByVal toolTip As String, ByVal tag As Object, ByVal superTip As SuperToolTip,
                        ByVal enableImageTransparency As Boolean)
-            Me.Kind = kind
             Me.Caption = caption
             Me.Enabled = enabled
-            Me.Visible = visible
-            Me.Image = image
         End Sub
     End Class
 
@@ -255,15 +203,11 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class ImageComboBoxItem
-        Public Property Description As String = ""
-        Public Property Value As Object
-        Public Property ImageIndex As Integer = -1
-        Public Sub New()
-        End Sub
+        Friend Property Description As String = ""
+        Friend Property Value As Object
         Public Sub New(ByVal description As String, ByVal value As Object, ByVal imageIndex As Integer)
             Me.Description = description
             Me.Value = value
-            Me.ImageIndex = imageIndex
         End Sub
         Public Overrides Function ToString() As String
             Return Description
@@ -273,7 +217,7 @@ Namespace DevExpress.XtraEditors.Controls
     ''' <summary>Voci di un elenco a discesa; Changed a ogni modifica.</summary>
     Public Class ComboBoxItemCollection
         Inherits System.Collections.ObjectModel.Collection(Of Object)
-        Public Event Changed As EventHandler
+        Friend Event Changed As EventHandler
         Public Sub AddRange(ByVal values As IEnumerable)
             For Each v As Object In values
                 Add(v)
@@ -296,10 +240,8 @@ End Namespace
 
 Namespace DevExpress.XtraEditors.Repository
     Public Enum CalendarView
-        [Default]
         Classic
         Vista
-        TouchUI
     End Enum
 
     ''' <summary>Impostazioni di un editor; il suo aspetto è solo tenuto.</summary>
@@ -308,7 +250,6 @@ Namespace DevExpress.XtraEditors.Repository
         Implements ISupportInitialize
         Public Property Name As String = ""
         Public Property AutoHeight As Boolean = True
-        Public Property [ReadOnly] As Boolean
         Public Property NullText As String = ""
         Public ReadOnly Property DisplayFormat As New FormatInfo
         Public ReadOnly Property EditFormat As New FormatInfo
@@ -352,10 +293,10 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class RepositoryItemDateEdit
         Inherits RepositoryItemButtonEdit
-        Public Property CalendarTimeEditing As DefaultBoolean = DefaultBoolean.Default
+        Public Property CalendarTimeEditing As DefaultBoolean
         Public ReadOnly Property CalendarTimeProperties As New RepositoryItemTimeEdit
         Public Property CalendarView As CalendarView
-        Public Property VistaDisplayMode As DefaultBoolean = DefaultBoolean.Default
+        Public Property VistaDisplayMode As DefaultBoolean
     End Class
 
     Public Class RepositoryItemComboBox
@@ -392,16 +333,10 @@ Namespace DevExpress.XtraEditors.Repository
 
     Public Class ClearButton
         Inherits Controls.EditorButton
-        Public Sub New()
-            MyBase.New(Controls.ButtonPredefines.Clear)
-        End Sub
     End Class
 
     Public Class SearchButton
         Inherits Controls.EditorButton
-        Public Sub New()
-            MyBase.New(Controls.ButtonPredefines.Search)
-        End Sub
     End Class
 
     Public Class RepositoryItemCheckEdit

@@ -4,18 +4,13 @@
 Imports System.Globalization
 
 Namespace DevExpress.Data.Filtering
-    Public Enum GroupOperatorType
+    Friend Enum GroupOperatorType
         [And]
         [Or]
     End Enum
 
     Public Enum BinaryOperatorType
         Equal
-        NotEqual
-        Greater
-        Less
-        LessOrEqual
-        GreaterOrEqual
         [Like]
     End Enum
 
@@ -32,14 +27,14 @@ Namespace DevExpress.Data.Filtering
         End Function
 
         ''' <summary>La condizione come filtro di DataView ("" per Nothing).</summary>
-        Public Shared Function ToRowFilter(ByVal criteria As CriteriaOperator) As String
+        Friend Shared Function ToRowFilter(ByVal criteria As CriteriaOperator) As String
             Return If(criteria Is Nothing, "", criteria.ToString())
         End Function
     End Class
 
-    Public Class OperandProperty
+    Friend Class OperandProperty
         Inherits CriteriaOperator
-        Public Property PropertyName As String
+        Private ReadOnly Property PropertyName As String
         Public Sub New(ByVal propertyName As String)
             Me.PropertyName = propertyName
         End Sub
@@ -48,9 +43,9 @@ Namespace DevExpress.Data.Filtering
         End Function
     End Class
 
-    Public Class OperandValue
+    Friend Class OperandValue
         Inherits CriteriaOperator
-        Public Property Value As Object
+        Friend ReadOnly Property Value As Object
         Public Sub New(ByVal value As Object)
             Me.Value = value
         End Sub
@@ -73,30 +68,25 @@ Namespace DevExpress.Data.Filtering
     ''' <summary>Confronto fra una colonna e un valore.</summary>
     Public Class BinaryOperator
         Inherits CriteriaOperator
-        Public Property LeftOperand As CriteriaOperator
-        Public Property RightOperand As CriteriaOperator
-        Public Property OperatorType As BinaryOperatorType
+        Private ReadOnly Property LeftOperand As OperandProperty
+        Private ReadOnly Property RightOperand As OperandValue
+        Private ReadOnly Property OperatorType As BinaryOperatorType
 
         Public Sub New(ByVal propertyName As String, ByVal value As Object, ByVal type As BinaryOperatorType)
-            Me.New(New OperandProperty(propertyName), New OperandValue(value), type)
-        End Sub
-        Public Sub New(ByVal left As CriteriaOperator, ByVal right As CriteriaOperator, ByVal type As BinaryOperatorType)
-            LeftOperand = left
-            RightOperand = right
+            LeftOperand = New OperandProperty(propertyName)
+            RightOperand = New OperandValue(value)
             OperatorType = type
         End Sub
 
         Public Overrides Function ToString() As String
-            Dim value = TryCast(RightOperand, OperandValue)
-            If value IsNot Nothing AndAlso (value.Value Is Nothing OrElse IsDBNull(value.Value)) Then
+            If RightOperand.Value Is Nothing OrElse IsDBNull(RightOperand.Value) Then
                 ' Un confronto con Nothing vale come IS NULL
-                Return "(" & LeftOperand.ToString() & If(OperatorType = BinaryOperatorType.NotEqual, " IS NOT NULL)", " IS NULL)")
+                Return "(" & LeftOperand.ToString() & " IS NULL)"
             End If
             If OperatorType = BinaryOperatorType.Like Then
-                Return "(" & LeftOperand.ToString() & " LIKE " & LikePattern(Convert.ToString(value?.Value, CultureInfo.InvariantCulture)) & ")"
+                Return "(" & LeftOperand.ToString() & " LIKE " & LikePattern(Convert.ToString(RightOperand.Value, CultureInfo.InvariantCulture)) & ")"
             End If
-            Dim op As String = {"=", "<>", ">", "<", "<=", ">="}(OperatorType)
-            Return "(" & LeftOperand.ToString() & " " & op & " " & RightOperand.ToString() & ")"
+            Return "(" & LeftOperand.ToString() & " = " & RightOperand.ToString() & ")"
         End Function
 
         ''' <summary>
@@ -116,10 +106,10 @@ Namespace DevExpress.Data.Filtering
         End Function
     End Class
 
-    Public Class GroupOperator
+    Friend Class GroupOperator
         Inherits CriteriaOperator
-        Public Property OperatorType As GroupOperatorType
-        Public ReadOnly Property Operands As New List(Of CriteriaOperator)
+        Private ReadOnly Property OperatorType As GroupOperatorType
+        Private ReadOnly Property Operands As New List(Of CriteriaOperator)
 
         Public Sub New(ByVal type As GroupOperatorType, ParamArray operands As CriteriaOperator())
             OperatorType = type

@@ -17,26 +17,15 @@ Imports DevExpress.XtraGrid.Views.Base
 
 Namespace DevExpress.XtraGrid
     Public Enum ColumnSortMode
-        [Default]
         Value
-        DisplayText
         Custom
     End Enum
     Public Enum FormatConditionEnum
-        None
         Equal
-        NotEqual
-        Between
-        NotBetween
-        Less
-        Greater
-        GreaterOrEqual
-        LessOrEqual
-        Expression
     End Enum
 
     Partial Public Class GridControl
-        Public Const InvalidRowHandle As Integer = Integer.MinValue
+        Friend Const InvalidRowHandle As Integer = Integer.MinValue
         Public ReadOnly Property RepositoryItems As New RepositoryItemCollection
         Public Property MenuManager As Object
 
@@ -50,11 +39,9 @@ Namespace DevExpress.XtraGrid
     End Class
 
     Public Class GridSummaryItem
-        Public Property SummaryType As SummaryItemType
-        Public Property FieldName As String = ""
-        Public Property DisplayFormat As String = ""
-        Public Sub New()
-        End Sub
+        Friend ReadOnly Property SummaryType As SummaryItemType
+        Friend ReadOnly Property FieldName As String
+        Friend ReadOnly Property DisplayFormat As String
         Public Sub New(ByVal type As SummaryItemType, ByVal fieldName As String, ByVal displayFormat As String)
             SummaryType = type
             Me.FieldName = fieldName
@@ -93,15 +80,15 @@ Namespace DevExpress.XtraGrid.Columns
     Public Class OptionsColumn
         Public Property AllowEdit As Boolean = True
         Public Property AllowFocus As Boolean = True
-        Public Property AllowGroup As DefaultBoolean = DefaultBoolean.Default
+        Public Property AllowGroup As DefaultBoolean
         Public Property AllowIncrementalSearch As Boolean = True
-        Public Property AllowMerge As DefaultBoolean = DefaultBoolean.Default
+        Public Property AllowMerge As DefaultBoolean
         Public Property AllowMove As Boolean = True
         Public Property AllowShowHide As Boolean = True
         Public Property AllowSize As Boolean = True
-        Public Property AllowSort As DefaultBoolean = DefaultBoolean.Default
+        Public Property AllowSort As DefaultBoolean
         Public Property FixedWidth As Boolean
-        Public Property Printable As DefaultBoolean = DefaultBoolean.Default
+        Public Property Printable As DefaultBoolean
         Public Property [ReadOnly] As Boolean
         Public Property ShowCaption As Boolean = True
         Public Property ShowInCustomizationForm As Boolean = True
@@ -174,7 +161,7 @@ Namespace DevExpress.XtraGrid.Columns
             End Get
         End Property
         ''' <summary>L'intestazione mostrata: Caption, o il nome del campo.</summary>
-        Public ReadOnly Property HeaderText As String
+        Friend ReadOnly Property HeaderText As String
             Get
                 Return If(Caption <> "", Caption, FieldName)
             End Get
@@ -205,10 +192,8 @@ Namespace DevExpress.XtraGrid.Columns
     End Class
 
     Public Class GridColumnSortInfo
-        Public Property Column As GridColumn
-        Public Property SortOrder As ColumnSortOrder
-        Public Sub New()
-        End Sub
+        Friend ReadOnly Property Column As GridColumn
+        Friend ReadOnly Property SortOrder As ColumnSortOrder
         Public Sub New(ByVal column As GridColumn, ByVal sortOrder As ColumnSortOrder)
             Me.Column = column
             Me.SortOrder = sortOrder
@@ -225,22 +210,12 @@ End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Base
     Public Enum ShowFilterPanelMode
-        [Default]
-        ShowAlways
         Never
     End Enum
     Public Enum ScrollVisibility
-        Never
-        Always
-        Auto
         Horizontal
-        Vertical
     End Enum
     Public Enum ShowButtonModeEnum
-        [Default]
-        ShowAlways
-        ShowForFocusedRow
-        ShowForFocusedCell
         ShowOnlyInEditor
     End Enum
 
@@ -250,7 +225,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public ReadOnly Property ListSourceRowIndex As Integer
         Public ReadOnly Property Value As Object
         Public Property DisplayText As String
-        Public Sub New(ByVal column As GridColumn, ByVal listSourceRowIndex As Integer, ByVal value As Object, ByVal displayText As String)
+        Friend Sub New(ByVal column As GridColumn, ByVal listSourceRowIndex As Integer, ByVal value As Object, ByVal displayText As String)
             Me.Column = column
             Me.ListSourceRowIndex = listSourceRowIndex
             Me.Value = value
@@ -267,7 +242,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         Public Property EnableColumnMenu As Boolean = True
         Public Property EnableFooterMenu As Boolean = True
         Public Property EnableGroupPanelMenu As Boolean = True
-        Public Property ShowAddNewSummaryItem As DefaultBoolean = DefaultBoolean.Default
+        Public Property ShowAddNewSummaryItem As DefaultBoolean
         Public Property ShowAutoFilterRowItem As Boolean = True
         Public Property ShowDateTimeGroupIntervalItems As Boolean = True
         Public Property ShowGroupSortSummaryItems As Boolean = True
@@ -346,7 +321,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Property
 
         ''' <summary>La lista mostrata dalla griglia (vuota senza sorgente).</summary>
-        Protected Function ShownList() As IList
+        Private Function ShownList() As IList
             Dim g As DataGridView = GridControl?.Table
             If g Is Nothing OrElse g.DataSource Is Nothing Then Return New Object() {}
             Return If(TryCast(g.BindingContext(g.DataSource, g.DataMember), CurrencyManager)?.List, New Object() {})
@@ -395,9 +370,6 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim item As Object = GetRow(rowHandle)
             If item Is Nothing Then Return Nothing
             Return TypeDescriptor.GetProperties(item).Find(fieldName, True)?.GetValue(item)
-        End Function
-        Public Function GetRowCellValue(ByVal rowHandle As Integer, ByVal column As GridColumn) As Object
-            Return GetRowCellValue(rowHandle, column.FieldName)
         End Function
         Public Function GetListSourceRowCellValue(ByVal listSourceRowIndex As Integer, ByVal fieldName As String) As Object
             Return GetRowCellValue(listSourceRowIndex, fieldName)
@@ -456,7 +428,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Sub
 
         ''' <summary>Il testo mostrato per una cella: formato della colonna, descrizione dell'elenco a immagini, poi CustomColumnDisplayText.</summary>
-        Public Function GetRowCellDisplayText(ByVal rowHandle As Integer, ByVal column As GridColumn) As String
+        Friend Function GetRowCellDisplayText(ByVal rowHandle As Integer, ByVal column As GridColumn) As String
             Return DisplayText(column, rowHandle, GetRowCellValue(rowHandle, column.FieldName))
         End Function
 
@@ -468,7 +440,7 @@ Namespace DevExpress.XtraGrid.Views.Base
         End Function
 
         ''' <summary>Le colonne mostrate, nell'ordine; senza colonne proprie, una per campo della lista.</summary>
-        Public Function VisibleColumns() As List(Of GridColumn)
+        Friend Function VisibleColumns() As List(Of GridColumn)
             If Columns.Count > 0 Then Return Columns.Where(AddressOf IsShown).OrderBy(Function(c) c.VisibleIndex).ToList()
             Dim l As IList = ShownList()
             Return ListBindingHelper.GetListItemProperties(l).Cast(Of PropertyDescriptor)().
@@ -493,8 +465,8 @@ Namespace DevExpress.XtraGrid.Views.Base
             IO.File.WriteAllText(filePath, sb.ToString(), System.Text.Encoding.UTF8)
         End Sub
 
-        ''' <summary>Il piede: i riepiloghi delle colonne (conteggio, somma, minimo, massimo, media, o CustomSummaryCalculate).</summary>
-        Public Function FooterText() As String
+        ''' <summary>Il piede: i riepiloghi delle colonne (conteggio, somma, o CustomSummaryCalculate).</summary>
+        Friend Function FooterText() As String
             Dim parts As New List(Of String)
             For Each c As GridColumn In VisibleColumns()
                 For Each s As GridSummaryItem In c.Summary
@@ -504,15 +476,11 @@ Namespace DevExpress.XtraGrid.Views.Base
                     Select Case s.SummaryType
                         Case SummaryItemType.Count : total = values.Count
                         Case SummaryItemType.Sum : total = nums().Sum()
-                        Case SummaryItemType.Min : total = nums().Min()
-                        Case SummaryItemType.Max : total = nums().Max()
-                        Case SummaryItemType.Average : total = nums().Average()
                         Case SummaryItemType.Custom
-                            Dim e As New CustomSummaryEventArgs With {.Item = s, .SummaryProcess = CustomSummaryProcess.Start}
+                            Dim e As New CustomSummaryEventArgs With {.SummaryProcess = CustomSummaryProcess.Start}
                             RaiseEvent CustomSummaryCalculate(Me, e)
                             e.SummaryProcess = CustomSummaryProcess.Calculate
                             For i As Integer = 0 To values.Count - 1
-                                e.RowHandle = i
                                 e.FieldValue = values(i)
                                 RaiseEvent CustomSummaryCalculate(Me, e)
                             Next
@@ -602,8 +570,7 @@ Namespace DevExpress.XtraGrid.Views.Base
             Dim buttons = c?.Buttons
             If buttons Is Nothing Then Return
             FocusedRowHandle = e.RowIndex
-            Dim b As XtraEditors.Controls.EditorButton = buttons.Buttons.FirstOrDefault()
-            buttons.PerformClick(Me, New XtraEditors.Controls.EditorButton(If(b?.Kind, XtraEditors.Controls.ButtonPredefines.Ellipsis)) With {.Caption = If(b?.Caption, "")})
+            buttons.PerformClick(Me, New XtraEditors.Controls.EditorButton())
         End Sub
     End Class
 End Namespace
@@ -643,12 +610,8 @@ End Namespace
 
 Namespace DevExpress.XtraGrid.Views.Layout
     Public Enum LayoutViewMode
-        SingleRecord
-        Row
-        Column
         MultiRow
         MultiColumn
-        Carousel
     End Enum
 
     Public Class LayoutViewField
@@ -692,10 +655,7 @@ End Namespace
 
 Namespace DevExpress.XtraLayout
     Public Enum TextAlignModeItem
-        UseParentOptions
         AutoSize
-        CustomSize
-        AutoSizeInLayoutControl
     End Enum
 
     Public Class BaseLayoutItem
@@ -721,16 +681,11 @@ Namespace DevExpress.XtraLayout
 End Namespace
 
 Namespace DevExpress.XtraLayout.Utils
+    ''' <summary>Margini di un elemento del layout, solo tenuti.</summary>
     Public Structure Padding
-        Public Property Left As Integer
-        Public Property Right As Integer
-        Public Property Top As Integer
-        Public Property Bottom As Integer
+        Private ReadOnly _sides As Integer()
         Public Sub New(ByVal left As Integer, ByVal right As Integer, ByVal top As Integer, ByVal bottom As Integer)
-            Me.Left = left
-            Me.Right = right
-            Me.Top = top
-            Me.Bottom = bottom
+            _sides = {left, right, top, bottom}
         End Sub
     End Structure
 End Namespace

@@ -8,31 +8,14 @@ Imports System.Globalization
 Imports System.Windows.Forms
 
 Namespace DevExpress.XtraPrinting
-    <Flags>
     Public Enum BorderSide
-        None = 0
-        Left = 1
-        Top = 2
-        Right = 4
-        Bottom = 8
-        All = 15
+        None
     End Enum
     Public Enum PageInfo
-        None
-        Number
         NumberOfTotal
-        RomLowNumber
-        RomHiNumber
         DateTime
-        UserName
-        Total
     End Enum
     Public Enum ImageSizeMode
-        Normal
-        StretchImage
-        AutoSize
-        CenterImage
-        ZoomImage
         Squeeze
     End Enum
 
@@ -50,8 +33,7 @@ Namespace DevExpress.XtraPrinting
     End Class
 
     Public Class Brick
-        Public Property Text As String = ""
-        Public Property Rect As RectangleF
+        Friend Property Text As String = ""
     End Class
     Public Class TextBrick
         Inherits Brick
@@ -62,8 +44,8 @@ Namespace DevExpress.XtraPrinting
 
     ''' <summary>Superficie d'una zona di pagina: raccoglie i testi che vi si scrivono.</summary>
     Public Class BrickGraphics
-        Public ReadOnly Property Bricks As New List(Of Brick)
-        Public Property Font As New Font("Tahoma", 8.25F)
+        Friend ReadOnly Property Bricks As New List(Of Brick)
+        Friend ReadOnly Property Font As New Font("Tahoma", 8.25F)
         Public Property ForeColor As Color = Color.Black
         Public Property ClientPageSize As SizeF
         Public ReadOnly Property DefaultBrickStyle As New BrickStyle
@@ -73,15 +55,15 @@ Namespace DevExpress.XtraPrinting
         End Function
 
         Public Function DrawString(ByVal text As String, ByVal foreColor As Color, ByVal rect As RectangleF, ByVal sides As BorderSide) As TextBrick
-            Dim b As New TextBrick With {.Text = text, .Rect = rect}
+            Dim b As New TextBrick With {.Text = text}
             Bricks.Add(b)
             Return b
         End Function
 
         ''' <summary>Un'informazione di pagina nel formato dato: la data d'oggi, o "pagina {0} di {1}" (l'anteprima è una pagina sola).</summary>
         Public Function DrawPageInfo(ByVal info As PageInfo, ByVal format As String, ByVal foreColor As Color, ByVal rect As RectangleF, ByVal sides As BorderSide) As PageInfoBrick
-            Dim value As Object = If(info = PageInfo.DateTime, CObj(Date.Now), If(info = PageInfo.UserName, CObj(Environment.UserName), CObj(1)))
-            Dim b As New PageInfoBrick With {.Text = String.Format(CultureInfo.CurrentCulture, If(format, "{0}"), value, 1), .Rect = rect}
+            Dim value As Object = If(info = PageInfo.DateTime, CObj(Date.Now), CObj(1))
+            Dim b As New PageInfoBrick With {.Text = String.Format(CultureInfo.CurrentCulture, If(format, "{0}"), value, 1)}
             Bricks.Add(b)
             Return b
         End Function
@@ -103,7 +85,6 @@ Namespace DevExpress.XtraPrinting
     ''' <summary>Stampa d'un componente (una griglia): le righe che mostra, fra intestazione e piede di pagina.</summary>
     Public Class PrintableComponentLink
         Inherits Component
-        Public Property PrintingSystem As PrintingSystem
         Public Property Component As Object
         Public Property Landscape As Boolean
         Public Property Margins As New Printing.Margins(100, 100, 100, 100)
@@ -111,14 +92,11 @@ Namespace DevExpress.XtraPrinting
         Public Event CreateMarginalFooterArea As CreateAreaEventHandler
 
         ''' <summary>Il documento di CreateDocument: testi d'intestazione e di piede, righe.</summary>
-        Public ReadOnly Property HeaderTexts As New List(Of String)
-        Public ReadOnly Property FooterTexts As New List(Of String)
-        Public ReadOnly Property Rows As New DataTable("Righe")
+        Friend ReadOnly Property HeaderTexts As New List(Of String)
+        Friend ReadOnly Property FooterTexts As New List(Of String)
+        Friend ReadOnly Property Rows As New DataTable("Righe")
 
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal ps As PrintingSystem)
-            PrintingSystem = ps
         End Sub
 
         Public Sub CreateDocument()
@@ -178,8 +156,8 @@ End Namespace
 
 Namespace DevExpress.XtraReports.Parameters
     Public Class Parameter
-        Public Property Name As String = ""
-        Public Property Description As String = ""
+        Friend Property Name As String = ""
+        Friend Property Description As String = ""
         Public Property Value As Object
     End Class
 
@@ -208,9 +186,9 @@ Namespace DevExpress.XtraReports.UI
     ''' <summary>Report: nome, tabella e parametri letti dal suo file .repx (XML), dati assegnati dal programma.</summary>
     Public Class XtraReport
         Inherits Component
-        Public Property Name As String = ""
-        Public Property DisplayName As String = ""
-        Public Property DataMember As String = ""
+        Friend Property Name As String = ""
+        Friend Property DisplayName As String = ""
+        Friend Property DataMember As String = ""
         Public Property DataSource As Object
         Public ReadOnly Property Parameters As New Parameters.ParameterCollection
 
@@ -253,7 +231,7 @@ Namespace DevExpress.XtraReports.UI
     ''' <summary>Mostra l'anteprima di un report: i suoi dati e i suoi parametri.</summary>
     Public Class ReportPrintTool
         Implements IDisposable
-        Public ReadOnly Property Report As XtraReport
+        Private ReadOnly Property Report As XtraReport
         Public Sub New(ByVal report As XtraReport)
             Me.Report = report
         End Sub

@@ -11,69 +11,46 @@ Namespace DevExpress.Utils
     Public Enum DefaultBoolean
         [True]
         [False]
-        [Default]
     End Enum
     Public Enum HorzAlignment
         [Default]
-        Near
         Center
         Far
     End Enum
     Public Enum VertAlignment
-        [Default]
-        Top
         Center
-        Bottom
     End Enum
+    ' DateTime non vale 0: senza tipo il valore non si formatta
     Public Enum FormatType
-        None
-        Numeric
-        DateTime
-        Custom
+        DateTime = 2
     End Enum
     Public Enum WordWrap
-        [Default]
         Wrap
-        NoWrap
     End Enum
     Public Enum Trimming
-        [Default]
         None
-        Character
-        Word
-        EllipsisCharacter
-        EllipsisWord
-        EllipsisPath
     End Enum
     Public Enum Locations
-        [Default]
-        Left
-        Top
-        Right
         Bottom
     End Enum
     Public Enum GroupElementLocation
-        [Default]
-        BeforeText
         AfterText
     End Enum
 
     Public Class KeyShortcut
-        Public ReadOnly Property Key As Keys
         Public Sub New(ByVal key As Keys)
-            Me.Key = key
         End Sub
     End Class
 
     ''' <summary>Formato di visualizzazione di un valore (tipo e stringa di formato).</summary>
     Public Class FormatInfo
-        Public Property FormatType As FormatType = FormatType.None
+        Public Property FormatType As FormatType
         Public Property FormatString As String = ""
 
         ''' <summary>Il valore come testo secondo il formato, nella cultura corrente.</summary>
-        Public Function Format(ByVal value As Object) As String
+        Friend Function Format(ByVal value As Object) As String
             If value Is Nothing OrElse IsDBNull(value) Then Return ""
-            If FormatType <> FormatType.None AndAlso FormatString <> "" AndAlso TypeOf value Is IFormattable Then
+            If FormatType = FormatType.DateTime AndAlso FormatString <> "" AndAlso TypeOf value Is IFormattable Then
                 Dim f As String = FormatString
                 ' "{0:…}" o un formato semplice come "g", "c2"
                 If f.Contains("{0") Then Return String.Format(CultureInfo.CurrentCulture, f, value)
@@ -106,7 +83,6 @@ Namespace DevExpress.Utils
         Public Property BorderColor As Color
         Public Property ForeColor As Color
         Public Property Font As Font
-        Public Property Image As Image
         Public ReadOnly Property Options As New AppearanceOptions
         Public ReadOnly Property TextOptions As New TextOptions
     End Class
@@ -118,8 +94,8 @@ Namespace DevExpress.Utils
     ''' <summary>Immagini serializzate di una ImageCollection: una striscia di immagini affiancate (PNG o altro formato letto da Image).</summary>
     <TypeConverter(GetType(ImageCollectionStreamer.Converter))>
     Public Class ImageCollectionStreamer
-        Public ReadOnly Property Strip As Image
-        Public Sub New(ByVal strip As Image)
+        Friend ReadOnly Property Strip As Image
+        Friend Sub New(ByVal strip As Image)
             Me.Strip = strip
         End Sub
 
@@ -173,11 +149,8 @@ Namespace DevExpress.Utils
         Public Property ImageSize As New Size(16, 16)
         Public ReadOnly Property Images As ImageCollectionImages
 
-        Public Sub New()
-            Images = New ImageCollectionImages(Me)
-        End Sub
         Public Sub New(ByVal container As IContainer)
-            Me.New()
+            Images = New ImageCollectionImages(Me)
             container?.Add(Me)
         End Sub
 
@@ -210,8 +183,6 @@ Namespace DevExpress.Utils
     Public Class ToolTipController
         Inherits Component
         Public Property Active As Boolean = True
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container?.Add(Me)
         End Sub
@@ -228,7 +199,7 @@ Namespace DevExpress.Utils
 
     ''' <summary>Suggerimento a più righe: il testo delle sue voci, una per riga.</summary>
     Public Class SuperToolTip
-        Public Property AllowHtmlText As DefaultBoolean = DefaultBoolean.Default
+        Public Property AllowHtmlText As DefaultBoolean
         Public ReadOnly Property Items As New List(Of ToolTipItem)
         Public Overrides Function ToString() As String
             Return String.Join(Environment.NewLine, Items.Select(Function(i) i.Text))
@@ -245,8 +216,6 @@ Namespace DevExpress.LookAndFeel
     Public Class DefaultLookAndFeel
         Inherits Component
         Public ReadOnly Property LookAndFeel As New UserLookAndFeel
-        Public Sub New()
-        End Sub
         Public Sub New(ByVal container As IContainer)
             container?.Add(Me)
         End Sub
@@ -261,12 +230,8 @@ Namespace DevExpress.Data
     End Enum
     Public Enum SummaryItemType
         Sum
-        Min
-        Max
         Count
-        Average
         Custom
-        None
     End Enum
     Public Enum CustomSummaryProcess
         Start
@@ -279,8 +244,6 @@ Namespace DevExpress.Data
         Public Property SummaryProcess As CustomSummaryProcess
         Public Property FieldValue As Object
         Public Property TotalValue As Object
-        Public Property Item As Object
-        Public Property RowHandle As Integer
     End Class
     Public Delegate Sub CustomSummaryEventHandler(ByVal sender As Object, ByVal e As CustomSummaryEventArgs)
 End Namespace

@@ -19,7 +19,7 @@ Namespace DevExpress.XtraEditors.Mask
         Public Property UseMaskAsDisplayFormat As Boolean = False
 
         ''' <summary>Vero se il testo è accettabile per la maschera (vuoto compreso).</summary>
-        Public Function Accepts(ByVal text As String) As Boolean
+        Friend Function Accepts(ByVal text As String) As Boolean
             If text = "" Then Return True
             Select Case MaskType
                 Case MaskType.Numeric
@@ -36,7 +36,7 @@ Namespace DevExpress.XtraEditors.Mask
         End Function
 
         ''' <summary>Il testo come lo mostra la maschera numerica ("#0.0000;" → "0,0150").</summary>
-        Public Function Format(ByVal text As String) As String
+        Friend Function Format(ByVal text As String) As String
             Dim d As Decimal
             If MaskType = MaskType.Numeric AndAlso Decimal.TryParse(text, NumberStyles.Number, CultureInfo.CurrentCulture, d) Then
                 Return d.ToString(EditMask.TrimEnd(";"c), CultureInfo.CurrentCulture)
@@ -101,7 +101,7 @@ Namespace DevExpress.XtraEditors
             Return Properties.Mask.Format(If(value Is Nothing, "", Convert.ToString(value, CultureInfo.CurrentCulture)))
         End Function
 
-        Protected Overridable Sub OnEditValueChanged(ByVal e As EventArgs)
+        Private Sub OnEditValueChanged(ByVal e As EventArgs)
             RaiseEvent EditValueChanged(Me, e)
         End Sub
 

@@ -40,9 +40,6 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid
     Public Enum DrawFocusRectStyle
         None
-        CellFocus
-        RowFocus
-        RowFullFocus
     End Enum
 
     Partial Public Class GridOptionsView
@@ -66,7 +63,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
         Public ReadOnly Property OptionsView As New GridOptionsView
         Public ReadOnly Property OptionsBehavior As New GridOptionsBehavior
         Public ReadOnly Property OptionsSelection As New GridOptionsSelection
-        Public Property FocusRectStyle As DrawFocusRectStyle = DrawFocusRectStyle.CellFocus
+        Public Property FocusRectStyle As DrawFocusRectStyle
 
         Protected Friend Overrides Sub ApplyOptions()
             If GridControl Is Nothing Then Return
@@ -97,7 +94,7 @@ Namespace DevExpress.XtraGrid
         Inherits UserControl
         Implements ISupportInitialize
 
-        Public ReadOnly Property Table As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False,
+        Friend ReadOnly Property Table As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False,
             .AllowUserToDeleteRows = False, .SelectionMode = DataGridViewSelectionMode.FullRowSelect,
             .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
         Public ReadOnly Property ViewCollection As New ViewRepositoryCollection
