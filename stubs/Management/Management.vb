@@ -41,12 +41,6 @@ Public Class ManagementObjectCollection
         _items = items
     End Sub
 
-    Public ReadOnly Property Count As Integer
-        Get
-            Return _items.Count
-        End Get
-    End Property
-
     Public Function GetEnumerator() As IEnumerator(Of ManagementObject) Implements IEnumerable(Of ManagementObject).GetEnumerator
         Return _items.GetEnumerator()
     End Function
@@ -63,7 +57,7 @@ End Class
 Public Class PropertyDataCollection
     Inherits Collections.ObjectModel.KeyedCollection(Of String, PropertyData)
 
-    Public Sub New()
+    Friend Sub New()
         MyBase.New(StringComparer.OrdinalIgnoreCase)
     End Sub
 
@@ -73,7 +67,7 @@ Public Class PropertyDataCollection
 End Class
 
 Public Class PropertyData
-    Public ReadOnly Property Name As String
+    Friend ReadOnly Property Name As String
     Public ReadOnly Property Value As Object
 
     Friend Sub New(name As String, value As Object)

@@ -8,24 +8,13 @@ Imports System.IO
 Namespace System.ServiceProcess
     Public Enum ServiceControllerStatus
         Stopped = 1
-        StartPending = 2
-        StopPending = 3
         Running = 4
-        ContinuePending = 5
-        PausePending = 6
-        Paused = 7
     End Enum
 
     Public Class ServiceController
-        Implements IDisposable
-
         Private ReadOnly _name As String
         Private ReadOnly _local As Boolean
         Private _status As ServiceControllerStatus = ServiceControllerStatus.Stopped
-
-        Public Sub New(ByVal name As String)
-            Me.New(name, ".")
-        End Sub
 
         Public Sub New(ByVal name As String, ByVal computer As String)
             If String.IsNullOrEmpty(computer) Then Throw New ArgumentException("Valore '" & computer & "' non valido per il parametro 'machineName'.")
@@ -35,13 +24,7 @@ Namespace System.ServiceProcess
             Refresh()
         End Sub
 
-        Public ReadOnly Property ServiceName As String
-            Get
-                Return _name
-            End Get
-        End Property
-
-        Public ReadOnly Property MachineName As String
+        Private ReadOnly Property MachineName As String
 
         Private ReadOnly Property Folder As String
             Get
@@ -118,12 +101,6 @@ Namespace System.ServiceProcess
             Using p As Process = Process.Start(New ProcessStartInfo("kill", "-TERM " & pid) With {.UseShellExecute = False})
                 p.WaitForExit()
             End Using
-        End Sub
-
-        Public Sub Close()
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
 End Namespace

@@ -118,10 +118,10 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeParameter
         Inherits DbParameter
 
-        Public Sub New()
+        Friend Sub New()
         End Sub
 
-        Public Sub New(name As String, value As Object)
+        Friend Sub New(name As String, value As Object)
             ParameterName = name
             Me.Value = value
             If value IsNot Nothing AndAlso Not TypeOf value Is DBNull Then SqlDbType = TypeOfValue(value)
@@ -145,7 +145,7 @@ Namespace System.Data.SqlServerCe
             Me.Value = value
         End Sub
 
-        Public Property SqlDbType As SqlDbType = SqlDbType.NVarChar
+        Friend Property SqlDbType As SqlDbType = SqlDbType.NVarChar
         Public Overrides Property Direction As ParameterDirection = ParameterDirection.Input
         Public Overrides Property IsNullable As Boolean
         Public Overrides Property ParameterName As String = ""
@@ -213,24 +213,18 @@ Namespace System.Data.SqlServerCe
             Return If(name.StartsWith("@"), name, "@" & name).ToLowerInvariant()
         End Function
 
-        Default Public Shadows Property Item(index As Integer) As SqlCeParameter
+        Default Public Shadows ReadOnly Property Item(index As Integer) As SqlCeParameter
             Get
                 Return _items(index)
             End Get
-            Set(value As SqlCeParameter)
-                _items(index) = value
-            End Set
         End Property
 
-        Default Public Shadows Property Item(name As String) As SqlCeParameter
+        Default Public Shadows ReadOnly Property Item(name As String) As SqlCeParameter
             Get
                 Dim i = IndexOf(name)
                 If i < 0 Then Throw New IndexOutOfRangeException("Parametro inesistente: " & name)
                 Return _items(i)
             End Get
-            Set(value As SqlCeParameter)
-                SetParameter(name, value)
-            End Set
         End Property
 
         Public Overloads Function Add(value As SqlCeParameter) As SqlCeParameter

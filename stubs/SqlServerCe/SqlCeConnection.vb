@@ -130,18 +130,18 @@ Namespace System.Data.SqlServerCe
         Inherits DbTransaction
 
         Friend ReadOnly Inner As SqliteTransaction
-        Public Shadows ReadOnly Property Connection As SqlCeConnection
+        Private ReadOnly _connection As SqlCeConnection
         Public Overrides ReadOnly Property IsolationLevel As IsolationLevel
 
         Friend Sub New(connection As SqlCeConnection, inner As SqliteTransaction, level As IsolationLevel)
-            Me.Connection = connection
+            _connection = connection
             Me.Inner = inner
             IsolationLevel = level
         End Sub
 
         Protected Overrides ReadOnly Property DbConnection As DbConnection
             Get
-                Return Connection
+                Return _connection
             End Get
         End Property
 
@@ -169,7 +169,7 @@ Namespace System.Data.SqlServerCe
         ''' <summary>SQLite's result code, when the error came from SQLite.</summary>
         Friend ReadOnly SqliteCode As SQLiteErrorCode = SQLiteErrorCode.Ok
 
-        Public Sub New(message As String, nativeError As Integer)
+        Friend Sub New(message As String, nativeError As Integer)
             MyBase.New(message)
             Me.NativeError = nativeError
         End Sub

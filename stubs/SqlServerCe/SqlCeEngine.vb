@@ -11,14 +11,11 @@ Namespace System.Data.SqlServerCe
     Public Class SqlCeEngine
         Implements IDisposable
 
-        Public Sub New()
-        End Sub
-
         Public Sub New(connectionString As String)
             LocalConnectionString = connectionString
         End Sub
 
-        Public Property LocalConnectionString As String
+        Private ReadOnly Property LocalConnectionString As String
 
         ''' <summary>Makes the empty database file; the file must not exist yet.</summary>
         Public Sub CreateDatabase()
