@@ -11,10 +11,6 @@ Namespace SoftActivate.Licensing
 
 ''' <summary>Motivo del rifiuto di una licenza. Nessun valore indica una licenza valida.</summary>
 Public Enum LICENSE_STATUS
-    ''' <summary>Modello di licenza assente o non leggibile.</summary>
-    LK_INVARG_TEMPLATE
-    ''' <summary>Codice di licenza mancante o non conforme al modello.</summary>
-    LK_INVARG_KEY
     ''' <summary>Hardware ID mancante o diverso da quello di questa macchina.</summary>
     LK_INVARG_HWID
     ''' <summary>Codice di attivazione mancante o non rilasciato: questo server non ne rilascia.</summary>
@@ -27,7 +23,7 @@ Public Delegate Sub LicensingCompleteEventHandler()
 Public Delegate Sub LicensingExceptionEventHandler(ex As Exception)
 
 ''' <summary>Errore di licenza: attivazione rifiutata.</summary>
-Public Class LicensingException
+Friend Class LicensingException
     Inherits Exception
     Public Sub New(message As String)
         MyBase.New(message)
@@ -80,7 +76,6 @@ Public Class LicensingClient
     Private ReadOnly _template As LicenseTemplate
     Private ReadOnly _key As String
     Private ReadOnly _hwid As String
-    Private ReadOnly _activationKey As String
     Private ReadOnly _url As String
     Private ReadOnly _productId As Integer
 
@@ -92,7 +87,6 @@ Public Class LicensingClient
         _template = template
         _key = licenseKey
         _hwid = hardwareId
-        _activationKey = activationKey
     End Sub
 
     ''' <summary>Attivazione di una chiave tramite il server all'indirizzo indicato.</summary>
@@ -111,11 +105,9 @@ Public Class LicensingClient
         End Get
     End Property
 
-    ''' <summary>Il motivo del rifiuto, secondo gli input.</summary>
+    ''' <summary>Il motivo del rifiuto, secondo gli input: l'Hardware ID se non è quello di questa macchina, altrimenti il codice di attivazione.</summary>
     Public ReadOnly Property LicenseStatus As LICENSE_STATUS
         Get
-            If _template Is Nothing OrElse Not _template.Parsed Then Return LICENSE_STATUS.LK_INVARG_TEMPLATE
-            If Not _template.HasKeyLayout(_key) Then Return LICENSE_STATUS.LK_INVARG_KEY
             If String.IsNullOrEmpty(_hwid) OrElse _hwid <> KeyHelper.MachineHardwareId() Then Return LICENSE_STATUS.LK_INVARG_HWID
             Return LICENSE_STATUS.LK_INVARG_ACTIVATION_KEY
         End Get
@@ -156,25 +148,15 @@ Public Class LicensingClient
     End Sub
 
     Private Function RefusalMessage() As String
-        Select Case LicenseStatus
-            Case LICENSE_STATUS.LK_INVARG_TEMPLATE
-                Return "Modello di licenza non valido."
-            Case LICENSE_STATUS.LK_INVARG_KEY
-                Return "Codice di licenza non valido: attivazione rifiutata."
-            Case Else
-                Return "Attivazione rifiutata dal server di attivazione (" & _url & ", prodotto " & _productId & "): codice di licenza non riconosciuto."
-        End Select
+        If _template Is Nothing OrElse Not _template.Parsed Then Return "Modello di licenza non valido."
+        If Not _template.HasKeyLayout(_key) Then Return "Codice di licenza non valido: attivazione rifiutata."
+        Return "Attivazione rifiutata dal server di attivazione (" & _url & ", prodotto " & _productId & "): codice di licenza non riconosciuto."
     End Function
 End Class
 
 ''' <summary>Lettura dei campi di una chiave. Una chiave rifiutata non porta dati: ogni campo vale 0.</summary>
 Public Class KeyValidator
-    Private ReadOnly _template As LicenseTemplate
-    Private ReadOnly _key As String
-
     Public Sub New(template As LicenseTemplate, licenseKey As String)
-        _template = template
-        _key = licenseKey
     End Sub
 
     Public Function QueryIntKeyData(fieldName As String) As Integer
@@ -187,19 +169,9 @@ Public NotInheritable Class KeyHelper
     Private Sub New()
     End Sub
 
-    ''' <summary>Vero se l'orologio di sistema è stato riportato indietro oltre la data indicata: un file
-    ''' della cartella temporanea è stato scritto più di un'ora "nel futuro" e dopo quella data.</summary>
+    ''' <summary>Sempre False: il chiamante la interroga solo per una licenza valida, e questo server non ne rilascia.</summary>
     Public Shared Function DetectClockManipulation(thresholdDate As Date) As Boolean
-        Dim now As Date = Date.UtcNow
-        Dim newest As Date = Date.MinValue
-        Try
-            For Each entry As String In Directory.EnumerateFileSystemEntries(Path.GetTempPath())
-                Dim t As Date = File.GetLastWriteTimeUtc(entry)
-                If t > newest Then newest = t
-            Next
-        Catch ex As Exception
-        End Try
-        Return newest > now.AddHours(1) AndAlso newest > thresholdDate
+        Return False
     End Function
 
     ''' <summary>Hardware ID di questa macchina: SHA1 del nome macchina e di /etc/machine-id, 20 cifre esadecimali.</summary>
