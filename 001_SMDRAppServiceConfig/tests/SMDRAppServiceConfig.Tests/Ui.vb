@@ -24,6 +24,9 @@ Friend Module Ui
     Private Function StartHere() As String
         Dim d As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c)
         mono_runtime_set_main_args(1, {Marshal.StringToHGlobalAnsi(Path.Combine(d, "SMDRAppServiceConfig.exe"))})
+        ' Mono's LocalMachine registry, where saving writes the client's DB_Path, SVC_IP and SVC_Port,
+        ' is this run's own new folder: the machine's stays as it was.
+        Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Path.Combine(d, "Registry" & Guid.NewGuid().ToString("N")))
         Return d
     End Function
 
