@@ -55,7 +55,7 @@ Module ServerSettings
                 ' port makes CInt throw. Both give Nothing.
                 Dim endPoint As System.Net.IPEndPoint = New System.Net.IPEndPoint(serverIp, CInt(ServerPort))
 
-                Dim clientSocket As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
+                Using clientSocket As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, System.Net.Sockets.SocketType.Stream, System.Net.Sockets.ProtocolType.Tcp)
                 clientSocket.Connect(endPoint)
 
                 bytesReceived = clientSocket.Receive(buffer)
@@ -88,6 +88,7 @@ Module ServerSettings
                 clientSocket.Close()
 
                 Return isConnected
+                End Using
             Catch ex As Exception
                 ' Nothing means unknown, kept apart from False.
                 Return Nothing
