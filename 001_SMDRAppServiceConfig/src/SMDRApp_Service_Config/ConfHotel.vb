@@ -91,13 +91,17 @@ Public Class ConfHotel
 
     Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
 
-        Dim xmlwrt As XmlTextWriter
+        Dim xmlwrt As XmlTextWriter = Nothing
 
         Me.Cursor = Cursors.WaitCursor
         Dim fPath As String = Application.StartupPath
 
+        ' An emptied field counts as 0 days, as in ConfServ.
+        If Convert.ToString(PurgeDbTextEdit.EditValue).Trim() = "" Then PurgeDbTextEdit.EditValue = "0"
+
         ' The whole file is rewritten with only the three elements below, so ReportHeader from the
         ' default file is not carried over.
+        Try
         xmlwrt = New XmlTextWriter(fPath + "\modhotel.xml", System.Text.Encoding.UTF8)
         xmlwrt.WriteStartDocument(True)
         xmlwrt.Formatting = Formatting.Indented
@@ -121,8 +125,10 @@ Public Class ConfHotel
         xmlwrt.WriteEndElement()
         xmlwrt.WriteEndDocument()
 
-        xmlwrt.Close()
-        Me.Cursor = Cursors.Default
+        Finally
+            If xmlwrt IsNot Nothing Then xmlwrt.Close()
+            Me.Cursor = Cursors.Default
+        End Try
         MessageBox.Show("Impostazioni salvate correttamente.", "INFO", MessageBoxButtons.OK)
         ' Restart the service after saving the configuration
         If Main.SMDRService IsNot Nothing AndAlso Main.SMDRService.Status = ServiceControllerStatus.Running Then

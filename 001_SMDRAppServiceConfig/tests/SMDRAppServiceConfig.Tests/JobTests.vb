@@ -247,6 +247,13 @@ Public Class JobTests
         Assert.True(Ctl(Of CheckBox)(g, "PurgeDbCheckBox").Checked)
         Assert.Equal("45", Ctl(Of Control)(g, "PurgeDbTextEdit").Text)
         Assert.True(Ctl(Of CheckBox)(g, "RoomManagementCheckBox").Checked)
+        ' A days field left empty is saved as 0 and the file stays whole.
+        Using a As New Answerer
+            Ctl(Of TextEdit)(g, "PurgeDbTextEdit").EditValue = ""
+            Run(g, "btnSave_Click")
+            Assert.Contains("Impostazioni salvate correttamente.", a.Messages)
+        End Using
+        Assert.Equal("0", Xml("modhotel.xml").Tables("configuration").Rows(0)("DBDaysToKeep"))
     End Sub
 
 End Class
