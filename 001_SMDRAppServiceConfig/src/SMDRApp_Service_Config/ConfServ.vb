@@ -324,8 +324,9 @@ Public Class ConfServ
                 Return False
             End If
 
-            val1 = CInt(Str.Substring(0, Str.IndexOf("-")))
-            val2 = CInt(Str.Substring(Str.IndexOf("-") + 1))
+            If Not Integer.TryParse(Str.Substring(0, Str.IndexOf("-")), val1) OrElse Not Integer.TryParse(Str.Substring(Str.IndexOf("-") + 1), val2) Then
+                Return False
+            End If
 
             'Se sono valori nulli o negativi esci
             If val1 <= 0 Or val2 <= 0 Then
@@ -337,8 +338,8 @@ Public Class ConfServ
             End If
         Else
             'Se è un valore singolo
-            Dim value As Integer = CInt(Str)
-            If value <= 0 Then
+            Dim value As Integer
+            If Not Integer.TryParse(Str, value) OrElse value <= 0 Then
                 Return False
             End If
 
