@@ -148,6 +148,7 @@ Public Class Main
             ' The field is cleared after each dialog, so every opening builds a fresh form.
             If ConfServ Is Nothing Then ConfServ = New ConfServ
             ConfServ.ShowDialog()
+            ConfServ.Dispose()
             ConfServ = Nothing
         End If
 
@@ -155,6 +156,7 @@ Public Class Main
             MessageBox.Show("Il file di configurazione non è correttamente configurato. Inserire i dati richiesti e salvare la configurazione.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
             If ConfServ Is Nothing Then ConfServ = New ConfServ
             ConfServ.ShowDialog()
+            ConfServ.Dispose()
             ConfServ = Nothing
             ' A second failed check ends the process with End; there is no third attempt.
             If Not checkConfiguration() Then
@@ -177,10 +179,11 @@ Public Class Main
 
         ' An empty display name is treated as service not found. The config dialog is reopened so
         ' the server name can be changed, then the lookup is retried once.
-        If SMDRService.DisplayName = "" Then
+        If Not IsServiceFound() Then
             MessageBox.Show("Errore durante l'individuazione del servizio.", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
             If ConfServ Is Nothing Then ConfServ = New ConfServ
             ConfServ.ShowDialog()
+            ConfServ.Dispose()
             ConfServ = Nothing
             Try
                 SMDRService = New ServiceController("SMDRAppSvc", ServerSettings.Prefix)
@@ -188,8 +191,9 @@ Public Class Main
                 MessageBox.Show(ex.Message)
             End Try
 
-            If SMDRService.DisplayName = "" Then
+            If Not IsServiceFound() Then
                 MessageBox.Show("Errore durante l'individuazione del servizio. Il programma verrà chiuso.", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                End
             End If
         End If
 
@@ -271,6 +275,14 @@ Public Class Main
         xmlFS.WriteEndDocument()
         xmlFS.Close()
     End Sub
+
+    Private Shared Function IsServiceFound() As Boolean
+        Try
+            Return SMDRService IsNot Nothing AndAlso SMDRService.DisplayName <> ""
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
 
     Private Sub UnhandledExceptionHandler(ByVal sender As Object, ByVal args As UnhandledExceptionEventArgs)
         Dim ex As Exception = DirectCast(args.ExceptionObject, Exception)
@@ -367,6 +379,7 @@ Public Class Main
         If checkConfiguration() Then
             If ConfServ Is Nothing Then ConfServ = New ConfServ
             ConfServ.ShowDialog()
+            ConfServ.Dispose()
             ConfServ = Nothing
         End If
     End Sub
@@ -387,6 +400,7 @@ Public Class Main
     Private Sub btnSetCosts_Click(sender As Object, e As EventArgs) Handles SetCostsButton.Click
         If ConfCosts Is Nothing Then ConfCosts = New ConfCosts
         ConfCosts.ShowDialog()
+        ConfCosts.Dispose()
         ConfCosts = Nothing
     End Sub
 
@@ -683,6 +697,7 @@ Public Class Main
     Private Sub btnSetModHotel_Click(sender As Object, e As EventArgs) Handles ModHotelButton.Click
         If ConfHotel Is Nothing Then ConfHotel = New ConfHotel
         ConfHotel.ShowDialog()
+        ConfHotel.Dispose()
         ConfHotel = Nothing
     End Sub
 
