@@ -27,6 +27,7 @@ Namespace Global.A
                 Dim resultTable As DataTable
 
                 totalSeconds = 0
+                TotalCost = 0
 
                 ' Emptied first so rows from a previous report never mix into this one.
                 reportData.Tables("reportCheckOut").Clear()
