@@ -51,8 +51,10 @@ Namespace Global.A
                         MessageBox.Show("Non si dispone dei permessi di accesso al file di datase.", "", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     End If
                 End If
+                connection.Close()
                 Return False
             Catch ex As Exception
+                connection.Close()
                 connection = Nothing
                 Return False
             End Try
