@@ -77,12 +77,13 @@ Public Class ConfigurationForm
             txtSvcIP.Text = ""
             txtSvcPort.Text = "3570"
 
-            Dim reg_key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Lansavo\\SMDRApp", True)
+            Dim reg_key As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\\Lansavo\\SMDRApp", False)
 
             If reg_key IsNot Nothing Then
                 txtDBPath.Text = CStr(reg_key.GetValue("DB_Path", ""))
                 txtSvcIP.Text = CStr(reg_key.GetValue("SVC_IP", ""))
                 txtSvcPort.Text = CStr(reg_key.GetValue("SVC_Port", "3570"))
+                reg_key.Close()
             End If
 
         End If
@@ -257,6 +258,7 @@ System.Net.Sockets.ProtocolType.Tcp)
 
             sock.Connect(endPoint)
 
+            Try
             Dim bytesCount As Integer = sock.Receive(bytesReceived)
             Dim Risposta As String = System.Text.Encoding.ASCII.GetString(bytesReceived, 0, bytesCount)
 
@@ -271,6 +273,10 @@ System.Net.Sockets.ProtocolType.Tcp)
                 sock.Close()
                 Return False
             End If
+            Catch
+                sock.Close()
+                Throw
+            End Try
 
             'chiudiamo la connessione
             sock.Shutdown(System.Net.Sockets.SocketShutdown.Both)
