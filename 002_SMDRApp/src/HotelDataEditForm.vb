@@ -96,6 +96,7 @@ Public Class HotelDataEditForm
             GridViewRoomsActLog.UpdateCurrentRow()
             Me.unsavedChanges = True
         End If
+        checkOutEditForm.Dispose()
         checkOutEditForm = Nothing
     End Sub
 
@@ -120,7 +121,7 @@ Public Class HotelDataEditForm
             Me.GridViewRoomsActLog.UpdateCurrentRow()
             ' Adding the row re-sorts the grid by CheckIn, so the new row's handle changes; this
             ' finds it again by its row object and refocuses it.
-            For index As Integer = 0 To GridViewRoomsActLog.DataRowCount
+            For index As Integer = 0 To GridViewRoomsActLog.DataRowCount - 1
                 If GridViewRoomsActLog.GetRow(index).Equals(row) Then
                     Me.GridViewRoomsActLog.FocusedRowHandle = index
                     Exit For
@@ -128,6 +129,7 @@ Public Class HotelDataEditForm
             Next
             Me.unsavedChanges = True
         End If
+        checkInOutsertForm.Dispose()
         checkInOutsertForm = Nothing
     End Sub
 
