@@ -154,6 +154,7 @@ Public Class HotelMaintenanceForm
         If _editForm.DialogResult = Windows.Forms.DialogResult.OK Then MessageBox.Show("Modifiche salvate correttamente.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Reset after each use, so every click builds a new editor for the extension selected at
         ' that moment.
+        _editForm.Dispose()
         _editForm = Nothing
 
         Call loadCmbData()
