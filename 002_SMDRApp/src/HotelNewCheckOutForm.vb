@@ -72,7 +72,11 @@ Public Class HotelNewCheckOutForm
                 ckiBefore = CDate(View.GetRowCellValue(row, "CheckIn"))
             Else
                 Valid = False
-                Msg = "La data di check in deve essere inferiore a " & View.GetRowCellValue(View.DataRowCount - 1, "CheckIn").ToString
+                If View.DataRowCount > 0 Then
+                    Msg = "La data di check in deve essere inferiore a " & View.GetRowCellValue(View.DataRowCount - 1, "CheckIn").ToString
+                Else
+                    Msg = "Nessun intervallo check in-check out esistente."
+                End If
             End If
 
             If Valid AndAlso ckoBefore.HasValue Then
