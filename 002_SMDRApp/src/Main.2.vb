@@ -76,7 +76,7 @@ Partial Public Class Main
     ' Maschera i numeri di telefono nel dataset prima di stamparlo
     Private Sub MaskDialNumbers()
         For Each row As DataRow In DatabaseDataSet.Calls.Rows
-            If Not row("DialNumber") Is Nothing Then
+            If Not row("DialNumber") Is Nothing AndAlso Not IsDBNull(row("DialNumber")) Then
                 If row("DialNumber") <> "Non Visibile" Then
                     If row("DialNumber").ToString.Length > 3 Then
                         Dim tmp As String = row("DialNumber")
