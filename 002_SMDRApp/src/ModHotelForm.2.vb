@@ -80,8 +80,9 @@ Partial Public Class ModHotelForm
         RaiseEvent updateDataEvent()
 
         ' The check-out window is refreshed only while it is open.
-        If hotelCheckOutFrm IsNot Nothing Then
-            hotelCheckOutFrm.updateData()
+        Dim checkOutFrm As CheckOutHistoryForm = hotelCheckOutFrm
+        If checkOutFrm IsNot Nothing AndAlso Not checkOutFrm.IsDisposed Then
+            checkOutFrm.updateData()
         End If
 
     End Sub
@@ -141,6 +142,7 @@ Partial Public Class ModHotelForm
                     Threading.Thread.Sleep(1000)
                 End Try
             Loop Until retry = False Or n = 0
+            If n = 0 Then MessageBox.Show(topEx1.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             ' Repaints between stages so progress stays visible during the waits.
             Me.Refresh()
@@ -158,6 +160,7 @@ Partial Public Class ModHotelForm
                     Threading.Thread.Sleep(1000)
                 End Try
             Loop Until retry = False Or n = 0
+            If n = 0 Then MessageBox.Show(topEx2.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Me.Refresh()
 
@@ -175,6 +178,7 @@ Partial Public Class ModHotelForm
                     Threading.Thread.Sleep(1000)
                 End Try
             Loop Until retry = False Or n = 0
+            If n = 0 Then MessageBox.Show(topEx3.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
             Me.Refresh()
         End SyncLock
