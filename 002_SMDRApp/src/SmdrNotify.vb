@@ -59,12 +59,14 @@ Public Class smdrNotify
 
         ' A new alert control is built per call, so settings never carry over between notices.
         Dim alerter As New AlertControl
+        Dim captionFont As New Font("Tahoma", 12, FontStyle.Bold)
+        Dim textFont As New Font("Tahoma", 12, FontStyle.Bold)
         With alerter
-            .AppearanceCaption.Font = New Font("Tahoma", 12, FontStyle.Bold)
+            .AppearanceCaption.Font = captionFont
             ' UseFont must be True or the Tahoma font assigned above is ignored.
             .AppearanceCaption.Options.UseFont = True
             .AppearanceCaption.Options.UseTextOptions = True
-            .AppearanceText.Font = New Font("Tahoma", 12, FontStyle.Bold)
+            .AppearanceText.Font = textFont
             .AppearanceText.Options.UseFont = True
             .AppearanceText.Options.UseTextOptions = True
             .AutoFormDelay = _intervalDelay
@@ -73,6 +75,15 @@ Public Class smdrNotify
         Dim title As String = _caption
         Dim body As String = _text
         Dim info As New AlertInfo(title, body)
+        AddHandler alerter.FormClosing, Sub(sender As Object, e As AlertFormClosingEventArgs)
+                                            ' The window that showed the alert may have been closed meanwhile.
+                                            If Not _frm.IsHandleCreated Then Return
+                                            _frm.BeginInvoke(New Action(Sub()
+                                                                            alerter.Dispose()
+                                                                            captionFont.Dispose()
+                                                                            textFont.Dispose()
+                                                                        End Sub))
+                                        End Sub
         alerter.Show(_frm, info)
     End Sub
 

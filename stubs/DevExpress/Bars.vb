@@ -521,6 +521,10 @@ Namespace DevExpress.XtraBars.Alerter
         End Sub
     End Class
 
+    Public Class AlertFormClosingEventArgs
+        Inherits EventArgs
+    End Class
+
     ''' <summary>Avviso: una piccola finestra in basso a destra dello schermo che si chiude da sé dopo AutoFormDelay ms.</summary>
     Public Class AlertControl
         Inherits Component
@@ -528,6 +532,7 @@ Namespace DevExpress.XtraBars.Alerter
         Public ReadOnly Property AppearanceText As New AppearanceObject
         Public Property AutoFormDelay As Integer = 7000
         Public ReadOnly Property Buttons As New List(Of AlertButton)
+        Public Event FormClosing As EventHandler(Of AlertFormClosingEventArgs)
 
         Public Function Show(ByVal owner As Form, ByVal info As AlertInfo) As Form
             Dim frm As New Form With {.Text = info.Caption, .FormBorderStyle = FormBorderStyle.FixedToolWindow, .ShowInTaskbar = False,
@@ -546,6 +551,7 @@ Namespace DevExpress.XtraBars.Alerter
                                         closer.Dispose()
                                         frm.Close()
                                     End Sub
+            AddHandler frm.FormClosing, Sub() RaiseEvent FormClosing(Me, New AlertFormClosingEventArgs)
             AddHandler frm.FormClosed, Sub() closer.Dispose()
             If owner IsNot Nothing AndAlso Not owner.IsDisposed Then frm.Show(owner) Else frm.Show()
             closer.Start()
