@@ -167,10 +167,10 @@ Public Module Module1
                     filename = SMDRAppSvc.DataFileName
                     filename += retry.ToString("D3")
                     ' FileMode.Append creates the file when it does not exist.
-                    With New FileStream(filename, FileMode.Append)
-                        .Write(data, 0, len)
-                        .Close()
-                    End With
+                    Using fs As New FileStream(filename, FileMode.Append)
+                        fs.Write(data, 0, len)
+                        fs.Close()
+                    End Using
                 Catch ex As Exception
                     SmdrAppSupport.Logger.WriteLog("ERRORE: PBXConn->writeData(): " & ex.Message, SmdrAppSupport.LogLevels.LevelDebug)
                     retry += 1
