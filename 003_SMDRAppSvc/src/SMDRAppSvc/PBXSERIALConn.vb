@@ -58,6 +58,10 @@ Public Class PBXSERIALConn
             ' And binds tighter than Or, so an Unstarted thread is started whether or not the port
             ' is open; a Stopped thread is only matched when the port is open.
             If COM.IsOpen And (getStatus.Contains("Stopped")) Or (getStatus.Contains("Unstarted")) Then
+                If getStatus.Contains("Stopped") Then
+                    PBXThread = New Thread(AddressOf listenToPBX)
+                    PBXThread.IsBackground = True
+                End If
                 PBXThread.Start()
             End If
         Else
@@ -172,7 +176,7 @@ Public Class PBXSERIALConn
             Case "8"
                 xdatalen = 8
             Case "4"
-                xdatalen = 4
+                xdatalen = 8
             Case "5"
                 xdatalen = 5
             Case "6"
@@ -272,14 +276,18 @@ Public Class PBXSERIALConn
 
             Catch ex As Exception
                 Logger.WriteLog("DEBUG: listenToPBX Exception: " & ex.Message, 4)
-                If Not COM Is Nothing Then
-                    If COM.IsOpen Then
-                        COM.Close()
+                SyncLock lockKill
+                    If PBXThread Is Thread.CurrentThread Then
+                        If Not COM Is Nothing Then
+                            If COM.IsOpen Then
+                                COM.Close()
+                            End If
+                        End If
+                        COM = Nothing
+                        PBXThread.Abort()
+                        PBXThread = Nothing
                     End If
-                End If
-                COM = Nothing
-                PBXThread.Abort()
-                PBXThread = Nothing
+                End SyncLock
                 Exit Do
             End Try
         Loop
