@@ -260,7 +260,7 @@ Public Class SMDRAppSvc
 
     Private Function parseStatus() As Boolean
         ' Or evaluates all three conditions. Stopping waits while any of them is busy.
-        Return mIPBXConnector.isWorking Or DataProcessor.Processing Or sentinelExecuting
+        Return (mIPBXConnector IsNot Nothing AndAlso mIPBXConnector.isWorking) Or DataProcessor.Processing Or sentinelExecuting
     End Function
 
     Protected Overrides Sub OnStop()
@@ -298,6 +298,7 @@ Public Class SMDRAppSvc
             ' A log level of 0 skips logger initialisation.
             If CDbl(srvLogLevel) > 0 AndAlso Not Logger.Initialize(CInt(srvLogLevel)) Then
                 Me.Stop()
+                Exit Sub
             End If
 
             ' The licence keys must be loaded before checkLicense validates them.
@@ -322,7 +323,10 @@ Public Class SMDRAppSvc
 
             If Not DEBUG Then
                 Dim sockRes As Boolean = CTRLSocket.Init(BindingIPStr, BindingPortStr)
-                If Not sockRes Then Me.Stop()
+                If Not sockRes Then
+                    Me.Stop()
+                    Exit Sub
+                End If
 
                 ' Check, purge and compact run once at startup, before the connector starts
                 ' receiving data.
@@ -531,6 +535,7 @@ Public Class SMDRAppSvc
                 If CRITICAL Then
 
                     Logger.WriteLog("INFO: Rilevato evento critico. Inizio prodedura di arresto servizio.", 2)
+                    sentinelExecuting = False
                     Me.Stop()
 
                 Else
