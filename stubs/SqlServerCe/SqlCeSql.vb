@@ -18,6 +18,10 @@ Namespace System.Data.SqlServerCe
         Private ReadOnly AddKey As New Regex("^\s*ALTER\s+TABLE\s+\[?(\w+)\]?\s+ADD\s+PRIMARY\s+KEY\s*\(([^)]*)\)\s*$", Opt)
         Private ReadOnly AlterColumn As New Regex("^\s*ALTER\s+TABLE\s+\S+\s+ALTER\s+COLUMN\b", Opt)
         Private ReadOnly Top As New Regex("^\s*SELECT\s+TOP\s*\(?\s*(\d+)\s*\)?\s", Opt)
+        ' The two INFORMATION_SCHEMA views the callers read, from SQLite's catalogue; a key added by ALTER TABLE is the index PK_<table>.
+        Private Const SchemaColumns As String = "(SELECT m.name AS TABLE_NAME, c.name AS COLUMN_NAME FROM sqlite_master m, pragma_table_info(m.name) c WHERE m.type = 'table')"
+        Private Const SchemaKeys As String = "(SELECT m.name AS TABLE_NAME, 'PRIMARY KEY' AS CONSTRAINT_TYPE FROM sqlite_master m WHERE m.type = 'table' AND " &
+            "(EXISTS (SELECT 1 FROM pragma_table_info(m.name) WHERE pk > 0) OR EXISTS (SELECT 1 FROM sqlite_master i WHERE i.type = 'index' AND i.name = 'PK_' || m.name)))"
 
         ''' <summary>Runs f; SQLite's errors come out as SqlCeException (a locked file as NativeError 25035).</summary>
         Friend Function Run(Of T)(f As Func(Of T)) As T
@@ -36,7 +40,7 @@ Namespace System.Data.SqlServerCe
         End Sub
 
         ''' <summary>T-SQL of the callers to SQLite: IDENTITY, ADD PRIMARY KEY, ALTER COLUMN, TOP,
-        ''' @@IDENTITY, 'True'/'False' against bit columns; parameter names go to lower case.</summary>
+        ''' @@IDENTITY, INFORMATION_SCHEMA, 'True'/'False' against bit columns; parameter names go to lower case.</summary>
         Friend Function Translate(sql As String) As String
             Dim s = If(sql, "")
             ' SQLite keeps its columns' types loose: changing a column to NOT NULL of the same type has no equivalent.
@@ -44,6 +48,8 @@ Namespace System.Data.SqlServerCe
             s = Identity.Replace(s, "INTEGER PRIMARY KEY AUTOINCREMENT")
             s = AddKey.Replace(s, "CREATE UNIQUE INDEX [PK_$1] ON [$1] ($2)")
             s = Regex.Replace(s, "@@IDENTITY", "last_insert_rowid()", Opt)
+            s = Regex.Replace(s, "\bINFORMATION_SCHEMA\.COLUMNS\b", SchemaColumns, Opt)
+            s = Regex.Replace(s, "\bINFORMATION_SCHEMA\.TABLE_CONSTRAINTS\b", SchemaKeys, Opt)
             s = Tokens.Replace(s, Function(m) If(m.Groups(2).Success, m.Groups(1).Value & If(m.Groups(2).Value.ToLowerInvariant() = "true", " 1", " 0"),
                                               If(m.Groups(3).Success, "@" & m.Groups(3).Value.ToLowerInvariant(), m.Value)))
             Dim t = Top.Match(s)

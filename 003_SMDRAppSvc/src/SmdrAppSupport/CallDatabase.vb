@@ -196,11 +196,15 @@ Partial Module DatabaseModule
                     LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->initDB() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
                     Return False
                 End If
+            Catch ex As SMDRAppSvc.DBBusyException
+                If dbConnection.State <> ConnectionState.Closed Then dbConnection.Close()
+                Throw
             Catch ex As Exception
                 LoggingHelpers.Logger.WriteLog("DEBUG: InitDB Exception: " & ex.Message, 4)
                 ' Clearing the connection means every other method fails until InitDatabase
                 ' succeeds again. Failures from DBCreateTables and the upgrade steps end up here,
                 ' because they throw plain exceptions.
+                If dbConnection.State <> ConnectionState.Closed Then dbConnection.Close()
                 dbConnection = Nothing
                 dbInitialized = False
                 Return False
@@ -1255,7 +1259,7 @@ Partial Module DatabaseModule
                         ' open, and the cutoff is inclusive. With the cutoff on day 5, an entry in
                         ' on day 1 and out on day 10 is kept, while one in on day 1 and out on day
                         ' 5 is deleted.
-                        Dim cmd As New SqlServerCe.SqlCeCommand("DELETE FROM [RoomsActLog] WHERE (CASE WHEN CheckOut IS NULL THEN CheckIn ELSE CheckOut END <= @Date) AND (Archived='True')", dbConnection)
+                        Dim cmd As New SqlServerCe.SqlCeCommand("DELETE FROM [RoomsActLog] WHERE (CASE WHEN CheckOut IS NULL THEN CheckIn ELSE CheckOut END <= @Date) AND (Archived='True')", dbConnection, SQLTrans)
                         Dim SQLparam1 As SqlServerCe.SqlCeParameter = Nothing
                         SQLparam1 = New SqlServerCe.SqlCeParameter("@Date", SqlDbType.DateTime)
                         cmd.Parameters.Add(SQLparam1)
@@ -1267,7 +1271,7 @@ Partial Module DatabaseModule
 
                         ' Reminders are aged by their start date and alerts by their own time, and
                         ' both use a strict cutoff, unlike the inclusive one above.
-                        cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [TimedReminders] WHERE (DateStart < @Date) AND (Archived = 1)", dbConnection)
+                        cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [TimedReminders] WHERE (DateStart < @Date) AND (Archived = 1)", dbConnection, SQLTrans)
                         SQLparam1 = New SqlServerCe.SqlCeParameter("@Date", SqlDbType.DateTime)
                         cmd.Parameters.Add(SQLparam1)
                         cmd.Parameters("@Date").Value = beforeDate
@@ -1276,7 +1280,7 @@ Partial Module DatabaseModule
                         intRetDel = cmd.ExecuteNonQuery()
                         LoggingHelpers.Logger.WriteLog("V-INFO: PurgeTimedReminders - Eliminati " & intRetDel & " record.", 3)
 
-                        cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [Alerts] WHERE (Datetime < @Date) AND (Archived = 1)", dbConnection)
+                        cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [Alerts] WHERE (Datetime < @Date) AND (Archived = 1)", dbConnection, SQLTrans)
                         SQLparam1 = New SqlServerCe.SqlCeParameter("@Date", SqlDbType.DateTime)
                         cmd.Parameters.Add(SQLparam1)
                         cmd.Parameters("@Date").Value = beforeDate
@@ -1407,13 +1411,13 @@ Partial Module DatabaseModule
                     "[Cost] [numeric](7,2) NULL, [TR] [int])", dbConnection, SQLTrans)
                 cmd.ExecuteNonQuery()
                 cmd = New SqlServerCe.SqlCeCommand("CREATE TABLE [Extensions]" & _
-                    "([Ext] [nvarchar](5) NOT NULL,[isGroup] [bit] NOT NULL)", dbConnection, SQLTrans)
+                    "([Ext] [nvarchar](5) NOT NULL PRIMARY KEY,[isGroup] [bit] NOT NULL)", dbConnection, SQLTrans)
                 cmd.ExecuteNonQuery()
                 cmd = New SqlServerCe.SqlCeCommand("CREATE TABLE [DBInfo]" & _
-                    "([Ver] [nvarchar](10) NOT NULL)", dbConnection, SQLTrans)
+                    "([Ver] [nvarchar](10) NOT NULL PRIMARY KEY)", dbConnection, SQLTrans)
                 cmd.ExecuteNonQuery()
                 cmd = New SqlServerCe.SqlCeCommand("CREATE TABLE [Rooms]" & _
-                    "([Ext] [nvarchar](5) NOT NULL,[Status] [int] NOT NULL,[CheckIn] [datetime] NULL)", dbConnection, SQLTrans)
+                    "([Ext] [nvarchar](5) NOT NULL PRIMARY KEY,[Status] [int] NOT NULL,[CheckIn] [datetime] NULL)", dbConnection, SQLTrans)
                 cmd.ExecuteNonQuery()
                 cmd = New SqlServerCe.SqlCeCommand("CREATE TABLE [RoomsActLog]([ID] [int] IDENTITY(1,1) PRIMARY KEY," & _
                     "[Ext] [nvarchar](5) NOT NULL," & _
@@ -1603,8 +1607,11 @@ Partial Module DatabaseModule
                     "[Email] [nvarchar](50) NULL, [Logo] [image] NULL)", dbConnection, SQLTrans)
                 cmd.ExecuteNonQuery()
 
-                cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [Rooms] ADD [CheckIn] [datetime] NULL", dbConnection, SQLTrans)
-                cmd.ExecuteNonQuery()
+                cmd = New SqlServerCe.SqlCeCommand("SELECT COUNT(*) FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = 'Rooms' AND COLUMN_NAME = 'CheckIn'", dbConnection, SQLTrans)
+                If CInt(cmd.ExecuteScalar()) = 0 Then
+                    cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [Rooms] ADD [CheckIn] [datetime] NULL", dbConnection, SQLTrans)
+                    cmd.ExecuteNonQuery()
+                End If
 
                 ' Aggiorno il numero di versione del database
                 cmd = New SqlServerCe.SqlCeCommand("UPDATE [DBInfo] SET Ver = @DBVER", dbConnection, SQLTrans)
@@ -1648,14 +1655,21 @@ Partial Module DatabaseModule
                 dbConnection.Open()
 
                 SQLTrans = dbConnection.BeginTransaction
-                Dim cmd As New SqlServerCe.SqlCeCommand("ALTER TABLE [Calls] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
-                cmd.ExecuteNonQuery()
+                Dim cmd As SqlServerCe.SqlCeCommand
+                If Not HasPrimaryKey("Calls", SQLTrans) Then
+                    cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [Calls] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
+                    cmd.ExecuteNonQuery()
+                End If
 
-                cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [RoomsActLog] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
-                cmd.ExecuteNonQuery()
+                If Not HasPrimaryKey("RoomsActLog", SQLTrans) Then
+                    cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [RoomsActLog] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
+                    cmd.ExecuteNonQuery()
+                End If
 
-                cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [TimedReminders] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
-                cmd.ExecuteNonQuery()
+                If Not HasPrimaryKey("TimedReminders", SQLTrans) Then
+                    cmd = New SqlServerCe.SqlCeCommand("ALTER TABLE [TimedReminders] ADD PRIMARY KEY (ID)", dbConnection, SQLTrans)
+                    cmd.ExecuteNonQuery()
+                End If
 
                 ' Aggiorno il numero di versione del database
                 cmd = New SqlServerCe.SqlCeCommand("UPDATE [DBInfo] SET Ver = @DBVER", dbConnection, SQLTrans)
@@ -1686,6 +1700,13 @@ Partial Module DatabaseModule
                 Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 4")
             End Try
 
+        End Function
+
+        Private Shared Function HasPrimaryKey(ByVal tableName As String, ByVal trans As SqlServerCe.SqlCeTransaction) As Boolean
+            Dim cmd As New SqlServerCe.SqlCeCommand("SELECT COUNT(*) FROM INFORMATION_SCHEMA.TABLE_CONSTRAINTS WHERE TABLE_NAME = @Table AND CONSTRAINT_TYPE = 'PRIMARY KEY'", dbConnection, trans)
+            cmd.Parameters.Add(New SqlServerCe.SqlCeParameter("@Table", SqlDbType.NVarChar))
+            cmd.Parameters("@Table").Value = tableName
+            Return CInt(cmd.ExecuteScalar()) > 0
         End Function
 
         ''' <summary>

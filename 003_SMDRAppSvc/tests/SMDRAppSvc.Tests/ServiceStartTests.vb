@@ -40,4 +40,17 @@ Public Class CallDatabaseTests
             Assert.Equal(6D, CDec(Rows(dir.Db, "SELECT [Ver] FROM [DBInfo]").Rows(0)(0)))
         End Using
     End Sub
+
+    ''' <summary>Un database della ver. 1, fatto da DB_Update_Ver1, sale alla 6 con tutti i passi di aggiornamento.</summary>
+    <Fact>
+    Public Sub OldDatabaseIsUpgradedToVersion6()
+        Using dir As New ServiceFolder()
+            Dim cs As String = "Data Source=""" & dir.Db & """"
+            Call New System.Data.SqlServerCe.SqlCeEngine(cs).CreateDatabase()
+            ServiceRun.SetShared(GetType(CallDatabase), "dbConnection", New System.Data.SqlServerCe.SqlCeConnection(cs))
+            GetType(CallDatabase).GetMethod("DB_Update_Ver1", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, Nothing)
+            Assert.True(CallDatabase.InitDatabase(dir.Db, {"200-209"}))
+            Assert.Equal(6D, CDec(Rows(dir.Db, "SELECT [Ver] FROM [DBInfo]").Rows(0)(0)))
+        End Using
+    End Sub
 End Class
