@@ -174,6 +174,7 @@ Friend Module LoggingHelpers
                     WriteLog("SMDR Service Log File - (SMDRSvc ver. " & SMDRAppSvc.SMDRAppSvc.getVersion & ")") 'Scrivi l'header sul nuovo file di log
                     WriteLog("DEBUG: OBJLog->cleanCycle() - File log archiviato: " & archLogFileName, LogLevels.LevelDebug)
                 Catch ex As Exception
+                    LastDate = Date.Now
                     Try
                         WriteLog("ERRORE: OBJLog->cleanCycle() - Errore durante la procedura di archiviazione del file di log.", LogLevels.LevelError)
                     Catch ex2 As Exception
@@ -192,7 +193,7 @@ Friend Module LoggingHelpers
             Dim found = ""
             Try
                 Dim LogLine As String
-                Dim srRead As StreamReader = New StreamReader(LogFileName)
+                Using srRead As StreamReader = New StreamReader(LogFileName)
                 Do
                     'Legge riga per riga
                     LogLine = srRead.ReadLine()
@@ -209,6 +210,7 @@ Friend Module LoggingHelpers
                     End If
                 Loop While (Not LogLine Is Nothing)
                 srRead.Close()
+                End Using
             Catch ex As Exception
                 'Blocco di codice da non eseguire mai, questa procedura è chiamata solo se il file esiste abbastanza sicuramente
 

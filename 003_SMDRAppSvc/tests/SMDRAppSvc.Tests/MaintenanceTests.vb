@@ -55,6 +55,12 @@ Public Class MaintenanceTests
             Assert.Contains("SMDR Service Log File", log)
             Assert.Contains("ERRORE: scritto", log)
             Assert.DoesNotContain("non scritto", log)
+            ' Il giorno cambia mentre current.log manca: l'archiviazione fallisce, lo registra e il log prosegue.
+            SetShared(GetType(Logger), "LastDate", yesterday)
+            File.Delete(r.Dir.Path & "Logs/current.log")
+            Logger.WriteLog("ERRORE: dopo", 1)
+            Assert.Contains("Errore durante la procedura di archiviazione del file di log.", r.Log())
+            Assert.Contains("ERRORE: dopo", r.Log())
         End Using
     End Sub
 
