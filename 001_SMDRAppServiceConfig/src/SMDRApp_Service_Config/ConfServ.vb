@@ -655,6 +655,7 @@ Public Class ConfServ
                 Key.SetValue("DB_Path", appDBPath, RegistryValueKind.String)
                 Key.SetValue("SVC_IP", ServerSettings.ServerAddress, RegistryValueKind.String)
                 Key.SetValue("SVC_Port", ServerSettings.ServerPort, RegistryValueKind.String)
+                Key.Close()
             End If
         Catch ex As Exception
         End Try
