@@ -107,7 +107,7 @@ Namespace Global.A
                     reportRow("tipoChiamata") = callType
 
                     Dim phoneNumber As String
-                    phoneNumber = callRow("DialNumber")
+                    phoneNumber = Convert.ToString(callRow("DialNumber"))
 
                     ' Masking replaces the last three characters, e.g. "0612345678" becomes
                     ' "0612345XXX". "Non Visibile" and numbers of three characters or fewer are
