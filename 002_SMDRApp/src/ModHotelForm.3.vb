@@ -322,6 +322,7 @@ Partial Public Class ModHotelForm
         End If
         ' The modal window is discarded after each use, so the next open starts from a new
         ' instance.
+        hotelDataFrm.Dispose()
         hotelDataFrm = Nothing
     End Sub
 
