@@ -60,6 +60,11 @@ Public Class PBXNETConn
             If getStatus().Contains("Stopped") Or getStatus().Contains("Unstarted") Then
                 'Avvio del thread di ascolto.
 
+                ' A thread that has run cannot be started again, so a stopped one is replaced.
+                If getStatus().Contains("Stopped") Then
+                    PBXThread = New Threading.Thread(AddressOf listenToPBX)
+                    PBXThread.IsBackground = True
+                End If
                 PBXThread.Start()
             End If
 
