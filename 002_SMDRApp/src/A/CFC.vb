@@ -27,6 +27,7 @@ Namespace Global.A
                 Dim resultTable As DataTable
 
                 totalSeconds = 0
+                TotalCost = 0
 
                 ' Emptied first so rows from a previous report never mix into this one.
                 reportData.Tables("reportCheckOut").Clear()
@@ -106,7 +107,7 @@ Namespace Global.A
                     reportRow("tipoChiamata") = callType
 
                     Dim phoneNumber As String
-                    phoneNumber = callRow("DialNumber")
+                    phoneNumber = Convert.ToString(callRow("DialNumber"))
 
                     ' Masking replaces the last three characters, e.g. "0612345678" becomes
                     ' "0612345XXX". "Non Visibile" and numbers of three characters or fewer are
