@@ -76,10 +76,10 @@ Partial Module DatabaseModule
                     LoggingHelpers.Logger.WriteLog("INFO: Versione database rilevata: " & DBver, 2)
 
                     ' Verifico se serve l'aggiornamento del database
-                    If (DBver > CDec(ResourceAccessor.DBVer.ToString())) Then
-                        LoggingHelpers.Logger.WriteLog("ERRORE: Versione del database errata. (ver. " & DBver & "; req. " & ResourceAccessor.DBVer.ToString, 1)
+                    If (DBver > CDec(My.Resources.DBVer.ToString())) Then
+                        LoggingHelpers.Logger.WriteLog("ERRORE: Versione del database errata. (ver. " & DBver & "; req. " & My.Resources.DBVer.ToString, 1)
                         Return False
-                    ElseIf DBver < CDec(ResourceAccessor.DBVer.ToString()) Then
+                    ElseIf DBver < CDec(My.Resources.DBVer.ToString()) Then
                         ' Il database va aggiornato, procedo
                         ' Aggiornamento alla ver. 2
                         If DBver = 1 Then
@@ -1389,7 +1389,7 @@ Partial Module DatabaseModule
 
         ''' <summary>
         ''' Creates the full current schema in one transaction and stamps it with
-        ''' ResourceAccessor.DBVer, so a new file never runs the upgrade steps. A table or column
+        ''' My.Resources.DBVer, so a new file never runs the upgrade steps. A table or column
         ''' added by a future DB_Update_VerN must also be added here, or new files will lack it
         ''' while their version says they have it. Failures are thrown, not returned. After a
         ''' rollback the empty file still exists, so the next start takes the existing-file path and
@@ -1447,7 +1447,7 @@ Partial Module DatabaseModule
                 cmd.Parameters.Add(SQLparam1)
                 ' DBInfo holds exactly this one row, and the upgrade steps update it without a
                 ' WHERE clause.
-                cmd.Parameters("@DBVer").Value = ResourceAccessor.DBVer.ToString()
+                cmd.Parameters("@DBVer").Value = My.Resources.DBVer.ToString()
                 cmd.ExecuteNonQuery()
 
                 SQLTrans.Commit()

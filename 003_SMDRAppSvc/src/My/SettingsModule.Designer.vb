@@ -1,13 +1,13 @@
-Namespace SmdrAppSupport
+Namespace My
     
     <Global.Microsoft.VisualBasic.HideModuleNameAttribute(),  _
      Global.System.Diagnostics.DebuggerNonUserCodeAttribute()>  _
-    Friend Module SettingsModule
+    Friend Module MySettingsProperty
         
         <Global.System.ComponentModel.Design.HelpKeywordAttribute("My.Settings")>  _
-        Friend ReadOnly Property Settings() As My.MySettings
+        Friend ReadOnly Property Settings() As Global.My.MySettings
             Get
-                Return My.MySettings.Default
+                Return Global.My.MySettings.Default
             End Get
         End Property
     End Module
