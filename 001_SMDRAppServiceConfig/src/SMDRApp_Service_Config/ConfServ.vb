@@ -105,22 +105,18 @@ Public Class ConfServ
 
     Private Sub ReadConfigFile()
 
-        ' The settings field names do not follow the boxes. ProxyUser feeds the PBX IP and
-        ' ProxyPassword the PBX port. CommandText feeds the user, DataFolder the password and
-        ' AuthToken the database path. btnSave_Click writes them back with the same pairing, so
-        ' change both places together.
         ServerNameBox.Text = ServerSettings.Prefix
         BindIpBox.Text = ServerSettings.ServerAddress
         BindPortBox.Text = ServerSettings.ServerPort
-        PbxIpBox.Text = ServerSettings.ProxyUser
-        PbxPortBox.Text = ServerSettings.ProxyPassword
-        PbxUserBox.Text = ServerSettings.CommandText
-        PbxPasswordBox.Text = ServerSettings.DataFolder
-        DbPathBox.Text = ServerSettings.AuthToken
+        PbxIpBox.Text = ServerSettings.PBXIP
+        PbxPortBox.Text = ServerSettings.PBXPort
+        PbxUserBox.Text = ServerSettings.PBXUser
+        PbxPasswordBox.Text = ServerSettings.PBXPassword
+        DbPathBox.Text = ServerSettings.DatabasePath
         ' When no connection type is stored, the whole block is skipped and the constructor
         ' defaults stay: network selected and serial controls disabled.
-        If ServerSettings.ProxyHost IsNot Nothing Then
-            If ServerSettings.ProxyHost = "SERIAL" Then
+        If ServerSettings.PBXConnectionType IsNot Nothing Then
+            If ServerSettings.PBXConnectionType = "SERIAL" Then
                 NetRadio.Checked = False
                 SerialRadio.Checked = True
                 PbxUserBox.Enabled = False
@@ -150,37 +146,37 @@ Public Class ConfServ
             ' A stored port that is not present on this machine is not applied, and the combo
             ' keeps the first detected port. The warning appears only when the stored type is
             ' serial.
-            If SerialPortCombo.Items.Contains(ServerSettings.OutputPath) Then
-                SerialPortCombo.Text = ServerSettings.OutputPath
+            If SerialPortCombo.Items.Contains(ServerSettings.PBXSerialPort) Then
+                SerialPortCombo.Text = ServerSettings.PBXSerialPort
             Else
-                If ServerSettings.ProxyHost = "SERIAL" Then
-                    MessageBox.Show("La porta seriale " & ServerSettings.OutputPath & " non esiste. Selezionarne un'altra e salvare le impostazioni", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                If ServerSettings.PBXConnectionType = "SERIAL" Then
+                    MessageBox.Show("La porta seriale " & ServerSettings.PBXSerialPort & " non esiste. Selezionarne un'altra e salvare le impostazioni", "", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 End If
             End If
-            SpeedCombo.Text = ServerSettings.UserName
-            DataBitsCombo.Text = ServerSettings.LogMessage
-            ParityCombo.Text = ServerSettings.ErrorText
-            StopBitsCombo.Text = ServerSettings.RegionName
+            SpeedCombo.Text = ServerSettings.PBXSerialSpeed
+            DataBitsCombo.Text = ServerSettings.PBXSerialDataLen
+            ParityCombo.Text = ServerSettings.PBXSerialParity
+            StopBitsCombo.Text = ServerSettings.PBXSerialStopBit
         End If
 
-        LogLevelCombo.Text = ServerSettings.StatusText
-        PurgeDbCheck.Checked = ServerSettings.IsEnabled
-        PurgeDbBox.EditValue = ServerSettings.RetryCount
-        PurgeLogsCheck.Checked = ServerSettings.IsDebugMode
-        PurgeLogsBox.EditValue = ServerSettings.TimeoutSeconds
-        LocalPrefixBox.Text = ServerSettings.ClientVersion
+        LogLevelCombo.Text = ServerSettings.LogLevelText
+        PurgeDbCheck.Checked = ServerSettings.AutoPurgeDB
+        PurgeDbBox.EditValue = ServerSettings.DBDaysToKeep
+        PurgeLogsCheck.Checked = ServerSettings.AutoPurgeLogs
+        PurgeLogsBox.EditValue = ServerSettings.LogsDaysToKeep
+        LocalPrefixBox.Text = ServerSettings.LocalPrefix
 
-        ' Reads as "(Arguments Is Nothing) = False", so the loop runs only when groups were
+        ' Reads as "(Groups Is Nothing) = False", so the loop runs only when groups were
         ' stored.
-        If ServerSettings.Arguments Is Nothing = False Then
-            For Each Str As String In ServerSettings.Arguments
+        If ServerSettings.Groups Is Nothing = False Then
+            For Each Str As String In ServerSettings.Groups
                 GroupsListBox.Items.Add(Str)
             Next
             ' With no selection, the SelectedIndexChanged handler keeps Remove disabled.
             GroupsListBox.SelectedIndex = -1
         End If
 
-        PrivacyMaskCheck.Checked = ServerSettings.IsActive
+        PrivacyMaskCheck.Checked = ServerSettings.PrivacyMask
 
     End Sub
 
@@ -213,7 +209,7 @@ Public Class ConfServ
                 End If
             Loop Until index < 0
         Else
-            fileDialog.InitialDirectory = ServerSettings.DisplayLabel
+            fileDialog.InitialDirectory = ServerSettings.AppFolder
             fileDialog.FileName = ""
         End If
 
@@ -265,9 +261,9 @@ Public Class ConfServ
     End Sub
 
     ''' <summary>
-    ''' Sets ServerSettings.IsVerbose, which btnSave_Click checks instead of the port text. The flag
+    ''' Sets ServerSettings.IsPbxPortValid, which btnSave_Click checks instead of the port text. The flag
     ''' changes only when focus leaves this box, so a loaded port that is never visited keeps
-    ''' whatever IsVerbose already held. An out-of-range value such as 70000 clears the box and
+    ''' whatever IsPbxPortValid already held. An out-of-range value such as 70000 clears the box and
     ''' leaves the flag False.
     ''' </summary>
     Private Sub txtBindPort_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PbxPortBox.Leave
@@ -275,33 +271,33 @@ Public Class ConfServ
         ' five.
         If PbxPortBox.Text.Replace("_", "") <> "" Then
             If CInt(PbxPortBox.Text.Replace("_", "")) < 1 Or CInt(PbxPortBox.Text.Replace("_", "")) > 65535 Then
-                ServerSettings.IsVerbose = False
+                ServerSettings.IsPbxPortValid = False
                 MessageBox.Show("Indicare un valore compreso tra 1 e 65535", "Valore non valido", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 PbxPortBox.Text = ""
                 PbxPortBox.Focus()
             Else
-                ServerSettings.IsVerbose = True
+                ServerSettings.IsPbxPortValid = True
             End If
         Else
-            ServerSettings.IsVerbose = False
+            ServerSettings.IsPbxPortValid = False
         End If
     End Sub
 
     ''' <summary>
-    ''' Same rule for the service port, using ServerSettings.IsCached, except that a rejected value
+    ''' Same rule for the service port, using ServerSettings.IsBindPortValid, except that a rejected value
     ''' stays in the box.
     ''' </summary>
     Private Sub txtPort_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindPortBox.Leave
         If BindPortBox.Text.Replace("_", "") <> "" Then
             If CInt(BindPortBox.Text.Replace("_", "")) < 1 Or CInt(BindPortBox.Text.Replace("_", "")) > 65535 Then
-                ServerSettings.IsCached = False
+                ServerSettings.IsBindPortValid = False
                 MessageBox.Show("Indicare un valore compreso tra 1 e 65535", "Valore non valido", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 BindPortBox.Focus()
             Else
-                ServerSettings.IsCached = True
+                ServerSettings.IsBindPortValid = True
             End If
         Else
-            ServerSettings.IsCached = False
+            ServerSettings.IsBindPortValid = False
         End If
     End Sub
 
@@ -393,7 +389,7 @@ Public Class ConfServ
                 PbxIpBox.Focus()
                 MessageBox.Show("Indicare l'indirizzo IP del centralino.", "ATTENZIONE", MessageBoxButtons.OK)
                 Exit Sub
-            ElseIf ServerSettings.IsVerbose = False Then
+            ElseIf ServerSettings.IsPbxPortValid = False Then
                 PbxPortBox.Focus()
                 MessageBox.Show("Indicare la porta in ascolto del centralino.", "ATTENZIONE", MessageBoxButtons.OK)
                 Exit Sub
@@ -415,7 +411,7 @@ Public Class ConfServ
             BindIpBox.Focus()
             MessageBox.Show("Indicare l'indirizzo IP su cui mettere in ascolto il servizio.", "ATTENZIONE", MessageBoxButtons.OK)
             Exit Sub
-        ElseIf ServerSettings.IsCached = False Then
+        ElseIf ServerSettings.IsBindPortValid = False Then
             BindPortBox.Focus()
             MessageBox.Show("Indicare la porta su cui mettere in ascolto il servizio.", "ATTENZIONE", MessageBoxButtons.OK)
             Exit Sub
@@ -518,7 +514,7 @@ Public Class ConfServ
         writer.WriteString(BindPortBox.Text)
         writer.WriteEndElement()
         writer.WriteStartElement("Timeout")
-        writer.WriteString(ServerSettings.DefaultTimeoutText)
+        writer.WriteString(ServerSettings.BindingTimeout)
         writer.WriteEndElement() 'Timeout
         writer.WriteEndElement() 'Binding
         writer.WriteEndElement() 'ServiceSettings
@@ -547,13 +543,13 @@ Public Class ConfServ
 
         writer.WriteStartElement("Debugging")
         writer.WriteStartElement("Debug")
-        writer.WriteString(ServerSettings.FlagText)
+        writer.WriteString(ServerSettings.DebugText)
         writer.WriteEndElement() ' Debug
         writer.WriteEndElement() ' Debugging
 
         writer.WriteStartElement("PBXSettings")
         writer.WriteStartElement("ConnectionType")
-        ' Written as "NET" or "SERIAL". ReadConfigFile only tests ProxyHost for "SERIAL", so
+        ' Written as "NET" or "SERIAL". ReadConfigFile only tests PBXConnectionType for "SERIAL", so
         ' anything else counts as network.
         writer.WriteString(IIf(NetRadio.Checked = True, "NET", "SERIAL"))
         writer.WriteEndElement() 'ConnectionType
@@ -616,29 +612,29 @@ Public Class ConfServ
         writer.WriteEndDocument()
         writer.Close()
 
-        ' This uses the same crossed pairing as ReadConfigFile. The database path goes only to the
-        ' registry through appDBPath, not back into AuthToken.
+        ' The database path goes only to the registry through appDBPath, not back into
+        ' DatabasePath.
         ServerSettings.ServerAddress = BindIpBox.Text
         ServerSettings.ServerPort = BindPortBox.Text
-        ServerSettings.ProxyUser = PbxIpBox.Text
-        ServerSettings.ProxyPassword = PbxPortBox.Text
-        ServerSettings.CommandText = PbxUserBox.Text
-        ServerSettings.DataFolder = PbxPasswordBox.Text
+        ServerSettings.PBXIP = PbxIpBox.Text
+        ServerSettings.PBXPort = PbxPortBox.Text
+        ServerSettings.PBXUser = PbxUserBox.Text
+        ServerSettings.PBXPassword = PbxPasswordBox.Text
         appDBPath = DbPathBox.Text
-        ServerSettings.StatusText = LogLevelCombo.Text
-        ServerSettings.ClientVersion = LocalPrefixBox.Text
-        ServerSettings.IsEnabled = PurgeDbCheck.Checked
-        ServerSettings.RetryCount = CInt(PurgeDbBox.EditValue)
-        ServerSettings.IsDebugMode = PurgeLogsCheck.Checked
-        ServerSettings.TimeoutSeconds = CInt(PurgeLogsBox.EditValue)
+        ServerSettings.LogLevelText = LogLevelCombo.Text
+        ServerSettings.LocalPrefix = LocalPrefixBox.Text
+        ServerSettings.AutoPurgeDB = PurgeDbCheck.Checked
+        ServerSettings.DBDaysToKeep = CInt(PurgeDbBox.EditValue)
+        ServerSettings.AutoPurgeLogs = PurgeLogsCheck.Checked
+        ServerSettings.LogsDaysToKeep = CInt(PurgeLogsBox.EditValue)
         ServerSettings.Prefix = Trim(ServerNameBox.Text)
 
         ' With no groups the upper bound is -1, which gives an empty array rather than Nothing.
-        ReDim ServerSettings.Arguments(GroupsListBox.Items.Count - 1)
+        ReDim ServerSettings.Groups(GroupsListBox.Items.Count - 1)
         Dim cnt1 As Integer = 0
         Dim Str As String
         For Each Str In GroupsListBox.Items
-            ServerSettings.Arguments(cnt1) = Str
+            ServerSettings.Groups(cnt1) = Str
             cnt1 = cnt1 + 1
         Next
 

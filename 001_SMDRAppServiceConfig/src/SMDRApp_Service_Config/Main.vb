@@ -414,117 +414,112 @@ Public Class Main
 
         If File.Exists(prgName & "\config.xml") Then
             Try
-                ServerSettings.DisplayLabel = Application.StartupPath.ToString
-                ServerSettings.DataStore = New DataSet
-                ServerSettings.DataStore.ReadXml(prgName & "\config.xml")
+                ServerSettings.AppFolder = Application.StartupPath.ToString
+                ServerSettings.ConfigDataSet = New DataSet
+                ServerSettings.ConfigDataSet.ReadXml(prgName & "\config.xml")
 
-                ServerSettings.Prefix = CType(ServerSettings.DataStore.Tables("ServiceSettings").Rows(0)("ServerName"), String)
-                ServerSettings.ServerAddress = CType(ServerSettings.DataStore.Tables("Binding").Rows(0)("IP"), String)
-                ServerSettings.ServerPort = CType(ServerSettings.DataStore.Tables("Binding").Rows(0)("Port"), String)
+                ServerSettings.Prefix = CType(ServerSettings.ConfigDataSet.Tables("ServiceSettings").Rows(0)("ServerName"), String)
+                ServerSettings.ServerAddress = CType(ServerSettings.ConfigDataSet.Tables("Binding").Rows(0)("IP"), String)
+                ServerSettings.ServerPort = CType(ServerSettings.ConfigDataSet.Tables("Binding").Rows(0)("Port"), String)
 
-                ' Property names don't match the columns they hold. PBX IP and Port go to
-                ' ProxyUser and ProxyPassword, and User and Password go to CommandText and
-                ' DataFolder. Match by column, not by name.
-                ServerSettings.ProxyUser = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("IP"), String)
-                ServerSettings.ProxyPassword = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("Port"), String)
+                ServerSettings.PBXIP = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("IP"), String)
+                ServerSettings.PBXPort = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("Port"), String)
 
-                ServerSettings.CommandText = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("User"), String)
-                ServerSettings.DataFolder = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("Password"), String)
+                ServerSettings.PBXUser = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("User"), String)
+                ServerSettings.PBXPassword = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("Password"), String)
 
                 ' Files without a ConnectionType column get fixed network and serial defaults.
                 ' When the column exists, all five serial columns must exist too, or the check
                 ' fails.
-                If ServerSettings.DataStore.Tables("PBXSettings").Columns.Contains("ConnectionType") Then
-                    ServerSettings.ProxyHost = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("ConnectionType"), String)
-                    ServerSettings.OutputPath = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("SerialPort"), String)
-                    ServerSettings.UserName = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("SerialSpeed"), String)
-                    ServerSettings.LogMessage = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("SerialDataLen"), String)
-                    ServerSettings.ErrorText = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("SerialParity"), String)
-                    ServerSettings.RegionName = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("SerialStopBit"), String)
+                If ServerSettings.ConfigDataSet.Tables("PBXSettings").Columns.Contains("ConnectionType") Then
+                    ServerSettings.PBXConnectionType = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("ConnectionType"), String)
+                    ServerSettings.PBXSerialPort = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("SerialPort"), String)
+                    ServerSettings.PBXSerialSpeed = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("SerialSpeed"), String)
+                    ServerSettings.PBXSerialDataLen = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("SerialDataLen"), String)
+                    ServerSettings.PBXSerialParity = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("SerialParity"), String)
+                    ServerSettings.PBXSerialStopBit = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("SerialStopBit"), String)
                 Else
-                    ServerSettings.ProxyHost = "NET"
-                    ServerSettings.OutputPath = ""
-                    ServerSettings.UserName = "19200"
-                    ServerSettings.LogMessage = "8"
-                    ServerSettings.ErrorText = "Nessuna"
-                    ServerSettings.RegionName = "1"
+                    ServerSettings.PBXConnectionType = "NET"
+                    ServerSettings.PBXSerialPort = ""
+                    ServerSettings.PBXSerialSpeed = "19200"
+                    ServerSettings.PBXSerialDataLen = "8"
+                    ServerSettings.PBXSerialParity = "Nessuna"
+                    ServerSettings.PBXSerialStopBit = "1"
                 End If
 
-                ServerSettings.AuthToken = CType(ServerSettings.DataStore.Tables("ServiceSettings").Rows(0)("Database"), String)
+                ServerSettings.DatabasePath = CType(ServerSettings.ConfigDataSet.Tables("ServiceSettings").Rows(0)("Database"), String)
 
-                ' A LogLevel outside 0 to 4 leaves StatusText unchanged.
-                Select Case CType(ServerSettings.DataStore.Tables("Logging").Rows(0)("LogLevel"), Integer)
+                ' A LogLevel outside 0 to 4 leaves LogLevelText unchanged.
+                Select Case CType(ServerSettings.ConfigDataSet.Tables("Logging").Rows(0)("LogLevel"), Integer)
                     Case 0
-                        ServerSettings.StatusText = "None"
+                        ServerSettings.LogLevelText = "None"
                     Case 1
-                        ServerSettings.StatusText = "Error"
+                        ServerSettings.LogLevelText = "Error"
                     Case 2
-                        ServerSettings.StatusText = "Info"
+                        ServerSettings.LogLevelText = "Info"
                     Case 3
-                        ServerSettings.StatusText = "Verbose"
+                        ServerSettings.LogLevelText = "Verbose"
                     Case 4
-                        ServerSettings.StatusText = "Debug"
+                        ServerSettings.LogLevelText = "Debug"
                 End Select
 
-                ' AutoPurgeDB, DBDaysToKeep, AutoPurgeLogs and LogsDaysToKeep go to IsEnabled,
-                ' RetryCount, IsDebugMode and TimeoutSeconds, in that order.
-                ServerSettings.IsEnabled = CType(ServerSettings.DataStore.Tables("Maintenance").Rows(0)("AutoPurgeDB"), Boolean)
-                ServerSettings.RetryCount = CType(ServerSettings.DataStore.Tables("Maintenance").Rows(0)("DBDaysToKeep"), Integer)
-                ServerSettings.IsDebugMode = CType(ServerSettings.DataStore.Tables("Maintenance").Rows(0)("AutoPurgeLogs"), Boolean)
-                ServerSettings.TimeoutSeconds = CType(ServerSettings.DataStore.Tables("Maintenance").Rows(0)("LogsDaysToKeep"), Integer)
+                ServerSettings.AutoPurgeDB = CType(ServerSettings.ConfigDataSet.Tables("Maintenance").Rows(0)("AutoPurgeDB"), Boolean)
+                ServerSettings.DBDaysToKeep = CType(ServerSettings.ConfigDataSet.Tables("Maintenance").Rows(0)("DBDaysToKeep"), Integer)
+                ServerSettings.AutoPurgeLogs = CType(ServerSettings.ConfigDataSet.Tables("Maintenance").Rows(0)("AutoPurgeLogs"), Boolean)
+                ServerSettings.LogsDaysToKeep = CType(ServerSettings.ConfigDataSet.Tables("Maintenance").Rows(0)("LogsDaysToKeep"), Integer)
 
-                ServerSettings.ClientVersion = CType(ServerSettings.DataStore.Tables("PBXSettings").Rows(0)("LocalPrefix"), String)
+                ServerSettings.LocalPrefix = CType(ServerSettings.ConfigDataSet.Tables("PBXSettings").Rows(0)("LocalPrefix"), String)
 
-                ServerSettings.Arguments = Nothing
+                ServerSettings.Groups = Nothing
 
                 ' Group names come from the first column of the "Group" table when it exists,
-                ' otherwise from the "Group" column of each "Groups" row. Arguments stays Nothing
+                ' otherwise from the "Group" column of each "Groups" row. Groups stays Nothing
                 ' when there are no groups.
-                If Not ServerSettings.DataStore.Tables("Groups") Is Nothing Then
+                If Not ServerSettings.ConfigDataSet.Tables("Groups") Is Nothing Then
 
-                    If Not ServerSettings.DataStore.Tables("Group") Is Nothing Then
-                        If ServerSettings.DataStore.Tables("Group").Rows.Count > 0 Then
-                            For Each dr In ServerSettings.DataStore.Tables("Group").Rows
+                    If Not ServerSettings.ConfigDataSet.Tables("Group") Is Nothing Then
+                        If ServerSettings.ConfigDataSet.Tables("Group").Rows.Count > 0 Then
+                            For Each dr In ServerSettings.ConfigDataSet.Tables("Group").Rows
 
-                                If ServerSettings.Arguments Is Nothing Then
-                                    ServerSettings.Arguments = New String(0) {}
+                                If ServerSettings.Groups Is Nothing Then
+                                    ServerSettings.Groups = New String(0) {}
                                 Else
                                     ' Grows the array by one. With Length n the new upper bound is
                                     ' n, so Length becomes n+1 and the next line fills the last
                                     ' slot. Three rows give lengths 1, 2, 3.
-                                    ReDim Preserve ServerSettings.Arguments(ServerSettings.Arguments.Length)
+                                    ReDim Preserve ServerSettings.Groups(ServerSettings.Groups.Length)
                                 End If
 
-                                ServerSettings.Arguments(ServerSettings.Arguments.Length - 1) = dr(0).ToString
+                                ServerSettings.Groups(ServerSettings.Groups.Length - 1) = dr(0).ToString
 
                             Next
                         End If
                     Else
-                        For Each dr In ServerSettings.DataStore.Tables("Groups").Rows
+                        For Each dr In ServerSettings.ConfigDataSet.Tables("Groups").Rows
 
-                            If ServerSettings.Arguments Is Nothing Then
-                                ServerSettings.Arguments = New String(0) {}
+                            If ServerSettings.Groups Is Nothing Then
+                                ServerSettings.Groups = New String(0) {}
                             Else
-                                ReDim Preserve ServerSettings.Arguments(ServerSettings.Arguments.Length)
+                                ReDim Preserve ServerSettings.Groups(ServerSettings.Groups.Length)
                             End If
 
-                            ServerSettings.Arguments(ServerSettings.Arguments.Length - 1) = dr("Group").ToString
+                            ServerSettings.Groups(ServerSettings.Groups.Length - 1) = dr("Group").ToString
 
                         Next
                     End If
 
                 End If
 
-                ' Misc is optional; without it IsActive keeps its previous value.
-                If Not ServerSettings.DataStore.Tables("Misc") Is Nothing Then
-                    ServerSettings.IsActive = CType(ServerSettings.DataStore.Tables("Misc").Rows(0)("PrivacyMask"), Boolean)
+                ' Misc is optional; without it PrivacyMask keeps its previous value.
+                If Not ServerSettings.ConfigDataSet.Tables("Misc") Is Nothing Then
+                    ServerSettings.PrivacyMask = CType(ServerSettings.ConfigDataSet.Tables("Misc").Rows(0)("PrivacyMask"), Boolean)
                 End If
 
-                ServerSettings.FlagText = CType(ServerSettings.DataStore.Tables("Debugging").Rows(0)("Debug"), String)
-                ServerSettings.DefaultTimeoutText = CType(ServerSettings.DataStore.Tables("Binding").Rows(0)("Timeout"), String)
+                ServerSettings.DebugText = CType(ServerSettings.ConfigDataSet.Tables("Debugging").Rows(0)("Debug"), String)
+                ServerSettings.BindingTimeout = CType(ServerSettings.ConfigDataSet.Tables("Binding").Rows(0)("Timeout"), String)
                 ' These two are set True whatever the file holds.
-                ServerSettings.IsVerbose = True
-                ServerSettings.IsCached = True
+                ServerSettings.IsPbxPortValid = True
+                ServerSettings.IsBindPortValid = True
 
                 result = True
 

@@ -14,7 +14,7 @@ Public Class JobTests
     <Fact>
     Public Sub K1_FirstStart_SavesConfigAndCreatesCostPlan()
         Clean("config.xml", "costplan.xml", "license.xml")
-        Setting("Arguments") = Nothing
+        Setting("Groups") = Nothing
         Dim m As New Main
         Using a As New Answerer
             Drive(m, Function() Open(Of ConfServ)(Sub(f) FillAndSave(f, 3570)), Function() m.Visible)
@@ -41,7 +41,7 @@ Public Class JobTests
         Dim m As New Main
         Dim serial As Boolean
         Using a As New Answerer
-            Setting("Arguments") = Nothing
+            Setting("Groups") = Nothing
             FillAndSave(New ConfServ, 3570)
             Assert.True(Run(m, "checkConfiguration"))
             Dim f As New ConfServ
@@ -111,7 +111,7 @@ Public Class JobTests
         Dim seen As String = Nothing
         Try
             Using a As New Answerer
-                Setting("Arguments") = Nothing
+                Setting("Groups") = Nothing
                 FillAndSave(New ConfServ, PortOf(ctrl))
                 Dim costs As New ConfCosts
                 Run(costs, "ConfCosts_Load")

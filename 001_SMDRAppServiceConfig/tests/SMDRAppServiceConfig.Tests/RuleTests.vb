@@ -38,7 +38,7 @@ Public Class RuleTests
             Ctl(Of Control)(f, "PbxPortBox").Text = "70000"
             Run(f, "txtBindPort_Leave")
             Assert.Equal("", Ctl(Of Control)(f, "PbxPortBox").Text)
-            Assert.False(CBool(Setting("IsVerbose")))
+            Assert.False(CBool(Setting("IsPbxPortValid")))
             Ctl(Of Control)(f, "PbxIpBox").Text = "127.0.0.1"
             Run(f, "btnSave_Click")
             Assert.Equal({"Indicare un valore compreso tra 1 e 65535", "Indicare la porta in ascolto del centralino."}, a.Messages)

@@ -1,34 +1,34 @@
 Namespace App.ConnectionCheck
 Module ServerSettings
 
-    Public ProxyHost As String
-    Public ProxyUser As String
-    Public ProxyPassword As String
-    Public CommandText As String
-    Public DataFolder As String
-    Public OutputPath As String
-    Public UserName As String
-    Public LogMessage As String
-    Public ErrorText As String
-    Public RegionName As String
+    Public PBXConnectionType As String
+    Public PBXIP As String
+    Public PBXPort As String
+    Public PBXUser As String
+    Public PBXPassword As String
+    Public PBXSerialPort As String
+    Public PBXSerialSpeed As String
+    Public PBXSerialDataLen As String
+    Public PBXSerialParity As String
+    Public PBXSerialStopBit As String
     Public ServerAddress As String
     Public ServerPort As String
-    Public StatusText As String
-    Public AuthToken As String
-    Public ClientVersion As String
-    Public Arguments() As String
+    Public LogLevelText As String
+    Public DatabasePath As String
+    Public LocalPrefix As String
+    Public Groups() As String
     Public Prefix As String = ""
-    Public IsEnabled As Boolean
-    Public RetryCount As Integer
-    Public IsDebugMode As Boolean
-    Public TimeoutSeconds As Integer
-    Public DataStore As DataSet
-    Public IsVerbose As Boolean = False
-    Public DisplayLabel As String
-    Public IsCached As Boolean = False
-    Public FlagText As String = "False"
-    Public DefaultTimeoutText As String = "30"
-    Public IsActive As Boolean = True
+    Public AutoPurgeDB As Boolean
+    Public DBDaysToKeep As Integer
+    Public AutoPurgeLogs As Boolean
+    Public LogsDaysToKeep As Integer
+    Public ConfigDataSet As DataSet
+    Public IsPbxPortValid As Boolean = False
+    Public AppFolder As String
+    Public IsBindPortValid As Boolean = False
+    Public DebugText As String = "False"
+    Public BindingTimeout As String = "30"
+    Public PrivacyMask As Boolean = True
 
     Public Class ConnectionStatusChecker
 
