@@ -13,10 +13,10 @@ Public Class CTRLSocket
             serverThread = New Thread(AddressOf doListen)
             serverThread.IsBackground = True
             serverThread.Start()
-            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("INFO: Server in ascolto su " & listener.LocalEndpoint.ToString, 2)
+            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("INFO: Server in ascolto su " & listener.LocalEndpoint.ToString, SmdrAppSupport.LogLevels.LevelInfo)
             Return True
         Catch ex As Exception
-            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("ERRORE: CTRLSocket->Init() - " & ex.Message, 1)
+            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("ERRORE: CTRLSocket->Init() - " & ex.Message, SmdrAppSupport.LogLevels.LevelError)
             Return False
         End Try
     End Function
@@ -31,7 +31,7 @@ Public Class CTRLSocket
                 SMDRAppSvc.registerClient(newClient)
                 newClient.SendMessage("200 SMDR Service")
             Catch ex As Exception
-                SmdrAppSupport.LoggingHelpers.Logger.WriteLog("DEBUG: CTRLSocket->doListen() exception: " & ex.Message, 4)
+                SmdrAppSupport.LoggingHelpers.Logger.WriteLog("DEBUG: CTRLSocket->doListen() exception: " & ex.Message, SmdrAppSupport.LogLevels.LevelDebug)
             End Try
         End While
     End Sub
@@ -57,7 +57,7 @@ Public Class CTRLSocket
                 _sender.SendMessage("500 Comando non riconosciuto.")
             End If
         Catch ex As Exception
-            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("DEBUG: CTRLSocket->messageReceived() exception: " & ex.Message, 4)
+            SmdrAppSupport.LoggingHelpers.Logger.WriteLog("DEBUG: CTRLSocket->messageReceived() exception: " & ex.Message, SmdrAppSupport.LogLevels.LevelDebug)
         End Try
     End Sub
 

@@ -45,7 +45,7 @@ Public Class ConnectedClient
                 Me._readThread.Abort()
             End If
         Catch ex As Exception
-            Logger.WriteLog("DEBUG: CTRLSocket->ConnectedClient->Dispose() exception: " + ex.Message, 4)
+            Logger.WriteLog("DEBUG: CTRLSocket->ConnectedClient->Dispose() exception: " + ex.Message, LogLevels.LevelDebug)
         End Try
         _disposed = True
     End Sub
@@ -98,7 +98,7 @@ Public Class ConnectedClient
                     Exit Do
                 End If
             Catch ex As Exception
-                Logger.WriteLog("DEBUG: CTRLSocket->ConnectedClient->doRead() exception: (" + ex.GetType.ToString + ")" + ex.Message, 4)
+                Logger.WriteLog("DEBUG: CTRLSocket->ConnectedClient->doRead() exception: (" + ex.GetType.ToString + ")" + ex.Message, LogLevels.LevelDebug)
                 removeClient(Me)
             End Try
         Loop
@@ -117,7 +117,7 @@ Public Class ConnectedClient
             End SyncLock
             Me.lastAction = (Date.Now.Ticks)
         Catch ex As Exception
-            Logger.WriteLog("ERRORE: CTRLSocket->ConnectedClient->SendMessage() exception: " + ex.Message, 1)
+            Logger.WriteLog("ERRORE: CTRLSocket->ConnectedClient->SendMessage() exception: " + ex.Message, LogLevels.LevelError)
         End Try
     End Sub 'SendMessage
 

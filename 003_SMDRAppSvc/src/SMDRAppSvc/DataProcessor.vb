@@ -61,7 +61,7 @@ Public Class DataProcessor
             SyncLock TmpLock
                 If Not CallDatabase.IsInitialized Then
                     ' try to initialize database
-                    Logger.WriteLog("DEBUG: Tentativo di inizializzare il database " & _FullDBPath, 4)
+                    Logger.WriteLog("DEBUG: Tentativo di inizializzare il database " & _FullDBPath, LogLevels.LevelDebug)
                     Dim exitloop1 As Boolean = False
                     ' Up to 10 attempts, one second apart, while the database reports busy.
                     ' exitloop1 ends up True only if every attempt threw DBBusyException.
@@ -71,7 +71,7 @@ Public Class DataProcessor
 
                             If CallDatabase.InitDatabase(_FullDBPath, _GroupArr) Then
                                 ' successfully initialized database
-                                Logger.WriteLog("INFO: DBObj.InitDB() - Database inizializzato correttamente.", 2)
+                                Logger.WriteLog("INFO: DBObj.InitDB() - Database inizializzato correttamente.", LogLevels.LevelInfo)
                                 Dim exitloop2 As Boolean = False
                                 Dim retry2 As Integer = 10
 
@@ -117,7 +117,7 @@ Public Class DataProcessor
                     ' data will be processed.
                     If exitloop1 Then
                         ' failed to initialize database
-                        Logger.WriteLog("ERRORE: DBObj.InitDB() - Non è stato possibile inizializzare il database.", 1)
+                        Logger.WriteLog("ERRORE: DBObj.InitDB() - Non è stato possibile inizializzare il database.", LogLevels.LevelError)
                         CRITICAL = True
                         Exit Sub
                     End If
@@ -207,7 +207,7 @@ Public Class DataProcessor
                                     exitloop = False
 
                                 Catch ex As DBBusyException
-                                    Logger.WriteLog("DEBUG: DBBusyException. Retry n. " & retry, 4)
+                                    Logger.WriteLog("DEBUG: DBBusyException. Retry n. " & retry, LogLevels.LevelDebug)
                                     Threading.Thread.Sleep(1000)
                                     retry -= 1
                                     exitloop = True
@@ -219,7 +219,7 @@ Public Class DataProcessor
                             Loop
 
                             If exitloop Then
-                                Logger.WriteLog("ERRORE: Violazione di condivisione a livello di file. Il file potrebbe essere in uso in un altro processo. (" & DataFileName & ")", 4)
+                                Logger.WriteLog("ERRORE: Violazione di condivisione a livello di file. Il file potrebbe essere in uso in un altro processo. (" & DataFileName & ")", LogLevels.LevelDebug)
                             End If
 
 
@@ -286,7 +286,7 @@ Public Class DataProcessor
 
                                 If Not DuplicatedReg Then
                                     Logger.WriteLog(String.Format("INFO: Nuova reg.: {0} - {1,-15} - Numero: {2,-15} EXT: {3,5}  T: {4,5}  Costo: {5,5} TR: {6,2} CO: {7,2} Acc: {8}", _
-                                                      str1, str2, CallReg.DialNumber, CallReg.Ext, CallReg.Duration, CallReg.Cost, IIf(CallReg.IsTrunkCall, "SI", ""), CallReg.CentralOffice, CallReg.ACCCode), 2)
+                                                      str1, str2, CallReg.DialNumber, CallReg.Ext, CallReg.Duration, CallReg.Cost, IIf(CallReg.IsTrunkCall, "SI", ""), CallReg.CentralOffice, CallReg.ACCCode), LogLevels.LevelInfo)
 
                                     ' The insert is retried the same way. LastDBID takes the id
                                     ' returned by InsertCall, and the duplicate check reads it on
@@ -299,7 +299,7 @@ Public Class DataProcessor
                                             exitloop = False
 
                                         Catch ex As DBBusyException
-                                            Logger.WriteLog("DEBUG: DBBusyException. Retry n. " & retry, 4)
+                                            Logger.WriteLog("DEBUG: DBBusyException. Retry n. " & retry, LogLevels.LevelDebug)
                                             Threading.Thread.Sleep(1000)
                                             retry -= 1
                                             exitloop = True
@@ -310,7 +310,7 @@ Public Class DataProcessor
 
                                     Loop
 
-                                    Logger.WriteLog("DEBUG: Reg ID: " & LastDBID.ToString, 4)
+                                    Logger.WriteLog("DEBUG: Reg ID: " & LastDBID.ToString, LogLevels.LevelDebug)
 
                                     ' DBWriteException leaves this line in DataRaw and in the
                                     ' file. The handler below catches it, abandoning the rest of
@@ -320,7 +320,7 @@ Public Class DataProcessor
                                     End If
 
                                 Else
-                                    Logger.WriteLog("DEBUG: Duplicated registration detected. Skipped.", 4)
+                                    Logger.WriteLog("DEBUG: Duplicated registration detected. Skipped.", LogLevels.LevelDebug)
                                 End If
 
                             End If
@@ -349,7 +349,7 @@ Public Class DataProcessor
                                 ' A failed rewrite is only logged and processing continues from
                                 ' memory. The file may then still hold lines already stored until
                                 ' a later rewrite succeeds.
-                                Logger.WriteLog("ERRORE: DataProcessor->ProcessData() - Scrittura del file di dati non riuscita.", 1)
+                                Logger.WriteLog("ERRORE: DataProcessor->ProcessData() - Scrittura del file di dati non riuscita.", LogLevels.LevelError)
 
                             End Try
 
@@ -364,12 +364,12 @@ Public Class DataProcessor
                     Catch ex As BadDataTypeException
                         ' A wrong data type deletes the whole file, including lines not yet read,
                         ' and sets CRITICAL.
-                        Logger.WriteLog("ERRORE: Il tipo di dati non è corretto. Per le centrali Panasonic il tipo corretto è il TypeA.", 1)
+                        Logger.WriteLog("ERRORE: Il tipo di dati non è corretto. Per le centrali Panasonic il tipo corretto è il TypeA.", LogLevels.LevelError)
                         If File.Exists(fi.FullName) Then
                             Try
                                 fi.Delete()
                             Catch ex2 As Exception
-                                Logger.WriteLog("ERRORE: DataProcessor->ProcessData() - Errore durante la cancellazione del file di dati.", 1)
+                                Logger.WriteLog("ERRORE: DataProcessor->ProcessData() - Errore durante la cancellazione del file di dati.", LogLevels.LevelError)
                             End Try
                         End If
 
@@ -378,10 +378,10 @@ Public Class DataProcessor
                     Catch ex As DBWriteException
                         ' The current line is still in the file; the rest of the file waits for
                         ' the next pass.
-                        Logger.WriteLog("ERRORE: " & ex.Message, 1)
+                        Logger.WriteLog("ERRORE: " & ex.Message, LogLevels.LevelError)
 
                     Catch ex As Exception
-                        Logger.WriteLog("ERRORE: DataProcessor->ProcessData() Exception: " & ex.Message, 1)
+                        Logger.WriteLog("ERRORE: DataProcessor->ProcessData() Exception: " & ex.Message, LogLevels.LevelError)
 
                     End Try
 
@@ -446,7 +446,7 @@ Public Class DataProcessor
                         ' 52-55, duration 57-64, account code 66-75, TR flag 77-79.
                         DataString = DataString.Substring(i)
 
-                        Logger.WriteLog("DEBUG: Processing: (" & i & "," & DataString.Length & ") [" & DataString & "]", 4)
+                        Logger.WriteLog("DEBUG: Processing: (" & i & "," & DataString.Length & ") [" & DataString & "]", LogLevels.LevelDebug)
 
                         ' check datatype
                         If Not func_chkDatatype(DataString) Then
@@ -491,30 +491,30 @@ Public Class DataProcessor
                                     Case "CHECK IN" ' attività check-in
                                         If CallDatabase.RegisterCheckIn(ext, CDate(Times & " " & Timem)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                         End If
 
                                     Case "CHECK OUT" ' attività check-out
                                         If CallDatabase.RegisterCheckOut2(ext, CDate(Times & " " & Timem)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                         End If
 
                                     Case "TIMED REMINDER/START" ' attività timed reminder start
                                         If CallDatabase.RegisterTimedReminder2(ext, CDate(Times & " " & Timem)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                         End If
 
@@ -527,10 +527,10 @@ Public Class DataProcessor
                                         cres = CallDatabase.UpdateTimedReminderStatus2(ext, CDate(Times & " " & Timem), 1)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                         End If
 
@@ -539,19 +539,19 @@ Public Class DataProcessor
                                         cres = CallDatabase.UpdateTimedReminderStatus2(ext, CDate(Times & " " & Timem), 2)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                             ' The value returned by the status update is passed on
                                             ' to the alert.
                                             If CallDatabase.InsertAlert(CDate(Times & " " & Timem), 2, 0, ext, "Sveglia non risposta.", CInt(cres)) Then
-                                                Logger.WriteLog("INFO: New Hotel Act.: New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                                Logger.WriteLog("INFO: New Hotel Act.: New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                             Else
-                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                             End If
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                         End If
 
@@ -562,18 +562,18 @@ Public Class DataProcessor
 
                                             If CallDatabase.UpdateRoomStatus2(ext) Then
                                                 _PostCallDue = True
-                                                Logger.WriteLog("INFO: New Hotel Act.: Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                                Logger.WriteLog("INFO: New Hotel Act.: Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                                 If CallDatabase.InsertAlert(CDate(Times & " " & Timem), 0, 1, ext, "Camera pronta.", -1) Then
-                                                    Logger.WriteLog("INFO: New Hotel Act.: New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 2)
+                                                    Logger.WriteLog("INFO: New Hotel Act.: New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
                                                 Else
-                                                    Logger.WriteLog("ERRORE: Hotel mod. - Act. New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                                    Logger.WriteLog("ERRORE: Hotel mod. - Act. New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                                 End If
 
                                             Else
-                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", 1)
+                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
 
                                             End If
                                         End If
@@ -585,7 +585,7 @@ Public Class DataProcessor
                             Exit For
                         End If
 
-                        Logger.WriteLog("DEBUG: Group check: " & isGr.ToString, 4)
+                        Logger.WriteLog("DEBUG: Group check: " & isGr.ToString, LogLevels.LevelDebug)
 
                         Dim prefix As String = ""
 
@@ -771,7 +771,7 @@ Public Class DataProcessor
                             'END chiamata in uscita
 
                             If CallReg.Type2 = Type2.SCONOSCIUTA Then
-                                Logger.WriteLog("DEBUG: Chiamata sconosciuta. DialNumber: " & dialnumber, 4)
+                                Logger.WriteLog("DEBUG: Chiamata sconosciuta. DialNumber: " & dialnumber, LogLevels.LevelDebug)
                             End If
 
                             If dur <> Nothing Then

@@ -104,7 +104,7 @@ Public Class PBXNETConn
                 End SyncLock
                 Return True
             Catch ex As Exception
-                LoggingHelpers.Logger.WriteLog("DEBUG: Heartbeat exception: " + ex.Message, 4)
+                LoggingHelpers.Logger.WriteLog("DEBUG: Heartbeat exception: " + ex.Message, LogLevels.LevelDebug)
                 Return False
             End Try
         End If
@@ -117,7 +117,7 @@ Public Class PBXNETConn
                     PBXsocket.Shutdown(SocketShutdown.Both)
                     PBXsocket.Close()
                 Catch ex As Exception
-                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn.kill()->Socket Exception: " + ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn.kill()->Socket Exception: " + ex.Message, LogLevels.LevelDebug)
                 Finally
                     ' The reference is cleared even if Shutdown or Close throws, so later calls
                     ' see Nothing.
@@ -129,7 +129,7 @@ Public Class PBXNETConn
                 Try
                     PBXThread.Abort()
                 Catch ex As Exception
-                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn.kill()->PBXThread Exception: " + ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn.kill()->PBXThread Exception: " + ex.Message, LogLevels.LevelDebug)
                 Finally
                     PBXThread = Nothing
                 End Try
@@ -198,7 +198,7 @@ Public Class PBXNETConn
 
                     'Appena passa da non-connesso a connesso:
                     If firstRun Then
-                        LoggingHelpers.Logger.WriteLog("DEBUG: Servizio in ascolto da pbx.", 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: Servizio in ascolto da pbx.", LogLevels.LevelDebug)
                         firstRun = False
                     End If
 
@@ -216,8 +216,8 @@ Public Class PBXNETConn
                     PBXCONNECTED = True
 
                     'Invio del pacchetto alla routine writeData.
-                    LoggingHelpers.Logger.WriteLog("DEBUG: RawData from PBX: " & vbCrLf & Encoding.ASCII.GetString(bytes, 0, bytesReceivedData), 4)
-                    LoggingHelpers.Logger.WriteLog("DEBUG: Data length: " + CStr(bytesReceivedData), 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: RawData from PBX: " & vbCrLf & Encoding.ASCII.GetString(bytes, 0, bytesReceivedData), LogLevels.LevelDebug)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: Data length: " + CStr(bytesReceivedData), LogLevels.LevelDebug)
                     ' Only the first bytesReceivedData bytes of the shared buffer are valid.
                     ' writeData runs before the next Receive overwrites them, and dataReady is
                     ' raised only after it returns.
@@ -227,7 +227,7 @@ Public Class PBXNETConn
                     RaiseEvent dataReady()
 
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn-->listenToPBX - Socket non inizializzato o non connesso.", 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: PBXConn-->listenToPBX - Socket non inizializzato o non connesso.", LogLevels.LevelDebug)
                     ' After a disconnect, sendHB returns False and start() kills instead of
                     ' restarting until init runs again.
                     PBXsocket = Nothing
@@ -239,16 +239,16 @@ Public Class PBXNETConn
                 ' Both branches end the same way, with kill() and leaving the loop. Only the log
                 ' text differs.
                 If ex.ErrorCode = 10004 Then
-                    LoggingHelpers.Logger.WriteLog("DEBUG: Chiusura forzata della connessione a PBX.", 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: Chiusura forzata della connessione a PBX.", LogLevels.LevelDebug)
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: listenToPBX SocketException: " + CStr(ex.ErrorCode) + " - " + ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: listenToPBX SocketException: " + CStr(ex.ErrorCode) + " - " + ex.Message, LogLevels.LevelDebug)
                 End If
 
                 'Errore durante la ricezione
                 kill()
                 Exit While
             Catch ex As Exception
-                LoggingHelpers.Logger.WriteLog("DEBUG: listenToPBX Exception: " + CStr(ex.Message), 4)
+                LoggingHelpers.Logger.WriteLog("DEBUG: listenToPBX Exception: " + CStr(ex.Message), LogLevels.LevelDebug)
 
                 'Altre Eccezioni (generiche).
                 kill()

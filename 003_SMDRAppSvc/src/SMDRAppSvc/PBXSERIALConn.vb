@@ -50,7 +50,7 @@ Public Class PBXSERIALConn
                 ' Unlike configureCOM, a failure to open here is not caught and reaches the
                 ' caller.
                 COM.Open()
-                Logger.WriteLog("DEBUG: Aperta connessione seriale: " & COM.PortName, 4)
+                Logger.WriteLog("DEBUG: Aperta connessione seriale: " & COM.PortName, LogLevels.LevelDebug)
             End If
         End If
 
@@ -89,17 +89,17 @@ Public Class PBXSERIALConn
             If (COM IsNot Nothing) Then
                 If (COM.IsOpen) Then
                     COM.Close()
-                    Logger.WriteLog("DEBUG: Chiusura connessione seriale: " & COM.PortName, 4)
+                    Logger.WriteLog("DEBUG: Chiusura connessione seriale: " & COM.PortName, LogLevels.LevelDebug)
                 End If
                 COM = Nothing
             End If
 
             If (Not PBXThread Is Nothing) Then
-                Logger.WriteLog("DEBUG: Killing PBXThread...", 4)
+                Logger.WriteLog("DEBUG: Killing PBXThread...", LogLevels.LevelDebug)
                 Try
                     PBXThread.Abort()
                 Catch ex As Exception
-                    Logger.WriteLog("DEBUG: PBXConn.kill()->PBXThread Exception: " & ex.Message, 4)
+                    Logger.WriteLog("DEBUG: PBXConn.kill()->PBXThread Exception: " & ex.Message, LogLevels.LevelDebug)
                 Finally
                     PBXThread = Nothing
                 End Try
@@ -209,12 +209,12 @@ Public Class PBXSERIALConn
         COM.DtrEnable = True
         COM.RtsEnable = True
 
-        Logger.WriteLog("DEBUG: COM Settings: " & COM.PortName & " " & COM.BaudRate.ToString & " " & COM.DataBits.ToString & " " & COM.Parity.ToString & " " & COM.StopBits.ToString, 4)
+        Logger.WriteLog("DEBUG: COM Settings: " & COM.PortName & " " & COM.BaudRate.ToString & " " & COM.DataBits.ToString & " " & COM.Parity.ToString & " " & COM.StopBits.ToString, LogLevels.LevelDebug)
 
         Try
             COM.Open()
         Catch ex As Exception
-            Logger.WriteLog("DEBUG: COM open exception: " & ex.Message, 4)
+            Logger.WriteLog("DEBUG: COM open exception: " & ex.Message, LogLevels.LevelDebug)
         End Try
     End Sub
 
@@ -236,7 +236,7 @@ Public Class PBXSERIALConn
                 If (COM.IsOpen) Then
 
                     If showConnectedMessage Then
-                        Logger.WriteLog("DEBUG: Servizio in ascolto da pbx.", 4)
+                        Logger.WriteLog("DEBUG: Servizio in ascolto da pbx.", LogLevels.LevelDebug)
                         showConnectedMessage = False
                     End If
 
@@ -263,8 +263,8 @@ Public Class PBXSERIALConn
                     lRawDataLen = COM.Read(RawData, 0, lLenToRead)
 
                     ' ASCII decoding is used only for the log; bytes above 127 show as "?".
-                    Logger.WriteLog("DEBUG: RawData from PBX: " & vbCrLf & Text.Encoding.ASCII.GetString(RawData, 0, lRawDataLen), 4)
-                    Logger.WriteLog("DEBUG: Data length: " & lRawDataLen, 4)
+                    Logger.WriteLog("DEBUG: RawData from PBX: " & vbCrLf & Text.Encoding.ASCII.GetString(RawData, 0, lRawDataLen), LogLevels.LevelDebug)
+                    Logger.WriteLog("DEBUG: Data length: " & lRawDataLen, LogLevels.LevelDebug)
 
                     ' Stored before the event is raised, so listeners see the new data.
                     Module1.writeData(RawData, lRawDataLen)
@@ -275,7 +275,7 @@ Public Class PBXSERIALConn
                 End If
 
             Catch ex As Exception
-                Logger.WriteLog("DEBUG: listenToPBX Exception: " & ex.Message, 4)
+                Logger.WriteLog("DEBUG: listenToPBX Exception: " & ex.Message, LogLevels.LevelDebug)
                 SyncLock lockKill
                     If PBXThread Is Thread.CurrentThread Then
                         If Not COM Is Nothing Then

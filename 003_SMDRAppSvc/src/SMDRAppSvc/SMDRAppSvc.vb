@@ -277,10 +277,10 @@ Public Class SMDRAppSvc
         ' The warning is written whenever all ten waits were used.
         If secs = 0 Then
             EvtLog.WriteEntry("Il servizio non ha risposto ed è stato arrestato forzatamente.", EventLogEntryType.Warning, EvLogId.StoppedByTimeout)
-            Logger.WriteLog("INFO: Il servizio non ha risposto ed è stato arrestato forzatamente.", 2)
+            Logger.WriteLog("INFO: Il servizio non ha risposto ed è stato arrestato forzatamente.", LogLevels.LevelInfo)
         End If
 
-        Logger.WriteLog("INFO: Servizio arrestato.", 2)
+        Logger.WriteLog("INFO: Servizio arrestato.", LogLevels.LevelInfo)
         EvtLog.WriteEntry("Servizio arrestato.", EventLogEntryType.Information, EvLogId.StoppedByUser)
 
 
@@ -339,7 +339,7 @@ Public Class SMDRAppSvc
                 _sentinel = New Timers.Timer(5000)
                 AddHandler _sentinel.Elapsed, AddressOf SentinelRoutine
                 'Write to Eventlog for service started.
-                Logger.WriteLog("INFO: Servizio avviato. (Ver. " & getVersion & ")", 2)
+                Logger.WriteLog("INFO: Servizio avviato. (Ver. " & getVersion & ")", LogLevels.LevelInfo)
                 EvtLog.WriteEntry("Servizio avviato. (Ver. " & getVersion & ")", EventLogEntryType.Information, EvLogId.Started)
                 mIPBXConnector.start()
                 _sentinel.Start() 'Start sentinel routine
@@ -534,7 +534,7 @@ Public Class SMDRAppSvc
 
                 If CRITICAL Then
 
-                    Logger.WriteLog("INFO: Rilevato evento critico. Inizio prodedura di arresto servizio.", 2)
+                    Logger.WriteLog("INFO: Rilevato evento critico. Inizio prodedura di arresto servizio.", LogLevels.LevelInfo)
                     sentinelExecuting = False
                     Me.Stop()
 
@@ -549,7 +549,7 @@ Public Class SMDRAppSvc
                         ' iFaultCtrl lets only the first failing tick write to the log and event
                         ' log. The first healthy tick clears it.
                         If Not iFaultCtrl Then
-                            Logger.WriteLog("ERRORE: Critical PBX Connnection state: " & mIPBXConnector.getStatus(), 1)
+                            Logger.WriteLog("ERRORE: Critical PBX Connnection state: " & mIPBXConnector.getStatus(), LogLevels.LevelError)
                         End If
 
                         If Not iFaultCtrl Then
@@ -582,13 +582,13 @@ Public Class SMDRAppSvc
                             If CInt(ticksPassed / 10000000) > CInt(connTimeout) Then
                                 Try
                                     cl.sendTimeoutMsg()
-                                    Logger.WriteLog("INFO: Client timeout (" & cl.getIP() & ")", 2)
+                                    Logger.WriteLog("INFO: Client timeout (" & cl.getIP() & ")", LogLevels.LevelInfo)
                                     removeClient(cl)
                                     ' At most one client is dropped per tick. Other timed-out
                                     ' clients are handled on the following ticks, 5 s apart.
                                     Exit For
                                 Catch ef As Exception
-                                    Logger.WriteLog("DEBUG: SentinelRoutine->timeoutHandler() exception: " & ef.Message, 4)
+                                    Logger.WriteLog("DEBUG: SentinelRoutine->timeoutHandler() exception: " & ef.Message, LogLevels.LevelDebug)
                                     Exit For
                                 End Try
                             End If
@@ -606,13 +606,13 @@ Public Class SMDRAppSvc
 
                         Dim ticksA As Long = DateTime.UtcNow.Ticks
 
-                        Logger.WriteLog("V-INFO: Inizio ciclo di manutenzione.", 3)
+                        Logger.WriteLog("V-INFO: Inizio ciclo di manutenzione.", LogLevels.LevelWarning)
                         _sentinelCounter = SENTINEL_CYCLES
 
                         Try
 
                             'Chiusura connessione PBX
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Chiusura connessione con PBX.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Chiusura connessione con PBX.", LogLevels.LevelDebug)
                             ' The connector gets up to 5 × 3 s = 15 s to finish its current work
                             ' before it is killed. The database is then checked, purged and
                             ' compacted with no connection writing to it.
@@ -628,50 +628,50 @@ Public Class SMDRAppSvc
                                 ' DataProcessor gets up to a further 15 s. After that, maintenance
                                 ' goes ahead even if it is still processing.
                                 While DataProcessor.Processing And counter_proc > 0
-                                    Logger.WriteLog("DEBUG: Ciclo di manutenzione: In attesa di DataProcessor (Count: " & counter_proc & ").", 4)
+                                    Logger.WriteLog("DEBUG: Ciclo di manutenzione: In attesa di DataProcessor (Count: " & counter_proc & ").", LogLevels.LevelDebug)
                                     Thread.Sleep(3000)
                                     counter_proc -= 1
                                 End While
                             End If
 
                             'Esegue checkLicense
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Controllo licenza.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Controllo licenza.", LogLevels.LevelDebug)
                             checkLicense()
 
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di controllo del database.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di controllo del database.", LogLevels.LevelDebug)
                             CheckDatabaseSubRoutine()
 
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di pulizia vecchi dati.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di pulizia vecchi dati.", LogLevels.LevelDebug)
                             PurgeSubRoutine()
 
                             ' Cleared before reinitialising, so InitPBXConn and InitDataProcessor
                             ' log their errors again for this cycle.
                             iFaultCtrl = False
 
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di compattazione del database.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Routine di compattazione del database.", LogLevels.LevelDebug)
                             ' Compacting after the purge lets the space freed by deleted rows be
                             ' reclaimed in the same cycle.
                             CompactDatabaseSubRoutine()
 
                             'Avvio connessione PBX
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Ripristino connessione con PBX.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Ripristino connessione con PBX.", LogLevels.LevelDebug)
                             InitPBXConn()
 
                             'Riavvio DataProcessor
-                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Ripristino DataProcessor.", 4)
+                            Logger.WriteLog("DEBUG: Ciclo di manutenzione: Ripristino DataProcessor.", LogLevels.LevelDebug)
                             InitDataProcessor()
 
                             Dim ticksB As Long = DateTime.UtcNow.Ticks
                             Dim timeditubi As Double = (ticksB - ticksA) / 10000000
 
-                            Logger.WriteLog("V-INFO: Ciclo di manutenzione: Ciclo terminato in " & String.Format("{0:N2}", timeditubi) & "s.", 3)
+                            Logger.WriteLog("V-INFO: Ciclo di manutenzione: Ciclo terminato in " & String.Format("{0:N2}", timeditubi) & "s.", LogLevels.LevelWarning)
 
                             ' The connector is started only after DataProcessor has been
                             ' reinitialised with it.
                             mIPBXConnector.start()
 
                         Catch ex As Exception
-                            Logger.WriteLog("ERRORE: Maintenance Cycle exception: " & ex.Message, 4)
+                            Logger.WriteLog("ERRORE: Maintenance Cycle exception: " & ex.Message, LogLevels.LevelDebug)
                         End Try
 
                     Else
@@ -689,7 +689,7 @@ Public Class SMDRAppSvc
                 End If
 
             Catch ex As Exception
-                Logger.WriteLog("DEBUG: Sentinel routine exception:" & ex.Message, 4)
+                Logger.WriteLog("DEBUG: Sentinel routine exception:" & ex.Message, LogLevels.LevelDebug)
             Finally
                 _sentinel.Start()
                 sentinelExecuting = False
@@ -708,7 +708,7 @@ Public Class SMDRAppSvc
             ' The round trip through text drops the time of day. It uses the current culture in
             ' both directions.
             currDate = CDate(DateTime.Now.ToShortDateString())
-            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeSubRoutine - CurrentDate set to " & currDate.Value.ToShortDateString.ToString(), 4)
+            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeSubRoutine - CurrentDate set to " & currDate.Value.ToShortDateString.ToString(), LogLevels.LevelDebug)
         Else
             Exit Sub
         End If
@@ -719,10 +719,10 @@ Public Class SMDRAppSvc
 
             ' For example, with DBDaysToKeep = 30 the cutoff is today's midnight minus 30 days.
             purgeDate = currDate.Value.AddDays(-1 * DBDaysToKeep)
-            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeDBSubRoutine - purgeDate set to " & purgeDate.ToString(), 4)
+            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeDBSubRoutine - purgeDate set to " & purgeDate.ToString(), LogLevels.LevelDebug)
 
             If Not CallDatabase.PurgeOldData2(purgeDate) Then
-                Logger.WriteLog("ERROR: AutoPurgeDB: Errore durante la routine di pulizia del database.", 1)
+                Logger.WriteLog("ERROR: AutoPurgeDB: Errore durante la routine di pulizia del database.", LogLevels.LevelError)
                 ' The event log gets one entry per run of failures. The next successful purge
                 ' clears the flag.
                 If Not iFaultDBErr Then EvtLog.WriteEntry("Errore durante la routine di pulizia del database", EventLogEntryType.Error, EvLogId.DBPurgeError)
@@ -735,7 +735,7 @@ Public Class SMDRAppSvc
         If autoPurgeLogs Then
 
             purgeDate = currDate.Value.AddDays(-1 * logsDaysToKeep)
-            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeLogsSubRoutine - purgeDate set to " & purgeDate.ToString(), 4)
+            Logger.WriteLog("DEBUG: SentinelRoutine->PurgeLogsSubRoutine - purgeDate set to " & purgeDate.ToString(), LogLevels.LevelDebug)
 
             Dim counter As Integer = 0
             Try
@@ -763,16 +763,16 @@ Public Class SMDRAppSvc
                         ' the cutoff day is kept.
                         If (formattedDate < purgeDate) Then
                             IO.File.Delete(appPath & "Logs\" & fl)
-                            Logger.WriteLog("V-INFO: PurgeLogs - Eliminato " & appPath & "Logs\" & fl, 3)
+                            Logger.WriteLog("V-INFO: PurgeLogs - Eliminato " & appPath & "Logs\" & fl, LogLevels.LevelWarning)
                             counter += 1
                         End If
                     End If
                 Next
 
-                Logger.WriteLog("V-INFO: PurgeLogs - Eliminati " & counter & " file di log.", 3)
+                Logger.WriteLog("V-INFO: PurgeLogs - Eliminati " & counter & " file di log.", LogLevels.LevelWarning)
                 iFaultLogsErr = False
             Catch ex As Exception
-                Logger.WriteLog("ERROR: SentinelRoutine->PurgeLogs: Exception: " & ex.Message, 1)
+                Logger.WriteLog("ERROR: SentinelRoutine->PurgeLogs: Exception: " & ex.Message, LogLevels.LevelError)
                 If Not iFaultLogsErr Then EvtLog.WriteEntry("Errore durante la routine di pulizia dei file di log.", EventLogEntryType.Error, EvLogId.LogPurgeError)
                 iFaultLogsErr = True
             End Try
@@ -784,9 +784,9 @@ Public Class SMDRAppSvc
         If ModHotelEnabled Then
             If ModHotelautoPurgeDB Then
                 purgeDate = currDate.Value.AddDays(-1 * ModHotelDBDaysToKeep)
-                Logger.WriteLog("DEBUG: SentinelRoutine->PurgeHotelDataSubRoutine - purgeDate set to " & purgeDate.ToString(), 4)
+                Logger.WriteLog("DEBUG: SentinelRoutine->PurgeHotelDataSubRoutine - purgeDate set to " & purgeDate.ToString(), LogLevels.LevelDebug)
                 If Not CallDatabase.PurgeOldHotelData2(purgeDate) Then
-                    Logger.WriteLog("ERROR: PurgeHotelDataSubRoutine: Errore durante la routine di pulizia del database.", 1)
+                    Logger.WriteLog("ERROR: PurgeHotelDataSubRoutine: Errore durante la routine di pulizia del database.", LogLevels.LevelError)
                 End If
             End If
         End If
@@ -795,13 +795,13 @@ Public Class SMDRAppSvc
 
     Private Sub CompactDatabaseSubRoutine()
         If Not CallDatabase.CompactDatabase() Then
-            Logger.WriteLog("ERROR: CompactDatabaseSubRoutine: Errore durante la routine di compattazione del database.", 1)
+            Logger.WriteLog("ERROR: CompactDatabaseSubRoutine: Errore durante la routine di compattazione del database.", LogLevels.LevelError)
         End If
     End Sub
 
     Private Sub CheckDatabaseSubRoutine()
         If Not CallDatabase.CheckAndRepairDatabase() Then
-            Logger.WriteLog("ERROR: CheckDatabaseSubRoutine: Errore durante la routine di controllo del database.", 1)
+            Logger.WriteLog("ERROR: CheckDatabaseSubRoutine: Errore durante la routine di controllo del database.", LogLevels.LevelError)
         End If
     End Sub
 
@@ -811,7 +811,7 @@ Public Class SMDRAppSvc
             mIPBXConnector.init(mConfigDataSet)
             Return True
         Catch ex As Exception
-            If Not iFaultCtrl Then Logger.WriteLog("ERRORE: SMDRAppSvc->initPBXConn() exception: " & ex.Message, 1)
+            If Not iFaultCtrl Then Logger.WriteLog("ERRORE: SMDRAppSvc->initPBXConn() exception: " & ex.Message, LogLevels.LevelError)
             mIPBXConnector.kill()
             Return False
         End Try
@@ -824,7 +824,7 @@ Public Class SMDRAppSvc
             DataProcessor.init(srvDB, grportati, PBXLocalPrefix, costplan, mIPBXConnector)
             Return True
         Catch ex As Exception
-            If Not iFaultCtrl Then Logger.WriteLog("ERRORE: SMDRAppSvc->initDataProcessor() exception: " & ex.Message, 1)
+            If Not iFaultCtrl Then Logger.WriteLog("ERRORE: SMDRAppSvc->initDataProcessor() exception: " & ex.Message, LogLevels.LevelError)
             Return False
         End Try
 
@@ -999,7 +999,7 @@ Public Class SMDRAppSvc
             result = True
 
         Catch ex As Exception
-            Logger.WriteLog("ERRORE: SMDRAppSvc->ReadModHotelConfig() exception: " & ex.Message, 1)
+            Logger.WriteLog("ERRORE: SMDRAppSvc->ReadModHotelConfig() exception: " & ex.Message, LogLevels.LevelError)
             result = False
         End Try
 

@@ -73,47 +73,47 @@ Partial Module DatabaseModule
                     ' Closed before the upgrades because each DB_Update_VerN opens dbConnection
                     ' itself.
                     dbConnection.Close()
-                    LoggingHelpers.Logger.WriteLog("INFO: Versione database rilevata: " & DBver, 2)
+                    LoggingHelpers.Logger.WriteLog("INFO: Versione database rilevata: " & DBver, LogLevels.LevelInfo)
 
                     ' Verifico se serve l'aggiornamento del database
                     If (DBver > CDec(My.Resources.DBVer.ToString())) Then
-                        LoggingHelpers.Logger.WriteLog("ERRORE: Versione del database errata. (ver. " & DBver & "; req. " & My.Resources.DBVer.ToString, 1)
+                        LoggingHelpers.Logger.WriteLog("ERRORE: Versione del database errata. (ver. " & DBver & "; req. " & My.Resources.DBVer.ToString, LogLevels.LevelError)
                         Return False
                     ElseIf DBver < CDec(My.Resources.DBVer.ToString()) Then
                         ' Il database va aggiornato, procedo
                         ' Aggiornamento alla ver. 2
                         If DBver = 1 Then
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 1 alla ver. 2.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 1 alla ver. 2.", LogLevels.LevelInfo)
                             If DB_Update_Ver2() Then DBver = 2
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", LogLevels.LevelInfo)
                         End If
 
                         ' Aggiornamento alla ver. 3
                         If DBver = 2 Then
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 2 alla ver. 3.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 2 alla ver. 3.", LogLevels.LevelInfo)
                             If DB_Update_Ver3() Then DBver = 3
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", LogLevels.LevelInfo)
                         End If
 
                         ' Aggiornamento alla ver. 4
                         If DBver = 3 Then
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 3 alla ver. 4.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 3 alla ver. 4.", LogLevels.LevelInfo)
                             If DB_Update_Ver4() Then DBver = 4
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", LogLevels.LevelInfo)
                         End If
 
                         ' Aggiornamento alla ver. 5
                         If DBver = 4 Then
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 4 alla ver. 5.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 4 alla ver. 5.", LogLevels.LevelInfo)
                             If DB_Update_Ver5() Then DBver = 5
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", LogLevels.LevelInfo)
                         End If
 
                         ' Aggiornamento alla ver. 6
                         If DBver = 5 Then
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 5 alla ver. 6.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database verrà aggiornato dalla ver. 5 alla ver. 6.", LogLevels.LevelInfo)
                             If DB_Update_Ver6() Then DBver = 6
-                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", 2)
+                            LoggingHelpers.Logger.WriteLog("INFO: Il database è stato aggiornato correttamente.", LogLevels.LevelInfo)
                         End If
                     End If
 
@@ -174,7 +174,7 @@ Partial Module DatabaseModule
                     ' Elimino i gruppi dalla tabella chiamate
                     cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [Calls] WHERE (Ext IN (SELECT Ext FROM Extensions WHERE (isGroup = 'True')))", dbConnection)
                     Dim intRetDel As Integer = cmd.ExecuteNonQuery()
-                    LoggingHelpers.Logger.WriteLog("DEBUG: InitDB->PurgeDB - Eliminati " & intRetDel & " record.", 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: InitDB->PurgeDB - Eliminati " & intRetDel & " record.", LogLevels.LevelDebug)
 
                     dbConnection.Close()
 
@@ -193,14 +193,14 @@ Partial Module DatabaseModule
                     ' Other SQL CE errors are logged and reported as False.
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->initDB() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->initDB() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Return False
                 End If
             Catch ex As SMDRAppSvc.DBBusyException
                 If dbConnection.State <> ConnectionState.Closed Then dbConnection.Close()
                 Throw
             Catch ex As Exception
-                LoggingHelpers.Logger.WriteLog("DEBUG: InitDB Exception: " & ex.Message, 4)
+                LoggingHelpers.Logger.WriteLog("DEBUG: InitDB Exception: " & ex.Message, LogLevels.LevelDebug)
                 ' Clearing the connection means every other method fails until InitDatabase
                 ' succeeds again. Failures from DBCreateTables and the upgrade steps end up here,
                 ' because they throw plain exceptions.
@@ -225,23 +225,23 @@ Partial Module DatabaseModule
                     ' Eseguo il check
                     If Not de.Verify() Then
                         ' Riparo il database
-                        LoggingHelpers.Logger.WriteLog("V-INFO: DBCheck - Rilevati errori nel database.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: DBCheck - Rilevati errori nel database.", LogLevels.LevelWarning)
                         Try
                             ' Passing Nothing as the connection string makes Repair work on the
                             ' same file in place.
                             de.Repair(Nothing, SqlServerCe.RepairOption.RecoverAllPossibleRows)
                         Catch ex As Exception
-                            LoggingHelpers.Logger.WriteLog("ERROE: Errore durante il tentativo di riparazione del database.", 1)
+                            LoggingHelpers.Logger.WriteLog("ERROE: Errore durante il tentativo di riparazione del database.", LogLevels.LevelError)
                             Return False
                         End Try
                     Else
-                        LoggingHelpers.Logger.WriteLog("V-INFO: DBCheck - Nessun errore rilevato nel database.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: DBCheck - Nessun errore rilevato nel database.", LogLevels.LevelWarning)
                         ' Tento di cancellare il file di log (debug)
                         Dim log_file = dbFilePath.Substring(0, dbFilePath.Length - 4) & ".log"
                         Try
                             IO.File.Delete(log_file)
                         Catch ex As Exception
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->CheckAndRepairDB() - Errore durante la cancellazione del file di log(" & ex.Message & ")", 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->CheckAndRepairDB() - Errore durante la cancellazione del file di log(" & ex.Message & ")", LogLevels.LevelDebug)
                         End Try
                     End If
                 End Using
@@ -249,7 +249,7 @@ Partial Module DatabaseModule
                 Return True
 
             Catch ex As Exception
-                LoggingHelpers.Logger.WriteLog("DEBUG: CheckAndRepairDB exception: " & ex.Message, 4)
+                LoggingHelpers.Logger.WriteLog("DEBUG: CheckAndRepairDB exception: " & ex.Message, LogLevels.LevelDebug)
                 Return False
             End Try
 
@@ -266,7 +266,7 @@ Partial Module DatabaseModule
                 de.Compact(Nothing)
                 Return True
             Catch ex As Exception
-                LoggingHelpers.Logger.WriteLog("DEBUG: CompactDB Exception: " & ex.Message, 4)
+                LoggingHelpers.Logger.WriteLog("DEBUG: CompactDB Exception: " & ex.Message, LogLevels.LevelDebug)
                 Return False
             End Try
         End Function
@@ -360,7 +360,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PushData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PushData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return CInt(0)
                     End If
                 Catch ex As Exception
@@ -418,7 +418,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->getCallByID() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->getCallByID() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return Nothing
                     End If
                 Catch ex As Exception
@@ -470,12 +470,12 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->checkExt() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->checkExt() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
                     If dbConnection.State <> ConnectionState.Closed Then dbConnection.Close()
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->checkExt() - Exception: " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->checkExt() - Exception: " & ex.Message, LogLevels.LevelDebug)
                     Return False
                 End Try
             End SyncLock
@@ -566,7 +566,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegCheckIn() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegCheckIn() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -640,7 +640,7 @@ Partial Module DatabaseModule
                         cmd.ExecuteNonQuery()
                     Else
                         ' qui non doveva essere stato trovato un check-in?
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterCheckOut - Warning, no check-in found (ext: " & room & ").", 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterCheckOut - Warning, no check-in found (ext: " & room & ").", LogLevels.LevelDebug)
                     End If
 
                     ' Status 2 is set only at check-out, here and at room creation above.
@@ -687,7 +687,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -757,7 +757,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->RegisterTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -809,7 +809,7 @@ Partial Module DatabaseModule
                         dbConnection.Close()
                         Return intTimedReminderID
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateTimedReminderStatus - No started timed reminder found (ext: " & room & ").", 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateTimedReminderStatus - No started timed reminder found (ext: " & room & ").", LogLevels.LevelDebug)
                         dbConnection.Close()
                         Return Nothing
                     End If
@@ -819,7 +819,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateTimedReminderStatus() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateTimedReminderStatus() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return 0
                     End If
                 Catch ex As Exception
@@ -859,12 +859,12 @@ Partial Module DatabaseModule
                             cmd.Prepare()
                             cmd.ExecuteNonQuery()
                         Else
-                            LoggingHelpers.Logger.WriteLog("INFO-V: Non è stato possibile mettere lo stato della camera a pronta perché la camera non si trova nello stato corretto. (Camera: " & room & " Stato: " & currentStatus & ").", 3)
+                            LoggingHelpers.Logger.WriteLog("INFO-V: Non è stato possibile mettere lo stato della camera a pronta perché la camera non si trova nello stato corretto. (Camera: " & room & " Stato: " & currentStatus & ").", LogLevels.LevelWarning)
                             dbConnection.Close()
                             Return False
                         End If
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateRoomStatus() - Unable to retrieve room status (ext: " & room & ").", 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateRoomStatus() - Unable to retrieve room status (ext: " & room & ").", LogLevels.LevelDebug)
                         dbConnection.Close()
                         Return False
                     End If
@@ -878,7 +878,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateRoomStatus() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UpdateRoomStatus() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -947,7 +947,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->insertNewAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->insertNewAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -994,10 +994,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveTimedReminder() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1040,10 +1040,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveAlert() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1086,10 +1086,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->ArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1132,10 +1132,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UnArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UnArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UnArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->UnArchiveCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1178,10 +1178,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteCheckOut() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1214,7 +1214,7 @@ Partial Module DatabaseModule
                         cmd.Prepare()
 
                         Dim intRetDel As Integer = cmd.ExecuteNonQuery()
-                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeDB - Eliminati " & intRetDel & " record.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeDB - Eliminati " & intRetDel & " record.", LogLevels.LevelWarning)
 
                         dbConnection.Close()
 
@@ -1226,10 +1226,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1267,7 +1267,7 @@ Partial Module DatabaseModule
                         cmd.Prepare()
 
                         Dim intRetDel As Integer = cmd.ExecuteNonQuery()
-                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeRoomsActLog - Eliminati " & intRetDel & " record.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeRoomsActLog - Eliminati " & intRetDel & " record.", LogLevels.LevelWarning)
 
                         ' Reminders are aged by their start date and alerts by their own time, and
                         ' both use a strict cutoff, unlike the inclusive one above.
@@ -1278,7 +1278,7 @@ Partial Module DatabaseModule
                         cmd.Prepare()
 
                         intRetDel = cmd.ExecuteNonQuery()
-                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeTimedReminders - Eliminati " & intRetDel & " record.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeTimedReminders - Eliminati " & intRetDel & " record.", LogLevels.LevelWarning)
 
                         cmd = New SqlServerCe.SqlCeCommand("DELETE FROM [Alerts] WHERE (Datetime < @Date) AND (Archived = 1)", dbConnection, SQLTrans)
                         SQLparam1 = New SqlServerCe.SqlCeParameter("@Date", SqlDbType.DateTime)
@@ -1287,7 +1287,7 @@ Partial Module DatabaseModule
                         cmd.Prepare()
 
                         intRetDel = cmd.ExecuteNonQuery()
-                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeAlerts - Eliminati " & intRetDel & " record.", 3)
+                        LoggingHelpers.Logger.WriteLog("V-INFO: PurgeAlerts - Eliminati " & intRetDel & " record.", LogLevels.LevelWarning)
 
                         SQLTrans.Commit()
                         dbConnection.Close()
@@ -1301,10 +1301,10 @@ Partial Module DatabaseModule
                             intTimeout -= 1
                             Threading.Thread.Sleep(1000)
                             If intTimeout = 0 Then
-                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldHotelData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                                LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldHotelData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             End If
                         Else
-                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldHotelData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                            LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->PurgeOldHotelData() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                             Return False
                         End If
                     Catch ex As Exception
@@ -1346,7 +1346,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteRoom() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteRoom() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -1377,7 +1377,7 @@ Partial Module DatabaseModule
                     If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                         Throw New SMDRAppSvc.DBBusyException
                     Else
-                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteAllRooms() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                        LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DeleteAllRooms() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                         Return False
                     End If
                 Catch ex As Exception
@@ -1461,7 +1461,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DBCreateTables() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DBCreateTables() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante la creazione del database.")
                 End If
             Catch ex As Exception
@@ -1513,7 +1513,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver1() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver1() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 1")
                 End If
             Catch ex As Exception
@@ -1574,7 +1574,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver2() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver2() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 2")
                 End If
             Catch ex As Exception
@@ -1633,7 +1633,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver3() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver3() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 3")
                 End If
             Catch ex As Exception
@@ -1691,7 +1691,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver4() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver4() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 4")
                 End If
             Catch ex As Exception
@@ -1761,7 +1761,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver5() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver5() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 5")
                 End If
             Catch ex As Exception
@@ -1825,7 +1825,7 @@ Partial Module DatabaseModule
                 If ex.NativeError = 25035 Then ' Il file è bloccato da un'altra applicazione
                     Throw New SMDRAppSvc.DBBusyException
                 Else
-                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver6() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, 4)
+                    LoggingHelpers.Logger.WriteLog("DEBUG: DBObj->DB_Update_Ver6() - SQLCE Exception " & ex.NativeError & ": " & ex.Message, LogLevels.LevelDebug)
                     Throw New System.Exception("Errore durante l'aggiornamento del database alla ver. 6")
                 End If
             Catch ex As Exception

@@ -46,7 +46,7 @@ Friend Module LoggingHelpers
         ''' <param name="logLevel">Livello di log con cui viene creato l'oggetto. Il valore di default è 1</param>
         ''' <returns>Restituisce True se l'inizializzazione è avvenuta con successo,
         ''' in caso di errore restituisce False</returns>
-        Public Shared Function Initialize(Optional logLevel As Integer = 1) As Boolean
+        Public Shared Function Initialize(Optional logLevel As Integer = LogLevels.LevelError) As Boolean
             ' WriteLog takes this same lock. Monitor locks are re-entrant on one thread, so
             ' calling it from inside this block does not deadlock.
             SyncLock LgLocker
@@ -66,9 +66,9 @@ Friend Module LoggingHelpers
                     CleanCycle()
 
                     'Scrivi una stringa di presentazione
-                    Logger.WriteLog("INFO: Sistema di logging in esecuzione.", 2)
+                    Logger.WriteLog("INFO: Sistema di logging in esecuzione.", LogLevels.LevelInfo)
                     ' This line is written only when the level is 4 or higher.
-                    Logger.WriteLog("DEBUG: OBJLog->LastDate set to " & LastDate.ToShortDateString, 4)
+                    Logger.WriteLog("DEBUG: OBJLog->LastDate set to " & LastDate.ToShortDateString, LogLevels.LevelDebug)
 
                     Return True
                 Catch ex As Exception
@@ -85,7 +85,7 @@ Friend Module LoggingHelpers
         ''' </summary>
         ''' <param name="logString">stringa da scrivere</param>
         ''' <param name="level">Livello a cui il messaggio deve essere scritto. Il valore di default è 0</param>
-        Public Shared Sub WriteLog(logString As String, Optional level As Integer = 0)
+        Public Shared Sub WriteLog(logString As String, Optional level As Integer = LogLevels.LevelNone)
             ' Level 0 turns off all logging. Otherwise a message is written when its level is at
             ' or below the current level. With level 2, messages of level 0, 1 and 2 are written
             ' and levels 3 and 4 are dropped.
