@@ -266,7 +266,7 @@ Public Class ConfServ
     ''' whatever IsPbxPortValid already held. An out-of-range value such as 70000 clears the box and
     ''' leaves the flag False.
     ''' </summary>
-    Private Sub txtBindPort_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PbxPortBox.Leave
+    Private Sub PbxPortBox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PbxPortBox.Leave
         ' "_" characters are removed so only the typed digits are parsed; the mask allows at most
         ' five.
         If PbxPortBox.Text.Replace("_", "") <> "" Then
@@ -287,7 +287,7 @@ Public Class ConfServ
     ''' Same rule for the service port, using ServerSettings.IsBindPortValid, except that a rejected value
     ''' stays in the box.
     ''' </summary>
-    Private Sub txtPort_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindPortBox.Leave
+    Private Sub BindPortBox_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BindPortBox.Leave
         If BindPortBox.Text.Replace("_", "") <> "" Then
             If CInt(BindPortBox.Text.Replace("_", "")) < 1 Or CInt(BindPortBox.Text.Replace("_", "")) > 65535 Then
                 ServerSettings.IsBindPortValid = False
@@ -701,13 +701,13 @@ Public Class ConfServ
     ''' An emptied box is put back to "0"; in VB, comparing a string with Nothing is also true for
     ''' "". Save then refuses 0 while the matching check box is ticked.
     ''' </summary>
-    Private Sub txtPurgeDB_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeDbBox.EditValueChanged
+    Private Sub PurgeDbBox_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeDbBox.EditValueChanged
         If Trim(PurgeDbBox.EditValue) = Nothing Then
             PurgeDbBox.EditValue = "0"
         End If
     End Sub
 
-    Private Sub txtPurgeLogs_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeLogsBox.EditValueChanged
+    Private Sub PurgeLogsBox_EditValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PurgeLogsBox.EditValueChanged
         If PurgeLogsBox.EditValue = Nothing Then
             PurgeLogsBox.EditValue = "0"
         End If

@@ -36,7 +36,7 @@ Public Class RuleTests
         Dim f As New ConfServ
         Using a As New Answerer
             Ctl(Of Control)(f, "PbxPortBox").Text = "70000"
-            Run(f, "txtBindPort_Leave")
+            Run(f, "PbxPortBox_Leave")
             Assert.Equal("", Ctl(Of Control)(f, "PbxPortBox").Text)
             Assert.False(CBool(Setting("IsPbxPortValid")))
             Ctl(Of Control)(f, "PbxIpBox").Text = "127.0.0.1"

@@ -86,11 +86,11 @@ Friend Module Ui
         Ctl(Of Control)(f, "PbxPasswordBox").Text = "segreta"
         Ctl(Of Control)(f, "PbxIpBox").Text = "127.0.0.1"
         Ctl(Of Control)(f, "PbxPortBox").Text = "2300"
-        Run(f, "txtBindPort_Leave")
+        Run(f, "PbxPortBox_Leave")
         Run(f, "btnGetName_Click")
         Ctl(Of Control)(f, "BindIpBox").Text = "127.0.0.1"
         Ctl(Of Control)(f, "BindPortBox").Text = CStr(bindPort)
-        Run(f, "txtPort_Leave")
+        Run(f, "BindPortBox_Leave")
         Ctl(Of Control)(f, "LogLevelCombo").Text = "Info"
         Ctl(Of Control)(f, "DbPathBox").Text = Path.Combine(Dir, "Data", "Database.sdf")
         Ctl(Of Control)(f, "LocalPrefixBox").Text = "06"
