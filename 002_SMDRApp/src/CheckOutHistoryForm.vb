@@ -19,7 +19,7 @@ Public Class CheckOutHistoryForm
 
         Me.HotelDataTableAdapter.Connection.ConnectionString = My.Settings.ConnectionString
         Try
-            ' If this fails, HotelData stays empty and printSocietyData later reports the error
+            ' If this fails, HotelData stays empty and FillCompanyData later reports the error
             ' when it reads Rows(0).
             Me.HotelDataTableAdapter.Fill(Me.DatabaseDataSet.HotelData)
 
@@ -130,7 +130,7 @@ Public Class CheckOutHistoryForm
 
         Me.Cursor = Cursors.WaitCursor
 
-        printSocietyData()
+        FillCompanyData()
 
         Dim room As String = GridViewChekOuts.GetFocusedRowCellValue("Room")
         Dim checkIn As Date = GridViewChekOuts.GetFocusedRowCellValue("CheckIn")
@@ -181,7 +181,7 @@ Public Class CheckOutHistoryForm
 
     End Sub
 
-    Private Sub printSocietyData()
+    Private Sub FillCompanyData()
 
         Try
 

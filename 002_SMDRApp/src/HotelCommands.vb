@@ -18,7 +18,7 @@ Public Module HotelCommands
     End Function
 
     ''' <summary>Archivia il check-out (RoomsActLog) con questo ID.</summary>
-    Public Function SetWakeUpIsExecuted(ByVal id As Integer) As Boolean
+    Public Function ArchiveCheckOut(ByVal id As Integer) As Boolean
         Return SendHotelCommands("ARCHIVECHECKOUT " & id)
     End Function
 
@@ -26,13 +26,13 @@ Public Module HotelCommands
     ''' Archivia l'avviso con questo ID; per l'avviso di una sveglia non risposta (tipo 0, refID =
     ''' ID della sveglia) archivia anche la sveglia, che così lascia la scheda della camera.
     ''' </summary>
-    Public Function RestoreWakeUpReminder(ByVal id As Integer, ByVal refID As Integer?, ByVal type As Short?) As Boolean
+    Public Function ArchiveAlert(ByVal id As Integer, ByVal refID As Integer?, ByVal type As Short?) As Boolean
         If type = 0 AndAlso refID > 0 Then Return SendHotelCommands("ARCHIVEALERT " & id, "ARCHIVETR " & refID)
         Return SendHotelCommands("ARCHIVEALERT " & id)
     End Function
 
     ''' <summary>Archivia la sveglia (TimedReminders) con questo ID.</summary>
-    Public Function RestoreTwicecallReminder(ByVal id As Integer) As Boolean
+    Public Function ArchiveTimedReminder(ByVal id As Integer) As Boolean
         Return SendHotelCommands("ARCHIVETR " & id)
     End Function
 
@@ -42,12 +42,12 @@ Public Module HotelCommands
     End Function
 
     ''' <summary>Toglie un interno dalle camere dell'hotel.</summary>
-    Public Function DgRemoveExt(ByVal ext As String) As Boolean
+    Public Function RemoveExtFromHotel(ByVal ext As String) As Boolean
         Return SendHotelCommands("REMOVEEXTFROMHOTEL " & ext)
     End Function
 
     ''' <summary>Toglie tutti gli interni dalle camere dell'hotel.</summary>
-    Public Function DgRemoveAllExt() As Boolean
+    Public Function RemoveAllExtsFromHotel() As Boolean
         Return SendHotelCommands("REMOVEALLEXTSFROMHOTEL")
     End Function
 
@@ -55,7 +55,7 @@ Public Module HotelCommands
     ''' Il servizio cancella i dati hotel archiviati fino alla data indicata e rinnova il timestamp
     ''' dei dati hotel.
     ''' </summary>
-    Public Function FixDb(ByVal purgeDate As Date) As Boolean
+    Public Function PurgeHotelData(ByVal purgeDate As Date) As Boolean
         Return SendHotelCommands("PURGEHOTELDATA " & purgeDate.ToBinary())
     End Function
 

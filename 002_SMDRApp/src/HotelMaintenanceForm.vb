@@ -87,14 +87,14 @@ Public Class HotelMaintenanceForm
                 tmp_dt = datePurge.DateTime
 
                 Call loadDataBind()
-                ' An exception here skips the remaining purges, FixDb and the combo reload. Purges
+                ' An exception here skips the remaining purges, PurgeHotelData and the combo reload. Purges
                 ' that already ran are not undone by this method.
                 Me.RoomsActLogTableAdapter.PurgeByDate(tmp_dt)
                 Me.TimedRemindersTableAdapter.PurgeByDate(tmp_dt)
                 Me.AlertsTableAdapter.PurgeByDate(tmp_dt)
 
                 'Eliminazione effettuata: aggiornamento dei dati
-                Call FixDb(tmp_dt)
+                Call PurgeHotelData(tmp_dt)
 
                 Call loadCmbData()
 
@@ -123,11 +123,11 @@ Public Class HotelMaintenanceForm
         Else
             Me.Cursor = Cursors.WaitCursor
             If chkSelAll.Checked Then
-                If DgRemoveAllExt() Then
+                If RemoveAllExtsFromHotel() Then
                     MessageBox.Show("Operazione conclusa con successo.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             Else
-                If DgRemoveExt(CStr(cmbDelExt.EditValue)) Then
+                If RemoveExtFromHotel(CStr(cmbDelExt.EditValue)) Then
                     MessageBox.Show("Operazione conclusa con successo.", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 End If
             End If

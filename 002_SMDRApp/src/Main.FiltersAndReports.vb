@@ -80,7 +80,7 @@ Partial Public Class Main
         End If
     End Sub
 
-    Private Sub gridResetFilters_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butApplicaFiltro.ItemClick
+    Private Sub butApplicaFiltro_ItemClick(ByVal sender As Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles butApplicaFiltro.ItemClick
         Cursor = Cursors.WaitCursor
         gridUpdateHeaderFilters()
         ' Reset becomes available once filters are applied and is disabled again after a reset.
@@ -101,18 +101,18 @@ Partial Public Class Main
 
         ' The date filter is rebuilt only when a date editor changed. The flags are cleared here,
         ' so filterGrid runs once per change.
-        If _isStartDateEnabled Then
+        If _startDateChanged Then
             If Not dataDa.EditValue Is Nothing Then
                 _startDate = CDate(dataDa.EditValue)
             Else
                 _startDate = Nothing
             End If
 
-            _isStartDateEnabled = False
+            _startDateChanged = False
             _updateFilter = True
         End If
 
-        If _isEndDateEnabled Then
+        If _endDateChanged Then
             ' CStr(Nothing) is an empty string, so both an empty and a Nothing end date clear
             ' _endDate.
             If CStr(DataA.EditValue) <> String.Empty Then
@@ -120,7 +120,7 @@ Partial Public Class Main
             Else
                 _endDate = Nothing
             End If
-            _isEndDateEnabled = False
+            _endDateChanged = False
             _updateFilter = True
         End If
 
@@ -223,17 +223,17 @@ Partial Public Class Main
     Private Sub resetDates()
         If Not _endDate Is Nothing Then
             DataA.EditValue = String.Empty
-            _isEndDateEnabled = True
+            _endDateChanged = True
         End If
 
         If Not _startDate Is Nothing Then
             If DateTime.Now.ToShortDateString() <> _startDate Then
                 dataDa.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
-                _isStartDateEnabled = True
+                _startDateChanged = True
             End If
         Else
             dataDa.EditValue = DateTime.Now.ToShortDateString() & " 00:00"
-            _isStartDateEnabled = True
+            _startDateChanged = True
         End If
 
         checkEntranti.EditValue = True
@@ -458,18 +458,18 @@ Partial Public Class Main
     ''' Raises the start-date flag when the start date is cleared or differs from the one last
     ''' applied. The filter itself is applied later by gridUpdateHeaderFilters.
     ''' </summary>
-    Private Sub isAtLeastOneDateSelected(ByVal sender As Object, ByVal e As EventArgs) Handles dataDa.EditValueChanged
+    Private Sub dataDa_EditValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles dataDa.EditValueChanged
         If Not dataDa.EditValue Is Nothing Then
             If Not _startDate Is Nothing Then
                 If CStr(dataDa.EditValue) = String.Empty Then
-                    _isStartDateEnabled = True
+                    _startDateChanged = True
                 Else
                     If CDate(dataDa.EditValue) <> _startDate Then
-                        _isStartDateEnabled = True
+                        _startDateChanged = True
                     End If
                 End If
             Else
-                _isStartDateEnabled = True
+                _startDateChanged = True
             End If
 
             If Not CStr(dataDa.EditValue) = String.Empty And Not CStr(DataA.EditValue) = String.Empty Then
@@ -482,7 +482,7 @@ Partial Public Class Main
 
         Else
             If Not _startDate Is Nothing Then
-                _isStartDateEnabled = True
+                _startDateChanged = True
             End If
         End If
     End Sub

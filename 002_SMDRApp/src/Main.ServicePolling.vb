@@ -38,20 +38,20 @@ Partial Public Class Main
     Private durataa As Integer ' durata relativa 
     Private reportLink As PrintableComponentLink 'componente di esportazione
 
-    Private Sub txtFilterEnd_EditValueChanged(sender As Object, e As EventArgs) Handles DataA.EditValueChanged
+    Private Sub DataA_EditValueChanged(sender As Object, e As EventArgs) Handles DataA.EditValueChanged
         If DataA.EditValue IsNot Nothing Then
             If _endDate.HasValue Then
                 ' An emptied end date, or one different from the newest call, marks the filters
                 ' for update; an end date equal to _endDate counts as unchanged.
                 If CStr(DataA.EditValue) = String.Empty Then
-                    _isEndDateEnabled = True
+                    _endDateChanged = True
                 Else
                     If CDate(DataA.EditValue) <> _endDate.Value Then
-                        _isEndDateEnabled = True
+                        _endDateChanged = True
                     End If
                 End If
             Else
-                _isEndDateEnabled = True
+                _endDateChanged = True
             End If
 
             ' An empty or null start date skips the check; when start is after end the user is
@@ -66,7 +66,7 @@ Partial Public Class Main
 
         Else
             If _endDate.HasValue Then
-                _isEndDateEnabled = True
+                _endDateChanged = True
             End If
         End If
     End Sub
@@ -204,7 +204,7 @@ Partial Public Class Main
         ' The timer callback runs on a thread-pool thread, so grid and status-bar updates are
         ' marshalled to the UI thread with Invoke; if the form is already disposed, Invoke throws
         ' and the exception is swallowed.
-        Dim x As New changeSatusBarDelegate(AddressOf ChangeStatus)
+        Dim x As New changeStatusBarDelegate(AddressOf ChangeStatus)
         Try
             Me.Invoke(x, _statusConn)
         Catch moreEx As Exception
@@ -406,8 +406,8 @@ Partial Public Class Main
     Private connString As String 'Stringa di connessione al database
     Private _startDate As Nullable(Of DateTime) 'Data di inizio applicata al caricamento delle chiamate
     Private _endDate As Nullable(Of DateTime) 'Data di fine applicata al caricamento delle chiamate
-    Private _isStartDateEnabled As Boolean 'Data di inizio cambiata, da applicare
-    Private _isEndDateEnabled As Boolean 'Data di fine cambiata, da applicare
+    Private _startDateChanged As Boolean 'Data di inizio cambiata, da applicare
+    Private _endDateChanged As Boolean 'Data di fine cambiata, da applicare
     Private isTopFilterBarVisible As Boolean 'Stato del pulsante "Aggiorna chiamate"
 
     ''' <summary>
@@ -482,7 +482,7 @@ Partial Public Class Main
     End Sub
 
     Private Delegate Sub OpenModHotelDelegate()
-    Public Delegate Sub changeSatusBarDelegate(ByVal status As Integer)
+    Public Delegate Sub changeStatusBarDelegate(ByVal status As Integer)
     Public Delegate Sub updateCallsDelegate()
 
 End Class

@@ -37,7 +37,7 @@ Partial Public Class ModHotelForm
     ''' Dopo "Imposta Camera Pronta" (scritta direttamente nel database): il servizio rinnova il
     ''' timestamp dei dati hotel, così anche gli altri client rileggono le camere.
     ''' </summary>
-    Private Sub ResetFromToDate()
+    Private Sub NotifyHotelDataChanged()
         RefreshDatabaseViews()
     End Sub
 

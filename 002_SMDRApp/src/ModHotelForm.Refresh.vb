@@ -98,7 +98,7 @@ Partial Public Class ModHotelForm
 
     Private Sub updateOnForm() Handles Me.updateDataEvent
 
-        Dim del As New updateUIDataDelegate(AddressOf updateSubFrmDelegate)
+        Dim del As New updateUIDataDelegate(AddressOf refreshAllViews)
         Try
             ' Invoke runs the update on the UI thread and waits for it to finish. When called from
             ' the UI thread, as in Load, it runs inline.
@@ -110,7 +110,7 @@ Partial Public Class ModHotelForm
 
     End Sub
 
-    Private Sub updateSubFrmDelegate()
+    Private Sub refreshAllViews()
         Dim n As Integer
         Dim retry As Boolean
         Dim topEx1 As A.CFM.FileSharingViolationException
@@ -209,7 +209,7 @@ Partial Public Class ModHotelForm
         ' value.
         Dim newState As Integer = STATUS_CONN
 
-        Dim del As New changeSatusBarDelegate(AddressOf changeStatusBar)
+        Dim del As New changeStatusBarDelegate(AddressOf changeStatusBar)
         Try
             Me.Invoke(del, newState)
             ' This is stored only after Invoke returns. If Invoke throws, the old value stays, and

@@ -50,7 +50,7 @@ Partial Public Class ModHotelForm
                                 hr("Stato") = rm("Status")
                                 hr("CheckIn") = rm("CheckIn")
                                 ' Rooms without a reminder get DBNull in the reminder columns,
-                                ' which is what RestoreTwicecall checks before reading ID Sveglia.
+                                ' which is what ArchiveTimedReminderButton_Click checks before reading ID Sveglia.
                                 If rStatus.HasValue Then
                                     hr("Stato Sveglia") = rStatus
                                     hr("Ora") = rTime
@@ -235,17 +235,17 @@ Partial Public Class ModHotelForm
         End Try
     End Sub
 
-    Private Sub WakeUpDone(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaCheckOutButtonEdit.ButtonClick
+    Private Sub ArchiveCheckOutButton_Click(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaCheckOutButtonEdit.ButtonClick
         e.Button.Enabled = False
         Cursor = Cursors.WaitCursor
         Dim ID As Integer = GridViewChekOuts.GetFocusedRowCellValue("ID")
-        SetWakeUpIsExecuted(ID)
+        ArchiveCheckOut(ID)
         CreateRooms()
         Cursor = Cursors.Default
         e.Button.Enabled = True
     End Sub
 
-    Private Sub RestoreWakeUp(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaAlertsButtonEdit.ButtonClick
+    Private Sub ArchiveAlertButton_Click(sender As Object, e As ButtonPressedEventArgs) Handles ArchiviaAlertsButtonEdit.ButtonClick
         e.Button.Enabled = False
         Dim ID As Integer = GridViewAlerts.GetFocusedRowCellValue("ID")
         Dim RefID As Integer? = Nothing
@@ -258,18 +258,18 @@ Partial Public Class ModHotelForm
         If Not GridViewAlerts.GetFocusedRowCellValue("Type").Equals(DBNull.Value) Then
             WefType = GridViewAlerts.GetFocusedRowCellValue("Type")
         End If
-        RestoreWakeUpReminder(ID, RefID, WefType)
+        ArchiveAlert(ID, RefID, WefType)
         CreateRooms()
         e.Button.Enabled = True
     End Sub
 
-    Private Sub RestoreTwicecall(sender As Object, e As ButtonPressedEventArgs) Handles btnArchiviaSvegliaCamera.ButtonClick
+    Private Sub ArchiveTimedReminderButton_Click(sender As Object, e As ButtonPressedEventArgs) Handles btnArchiviaSvegliaCamera.ButtonClick
         e.Button.Enabled = False
         Cursor = Cursors.WaitCursor
         ' Nothing happens for a room with no reminder, since ID Sveglia is DBNull then.
         If Not LayoutViewRooms.GetFocusedRowCellValue("ID Sveglia").Equals(DBNull.Value) Then
             Dim ID As Integer = LayoutViewRooms.GetFocusedRowCellValue("ID Sveglia")
-            RestoreTwicecallReminder(ID)
+            ArchiveTimedReminder(ID)
             CreateRooms()
         End If
         Cursor = Cursors.Default
@@ -365,7 +365,7 @@ Partial Public Class ModHotelForm
         End If
     End Sub
 
-    Private Sub CheckInMenu_Click(sender As Object, e As EventArgs) Handles ImpostaCameraProntaToolStripMenuItem.Click
+    Private Sub SetRoomReadyMenu_Click(sender As Object, e As EventArgs) Handles ImpostaCameraProntaToolStripMenuItem.Click
         Try
             Dim dbt As New SMDRApp.databaseDataSetTableAdapters.RoomsTableAdapter
             dbt.Connection.ConnectionString = My.Settings.ConnectionString
@@ -380,7 +380,7 @@ Partial Public Class ModHotelForm
             Next
             dbt.Update(DatabaseDataSet.Rooms)
             CreateRooms()
-            ResetFromToDate()
+            NotifyHotelDataChanged()
         Catch ex As Exception
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Warning)
         End Try

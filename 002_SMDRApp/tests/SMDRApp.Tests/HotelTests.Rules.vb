@@ -13,12 +13,12 @@ Public Class HotelRulesTests
     <Fact>
     Public Sub Commands_ReportAServiceRefusalOrAnUnreachableService()
         Using s As New HotelSession()
-            Assert.False(RestoreTwicecallReminder(0))
+            Assert.False(ArchiveTimedReminder(0))
             Assert.Equal({"MessageBox"}, s.Forms)
         End Using
         ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml(port:=FreePort()))
         Using s As New HotelSession(openWindow:=False), m As New Main()
-            Assert.False(DgRemoveAllExt())
+            Assert.False(RemoveAllExtsFromHotel())
             Assert.Equal({"MessageBox"}, s.Forms)
         End Using
     End Sub

@@ -150,7 +150,7 @@ Public Class HotelTests
     Public Sub C10_CheckOutHistoryListsPrintsAndDeletes()
         HotelSession.Feed("10/11/26 08:00 501 CHECK IN", "10/11/26 18:00 501 CHECK OUT", "11/11/26 08:00 501 CHECK IN", "11/11/26 18:00 501 CHECK OUT")
         Using s As New HotelSession()
-            Assert.True(SetWakeUpIsExecuted(CInt(Rows(ServiceFixture.DbPath, "SELECT MIN(ID) FROM RoomsActLog WHERE Ext = '501'").Rows(0)(0))))
+            Assert.True(ArchiveCheckOut(CInt(Rows(ServiceFixture.DbPath, "SELECT MIN(ID) FROM RoomsActLog WHERE Ext = '501'").Rows(0)(0))))
             s.Window.btnStoricoCheckOut.PerformClick()
             Dim h = Application.OpenForms.OfType(Of CheckOutHistoryForm).Single()
             Dim listed = Function() HotelSession.Rows(h.RuntimeDataSet.Tables("CheckOuts"), "Room", "501").Count
@@ -176,7 +176,7 @@ Public Class HotelTests
     Public Sub C11_MaintenanceEditsStaysPurgesByDateAndRemovesExtensions()
         HotelSession.Feed("01/10/26 08:00 601 CHECK IN", "02/10/26 10:00 601 CHECK OUT", "01/10/26 09:00 0602 CHECK IN", "01/10/26 09:00 603 CHECK IN")
         Using s As New HotelSession()
-            Assert.True(SetWakeUpIsExecuted(CInt(Rows(ServiceFixture.DbPath, "SELECT ID FROM RoomsActLog WHERE Ext = '601'").Rows(0)(0))))
+            Assert.True(ArchiveCheckOut(CInt(Rows(ServiceFixture.DbPath, "SELECT ID FROM RoomsActLog WHERE Ext = '601'").Rows(0)(0))))
             s.Window.btnMaintenance.PerformClick()
             Dim m = Application.OpenForms.OfType(Of HotelMaintenanceForm).Single()
             s.OnForm = Sub(f)
