@@ -101,7 +101,7 @@ Public Class CTRLSocket
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
                     If _id > 0 Then
-                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveTimedReminder2(_id) Then
+                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveTimedReminder(_id) Then
                             result.Message = "240 " & SMDRAppSvc.updateTimeStamp.ToString
                         Else
                             result.Message = "502 DB Update error"
@@ -117,7 +117,7 @@ Public Class CTRLSocket
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
                     If _id > 0 Then
-                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveAlert2(_id) Then
+                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveAlert(_id) Then
                             result.Message = "241 " & SMDRAppSvc.updateTimeStamp()
                         Else
                             result.Message = "502 DB Update error"
@@ -133,7 +133,7 @@ Public Class CTRLSocket
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
                     If _id > 0 Then
-                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveCheckOut2(_id) Then
+                        If SmdrAppSupport.DatabaseModule.CallDatabase.ArchiveCheckOut(_id) Then
                             result.Message = "242 " & SMDRAppSvc.updateTimeStamp()
                         Else
                             result.Message = "502 DB Update error"
@@ -152,7 +152,7 @@ Public Class CTRLSocket
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
                     If _id > 0 Then
-                        If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteCheckOut2(_id) Then
+                        If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteCheckOut(_id) Then
                             result.Message = "243 " & SMDRAppSvc.updateTimeStamp()
                         Else
                             result.Message = "502 DB Update error"
@@ -172,7 +172,7 @@ Public Class CTRLSocket
                     _d = Nothing
                 End Try
                 If _d IsNot Nothing Then
-                    If SmdrAppSupport.DatabaseModule.CallDatabase.PurgeOldHotelData2(_d) Then
+                    If SmdrAppSupport.DatabaseModule.CallDatabase.PurgeOldHotelData(_d) Then
                         result.Message = "244 " & SMDRAppSvc.updateTimeStamp()
                     Else
                         result.Message = "502 DB Update error"
@@ -183,14 +183,14 @@ Public Class CTRLSocket
             Case CInt(commandObject.commandType.CMD_REMOVEEXTFROMHOTEL)
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _d As String = cmd.params(0)
-                If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteRoom2(_d) Then
+                If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteRoom(_d) Then
                     result.Message = "245 " & SMDRAppSvc.updateTimeStamp()
                 Else
                     result.Message = "502 DB Update error"
                 End If
             Case CInt(commandObject.commandType.CMD_REMOVEALLEXTSFROMHOTEL)
                 result.Action = responseObject.responseTypes.REPLY_MSG
-                If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteAllRooms2() Then
+                If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteAllRooms() Then
                     result.Message = "246 " & SMDRAppSvc.updateTimeStamp()
                 Else
                     result.Message = "502 DB Update error"

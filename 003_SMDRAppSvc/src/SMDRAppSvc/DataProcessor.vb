@@ -499,7 +499,7 @@ Public Class DataProcessor
                                         End If
 
                                     Case "CHECK OUT" ' attività check-out
-                                        If CallDatabase.RegisterCheckOut2(ext, CDate(Times & " " & Timem)) Then
+                                        If CallDatabase.RegisterCheckOut(ext, CDate(Times & " " & Timem)) Then
                                             _PostCallDue = True
                                             Logger.WriteLog("INFO: New Hotel Act.: Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
@@ -509,7 +509,7 @@ Public Class DataProcessor
                                         End If
 
                                     Case "TIMED REMINDER/START" ' attività timed reminder start
-                                        If CallDatabase.RegisterTimedReminder2(ext, CDate(Times & " " & Timem)) Then
+                                        If CallDatabase.RegisterTimedReminder(ext, CDate(Times & " " & Timem)) Then
                                             _PostCallDue = True
                                             Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 
@@ -524,7 +524,7 @@ Public Class DataProcessor
                                         ' Status 1 is stored for an answered reminder and 2 for an
                                         ' unanswered one. Nothing means the update failed and
                                         ' nothing is flagged.
-                                        cres = CallDatabase.UpdateTimedReminderStatus2(ext, CDate(Times & " " & Timem), 1)
+                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(Times & " " & Timem), 1)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
                                             Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
@@ -536,7 +536,7 @@ Public Class DataProcessor
 
                                     Case "TIMED REMINDER/NO ANSWER" ' attività timed reminder not answered
                                         Dim cres As Integer? = Nothing
-                                        cres = CallDatabase.UpdateTimedReminderStatus2(ext, CDate(Times & " " & Timem), 2)
+                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(Times & " " & Timem), 2)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
                                             Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
@@ -560,7 +560,7 @@ Public Class DataProcessor
                                         ' enabled.
                                         If roomMgmtEnabled Then
 
-                                            If CallDatabase.UpdateRoomStatus2(ext) Then
+                                            If CallDatabase.UpdateRoomStatus(ext) Then
                                                 _PostCallDue = True
                                                 Logger.WriteLog("INFO: New Hotel Act.: Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
 

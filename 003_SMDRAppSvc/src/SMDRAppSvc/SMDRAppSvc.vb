@@ -721,7 +721,7 @@ Public Class SMDRAppSvc
             purgeDate = currDate.Value.AddDays(-1 * DBDaysToKeep)
             Logger.WriteLog("DEBUG: SentinelRoutine->PurgeDBSubRoutine - purgeDate set to " & purgeDate.ToString(), LogLevels.LevelDebug)
 
-            If Not CallDatabase.PurgeOldData2(purgeDate) Then
+            If Not CallDatabase.PurgeOldData(purgeDate) Then
                 Logger.WriteLog("ERROR: AutoPurgeDB: Errore durante la routine di pulizia del database.", LogLevels.LevelError)
                 ' The event log gets one entry per run of failures. The next successful purge
                 ' clears the flag.
@@ -785,7 +785,7 @@ Public Class SMDRAppSvc
             If ModHotelautoPurgeDB Then
                 purgeDate = currDate.Value.AddDays(-1 * ModHotelDBDaysToKeep)
                 Logger.WriteLog("DEBUG: SentinelRoutine->PurgeHotelDataSubRoutine - purgeDate set to " & purgeDate.ToString(), LogLevels.LevelDebug)
-                If Not CallDatabase.PurgeOldHotelData2(purgeDate) Then
+                If Not CallDatabase.PurgeOldHotelData(purgeDate) Then
                     Logger.WriteLog("ERROR: PurgeHotelDataSubRoutine: Errore durante la routine di pulizia del database.", LogLevels.LevelError)
                 End If
             End If

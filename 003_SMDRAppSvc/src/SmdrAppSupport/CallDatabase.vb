@@ -583,7 +583,7 @@ Partial Module DatabaseModule
         ''' reminders and alerts. The status becomes 2 when roomMgmtEnabled and 1 otherwise. Returns
         ''' True even when no open check-in was found.
         ''' </summary>
-        Public Shared Function RegisterCheckOut2(ByVal room As String, ByVal checkOutDate As Date) As Boolean
+        Public Shared Function RegisterCheckOut(ByVal room As String, ByVal checkOutDate As Date) As Boolean
             SyncLock dbLock
 
                 Dim SQLTrans As SqlServerCe.SqlCeTransaction = Nothing
@@ -644,7 +644,7 @@ Partial Module DatabaseModule
                     End If
 
                     ' Status 2 is set only at check-out, here and at room creation above.
-                    ' UpdateRoomStatus2 is the only step that moves it on to 1.
+                    ' UpdateRoomStatus is the only step that moves it on to 1.
                     Dim newStatus As Integer = 1
                     If SMDRAppSvc.SMDRAppSvc.roomMgmtEnabled Then newStatus = 2
                     cmd = New SqlServerCe.SqlCeCommand("UPDATE [Rooms] SET Status = @NewStatus, CheckIn = @CheckIn WHERE Ext = @Room", dbConnection, SQLTrans)
@@ -704,7 +704,7 @@ Partial Module DatabaseModule
         ''' missing. No transaction is used, so if the insert fails the earlier reminders stay
         ''' archived and no new one exists.
         ''' </summary>
-        Public Shared Function RegisterTimedReminder2(ByVal room As String, ByVal startDate As Date) As Boolean
+        Public Shared Function RegisterTimedReminder(ByVal room As String, ByVal startDate As Date) As Boolean
             SyncLock dbLock
                 Try
                     dbConnection.Open()
@@ -772,7 +772,7 @@ Partial Module DatabaseModule
         ''' and returns its ID. Returns Nothing when no reminder is started or on a general failure,
         ''' and 0 on a SQL CE error other than a locked file.
         ''' </summary>
-        Public Shared Function UpdateTimedReminderStatus2(ByVal room As String, ByVal endDate As Date, ByVal status As Integer) As Integer?
+        Public Shared Function UpdateTimedReminderStatus(ByVal room As String, ByVal endDate As Date, ByVal status As Integer) As Integer?
             SyncLock dbLock
                 Try
                     dbConnection.Open()
@@ -782,7 +782,7 @@ Partial Module DatabaseModule
 
                     ' Archived is not part of the filter, so an archived reminder still at Status
                     ' 0 can be picked. Ordering by DateStart and then ID makes the reminder that
-                    ' RegisterTimedReminder2 added last win when its start is the latest.
+                    ' RegisterTimedReminder added last win when its start is the latest.
                     cmd = New SqlServerCe.SqlCeCommand("SELECT TOP 1 ID FROM [TimedReminders] WHERE Ext = @Room AND Status = 0 ORDER BY DateStart DESC, ID DESC", dbConnection)
                     SQLparam1 = New SqlServerCe.SqlCeParameter("@Room", SqlDbType.NVarChar)
                     cmd.Parameters.Add(SQLparam1)
@@ -833,7 +833,7 @@ Partial Module DatabaseModule
         ''' Moves a room from status 2 to 1 and from no other status. Returns False, with a log
         ''' line, when the room is missing or in any other status.
         ''' </summary>
-        Public Shared Function UpdateRoomStatus2(ByVal room As String) As Boolean
+        Public Shared Function UpdateRoomStatus(ByVal room As String) As Boolean
             SyncLock dbLock
                 Try
                     dbConnection.Open()
@@ -965,7 +965,7 @@ Partial Module DatabaseModule
         ''' Returns True even when no row has that ID, and False after the last retry or on any
         ''' other error.
         ''' </summary>
-        Public Shared Function ArchiveTimedReminder2(ByVal id As Integer) As Boolean
+        Public Shared Function ArchiveTimedReminder(ByVal id As Integer) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1012,9 +1012,9 @@ Partial Module DatabaseModule
 
         ''' <summary>
         ''' Marks one alert as archived, with the same ten-attempt, one-second retry on a locked
-        ''' file as ArchiveTimedReminder2. Returns True even when no row has that ID.
+        ''' file as ArchiveTimedReminder. Returns True even when no row has that ID.
         ''' </summary>
-        Public Shared Function ArchiveAlert2(ByVal id As Integer) As Boolean
+        Public Shared Function ArchiveAlert(ByVal id As Integer) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1058,9 +1058,9 @@ Partial Module DatabaseModule
 
         ''' <summary>
         ''' Marks one RoomsActLog entry as archived, with the same retry rule. Archived entries are
-        ''' skipped by RegisterCheckOut2 and become eligible for PurgeOldHotelData2.
+        ''' skipped by RegisterCheckOut and become eligible for PurgeOldHotelData.
         ''' </summary>
-        Public Shared Function ArchiveCheckOut2(ByVal id As Integer) As Boolean
+        Public Shared Function ArchiveCheckOut(ByVal id As Integer) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1104,7 +1104,7 @@ Partial Module DatabaseModule
 
         ''' <summary>
         ''' Clears Archived on one RoomsActLog entry, with the same retry rule. The entry is only
-        ''' picked up again by RegisterCheckOut2 if its CheckOut is still NULL.
+        ''' picked up again by RegisterCheckOut if its CheckOut is still NULL.
         ''' </summary>
         Public Shared Function UnarchiveCheckOut(ByVal id As Integer) As Boolean
             SyncLock dbLock
@@ -1152,7 +1152,7 @@ Partial Module DatabaseModule
         ''' Deletes one RoomsActLog entry, archived or not, with the same retry rule. Returns True
         ''' even when no row has that ID.
         ''' </summary>
-        Public Shared Function DeleteCheckOut2(ByVal id As Integer) As Boolean
+        Public Shared Function DeleteCheckOut(ByVal id As Integer) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1196,10 +1196,10 @@ Partial Module DatabaseModule
 
         ''' <summary>
         ''' Deletes every call whose DateTime is strictly before beforeDate, so a call exactly at
-        ''' beforeDate is kept. Uses the same retry rule as ArchiveTimedReminder2, and leaves the
+        ''' beforeDate is kept. Uses the same retry rule as ArchiveTimedReminder, and leaves the
         ''' other tables untouched.
         ''' </summary>
-        Public Shared Function PurgeOldData2(ByVal beforeDate As Date) As Boolean
+        Public Shared Function PurgeOldData(ByVal beforeDate As Date) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1247,7 +1247,7 @@ Partial Module DatabaseModule
         ''' in one transaction, with the same retry rule. Records still pending are never deleted
         ''' here.
         ''' </summary>
-        Public Shared Function PurgeOldHotelData2(ByVal beforeDate As Date) As Boolean
+        Public Shared Function PurgeOldHotelData(ByVal beforeDate As Date) As Boolean
             SyncLock dbLock
                 Dim intTimeout As Integer = 10
                 Do
@@ -1324,7 +1324,7 @@ Partial Module DatabaseModule
         ''' still name the extension. At the next start the extension is re-added to Extensions only
         ''' if it has calls. Returns True even if no row matched.
         ''' </summary>
-        Public Shared Function DeleteRoom2(ByVal room As String) As Boolean
+        Public Shared Function DeleteRoom(ByVal room As String) As Boolean
             SyncLock dbLock
                 Try
                     dbConnection.Open()
@@ -1357,10 +1357,10 @@ Partial Module DatabaseModule
         End Function
 
         ''' <summary>
-        ''' Empties Rooms only. As with DeleteRoom2, the log, reminder and alert rows are left in
+        ''' Empties Rooms only. As with DeleteRoom, the log, reminder and alert rows are left in
         ''' place.
         ''' </summary>
-        Public Shared Function DeleteAllRooms2() As Boolean
+        Public Shared Function DeleteAllRooms() As Boolean
             SyncLock dbLock
                 Try
                     dbConnection.Open()

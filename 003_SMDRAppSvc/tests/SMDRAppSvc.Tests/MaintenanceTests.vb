@@ -25,7 +25,7 @@ Public Class MaintenanceTests
                 File.WriteAllText(r.Dir.Path & "Logs/SMDRLog_" & d.ToString("yyyyMMdd") & ".log", "")
             Next
             Assert.True(CallDatabase.InsertAlert(old, 2, 0, "102", "Sveglia non risposta."))
-            Assert.True(CallDatabase.ArchiveAlert2(1) AndAlso CallDatabase.ArchiveAlert2(2))
+            Assert.True(CallDatabase.ArchiveAlert(1) AndAlso CallDatabase.ArchiveAlert(2))
             ' Come Start: controllo, pulizia, compattazione.
             r.Call("CheckDatabaseSubRoutine")
             r.Call("PurgeSubRoutine")
