@@ -1,5 +1,4 @@
 Imports System.IO
-Imports SMDRApp.GeneralHelper
 Imports System.Xml
 
 Public Class ConfigurationForm

@@ -98,7 +98,7 @@ Public Class HotelDataForm
     Private Sub logoPicture_ImageChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles logoPicture.ImageChanged
         If Me.logoPicture.Image IsNot Nothing Then
             Dim logoImage As Image = Me.logoPicture.Image
-            ' Setting Image here raises this handler again, so FixedSize must return an image no
+            ' Setting Image here raises this handler again, so A.CFM.ResizeImage must return an image no
             ' larger than 300x300 or the handler keeps calling itself.
             If logoImage.Width > 300 Or logoImage.Height > 300 Then
                 Me.logoPicture.Image = A.CFM.ResizeImage(logoImage, New Size(300, 300), True)

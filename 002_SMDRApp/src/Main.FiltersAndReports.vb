@@ -275,7 +275,7 @@ Partial Public Class Main
             Dim _row As databaseDataSet.CallsRow
             ' A grid row whose ID is not found (-1) is skipped.
             If BindingSource1.Find("ID", gridView.GetRowCellValue(i, "ID")) <> -1 Then
-                ' The position returned by calls.Find is used directly as an index into
+                ' The position returned by BindingSource1.Find is used directly as an index into
                 ' DatabaseDataSet.Calls.Rows, so both must list rows in the same order.
                 _row = CType(DatabaseDataSet.Calls.Rows(BindingSource1.Find("ID", gridView.GetRowCellValue(i, "ID"))), databaseDataSet.CallsRow)
                 ' A failed import is reported and the loop goes on with the next row.

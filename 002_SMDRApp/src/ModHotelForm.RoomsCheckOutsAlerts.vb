@@ -112,7 +112,7 @@ Partial Public Class ModHotelForm
                 Next
             Loop Until NonExitiRooms = True
         Catch sex As SqlCeException
-            ' Error 25035 is rethrown as DBMaskException for the caller to handle instead of being
+            ' Error 25035 is rethrown as A.CFM.FileSharingViolationException for the caller to handle instead of being
             ' shown; the Finally block still ends the grid updates and hides the loading panel.
             If sex.NativeError = 25035 Then
                 Throw New A.CFM.FileSharingViolationException
