@@ -23,16 +23,16 @@ Public Class HotelMaintenanceForm
     Private Sub HotelMaintenanceForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The path is quoted inside the connection string. The same string goes to all four
         ' adapters, so every read and purge on this form uses one database file.
-        Dim ConnString As Object = "Data Source=""" & Main.DB_PATH & """;Persist Security Info=False"
+        Dim ConnString As String = "Data Source=""" & Main.DB_PATH & """;Persist Security Info=False"
 
         Me.RoomsTableAdapter.ClearBeforeFill = True
-        Me.RoomsTableAdapter.Connection.ConnectionString = CStr(ConnString)
+        Me.RoomsTableAdapter.Connection.ConnectionString = ConnString
         Me.TimedRemindersTableAdapter.ClearBeforeFill = True
-        Me.TimedRemindersTableAdapter.Connection.ConnectionString = CStr(ConnString)
+        Me.TimedRemindersTableAdapter.Connection.ConnectionString = ConnString
         Me.AlertsTableAdapter.ClearBeforeFill = True
-        Me.AlertsTableAdapter.Connection.ConnectionString = CStr(ConnString)
+        Me.AlertsTableAdapter.Connection.ConnectionString = ConnString
         Me.RoomsActLogTableAdapter.ClearBeforeFill = True
-        Me.RoomsActLogTableAdapter.Connection.ConnectionString = CStr(ConnString)
+        Me.RoomsActLogTableAdapter.Connection.ConnectionString = ConnString
 
         ' The connection strings must be set before this call, because it fills Rooms from the
         ' database.

@@ -45,7 +45,7 @@ Partial Public Class Main
             Next
         End If
         Dim cb As New System.Threading.TimerCallback(AddressOf Me.Timer_Tick)
-        Me.UpdCallsTimer = New System.Threading.Timer(cb, Nothing, -1, -1)
+        Me.UpdCallsTimer = New System.Threading.Timer(cb, Nothing, Threading.Timeout.Infinite, Threading.Timeout.Infinite)
 
         Me.UpdateCalls()
 

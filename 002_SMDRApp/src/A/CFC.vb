@@ -172,7 +172,7 @@ Namespace Global.A
                 Next
 
                 Dim totalTime As TimeSpan
-                totalTime = TimeSpan.FromSeconds(Convert.ToInt32(totalSeconds))
+                totalTime = TimeSpan.FromSeconds(totalSeconds)
                 ' Same hh:mm:ss format as each call's duration, so totals over a day keep counting
                 ' hours.
                 TotalDuration = String.Format("{0:D2}:{1:D2}:{2:D2}", totalTime.Days * 24 + totalTime.Hours, totalTime.Minutes, totalTime.Seconds)
