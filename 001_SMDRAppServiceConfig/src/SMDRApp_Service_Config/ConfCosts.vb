@@ -27,7 +27,7 @@ Public Class ConfCosts
         ' A False result with the file present means it could not be parsed, so the form closes
         ' rather than overwrite it. If there is no file, the form starts with zero rates.
         If Not readConfigFile() Then
-            Dim dir = Application.StartupPath.ToString
+            Dim dir = Application.StartupPath
             If IO.File.Exists(dir + "\costplan.xml") Then
                 MessageBox.Show("Errore durante la lettura delle impostazioni. Potrebbe essere necessario cancellare manualmente il file costplan.xml e reinserire manualmente le impostazioni relative i costi delle chiamate.", "ERRORE", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 ' Closing here happens during Load, so the form is shut before it is shown.

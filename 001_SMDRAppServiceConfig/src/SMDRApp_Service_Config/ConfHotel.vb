@@ -26,7 +26,7 @@ Public Class ConfHotel
         CloseButton.Focus()
 
         If Not ReadConfiguration() Then
-            Dim fPath As String = Application.StartupPath.ToString()
+            Dim fPath As String = Application.StartupPath
             ' A file that exists but cannot be read is never overwritten. Only a missing file gets
             ' the defaults.
             If File.Exists(fPath + "\modhotel.xml") Then

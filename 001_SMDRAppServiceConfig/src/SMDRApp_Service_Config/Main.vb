@@ -386,14 +386,14 @@ Public Class Main
 
     Private Sub btnShowLogs_Click(sender As Object, e As EventArgs) Handles ShowLogsButton.Click
         ' Created if absent so the shell always has a folder to open.
-        If Not Directory.Exists(Application.StartupPath.ToString & "\Logs") Then
-            Directory.CreateDirectory(Application.StartupPath.ToString & "\Logs")
+        If Not Directory.Exists(Application.StartupPath & "\Logs") Then
+            Directory.CreateDirectory(Application.StartupPath & "\Logs")
         End If
         ' Mono's shell execute opens no folder on Linux, so the desktop's opener is called there.
         If Environment.OSVersion.Platform = PlatformID.Unix Then
             Process.Start("xdg-open", """" & Path.Combine(Application.StartupPath, "Logs") & """")
         Else
-            Process.Start(Application.StartupPath.ToString & "\Logs")
+            Process.Start(Application.StartupPath & "\Logs")
         End If
     End Sub
 
@@ -414,7 +414,7 @@ Public Class Main
 
         If File.Exists(prgName & "\config.xml") Then
             Try
-                ServerSettings.AppFolder = Application.StartupPath.ToString
+                ServerSettings.AppFolder = Application.StartupPath
                 ServerSettings.ConfigDataSet = New DataSet
                 ServerSettings.ConfigDataSet.ReadXml(prgName & "\config.xml")
 

@@ -66,7 +66,7 @@ Module ServerSettings
                 If (response.Substring(0, 3) = "200") Then
                     Dim statusRequest() As Byte = System.Text.Encoding.ASCII.GetBytes("GETCONNSTATUS" & vbCrLf)
 
-                    Dim bytesSent As Integer = clientSocket.Send(statusRequest)
+                    clientSocket.Send(statusRequest)
 
                     bytesReceived = clientSocket.Receive(buffer)
 
@@ -80,7 +80,7 @@ Module ServerSettings
 
                     Dim exitRequest() As Byte = System.Text.Encoding.ASCII.GetBytes("EXIT" & vbCrLf)
 
-                    Dim exitBytesSent As Integer = clientSocket.Send(exitRequest)
+                    clientSocket.Send(exitRequest)
                 End If
 
 
