@@ -51,9 +51,9 @@ Public Class CTRLSocket
                 End Select
             End If
         Catch ex As CommandException
-            If ex.type = CommandException.ExcetionType.WRONG_NUM_OF_PARAMS Then
+            If ex.type = CommandException.ExceptionType.WRONG_NUM_OF_PARAMS Then
                 _sender.SendMessage("501 Parametri non accettati.")
-            ElseIf ex.type = CommandException.ExcetionType.CMD_UNKNOWN Then
+            ElseIf ex.type = CommandException.ExceptionType.CMD_UNKNOWN Then
                 _sender.SendMessage("500 Comando non riconosciuto.")
             End If
         Catch ex As Exception

@@ -5,21 +5,21 @@ Namespace SMDRAppSvc
         ''' <summary>
         ''' The caller reads type to decide which error reply to send.
         ''' </summary>
-        Public Enum ExcetionType
+        Public Enum ExceptionType
             CMD_UNKNOWN = 0
             WRONG_NUM_OF_PARAMS = 1
         End Enum
 
-        Public type As ExcetionType
+        Public type As ExceptionType
 
-        Public Sub New(ByVal type As ExcetionType)
+        Public Sub New(ByVal type As ExceptionType)
             MyBase.New("Command exception")
             ' Any other value leaves type at its default, CMD_UNKNOWN.
             Select Case type
-                Case ExcetionType.CMD_UNKNOWN
-                    Me.type = ExcetionType.CMD_UNKNOWN
-                Case ExcetionType.WRONG_NUM_OF_PARAMS
-                    Me.type = ExcetionType.WRONG_NUM_OF_PARAMS
+                Case ExceptionType.CMD_UNKNOWN
+                    Me.type = ExceptionType.CMD_UNKNOWN
+                Case ExceptionType.WRONG_NUM_OF_PARAMS
+                    Me.type = ExceptionType.WRONG_NUM_OF_PARAMS
             End Select
 
         End Sub

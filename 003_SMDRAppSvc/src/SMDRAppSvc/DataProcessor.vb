@@ -30,7 +30,7 @@ Public Class DataProcessor
     ''' <summary>
     ''' Serializes init, so database setup and subscribing the handler run one caller at a time.
     ''' </summary>
-    Private Shared TmpLock As New Object
+    Private Shared InitLock As New Object
 
     ''' <summary>
     ''' True from the start of ProcessData until a pass finishes. The Boolean is returned boxed as
@@ -58,7 +58,7 @@ Public Class DataProcessor
         _PBXConn = PBXConn
 
         If Not DEBUG Then
-            SyncLock TmpLock
+            SyncLock InitLock
                 If Not CallDatabase.IsInitialized Then
                     ' try to initialize database
                     Logger.WriteLog("DEBUG: Tentativo di inizializzare il database " & _FullDBPath, LogLevels.LevelDebug)
@@ -455,8 +455,8 @@ Public Class DataProcessor
                         End If
 
                         ' estrazione dati
-                        Dim Times As String = Trim(DataString.Substring(0, 8))
-                        Dim Timem As String = Trim(DataString.Substring(9, 7))
+                        Dim dateText As String = Trim(DataString.Substring(0, 8))
+                        Dim timeText As String = Trim(DataString.Substring(9, 7))
                         Dim ext As String = Trim(DataString.Substring(17, 5))
                         Dim co As String = Trim(DataString.Substring(23, 2))
                         Dim dialnumber As String = Trim(DataString.Substring(26, 25))
@@ -489,32 +489,32 @@ Public Class DataProcessor
                                 Select Case dialnumber.ToUpper
 
                                     Case "CHECK IN" ' attività check-in
-                                        If CallDatabase.RegisterCheckIn(ext, CDate(Times & " " & Timem)) Then
+                                        If CallDatabase.RegisterCheckIn(ext, CDate(dateText & " " & timeText)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Check in (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check in (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check in (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                         End If
 
                                     Case "CHECK OUT" ' attività check-out
-                                        If CallDatabase.RegisterCheckOut(ext, CDate(Times & " " & Timem)) Then
+                                        If CallDatabase.RegisterCheckOut(ext, CDate(dateText & " " & timeText)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Check out (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check out (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Check out (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                         End If
 
                                     Case "TIMED REMINDER/START" ' attività timed reminder start
-                                        If CallDatabase.RegisterTimedReminder(ext, CDate(Times & " " & Timem)) Then
+                                        If CallDatabase.RegisterTimedReminder(ext, CDate(dateText & " " & timeText)) Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Start (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Start (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Start (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                         End If
 
@@ -524,34 +524,34 @@ Public Class DataProcessor
                                         ' Status 1 is stored for an answered reminder and 2 for an
                                         ' unanswered one. Nothing means the update failed and
                                         ' nothing is flagged.
-                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(Times & " " & Timem), 1)
+                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(dateText & " " & timeText), 1)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Answered (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Answered (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                         End If
 
                                     Case "TIMED REMINDER/NO ANSWER" ' attività timed reminder not answered
                                         Dim cres As Integer? = Nothing
-                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(Times & " " & Timem), 2)
+                                        cres = CallDatabase.UpdateTimedReminderStatus(ext, CDate(dateText & " " & timeText), 2)
                                         If Not cres Is Nothing Then
                                             _PostCallDue = True
-                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            Logger.WriteLog("INFO: New Hotel Act.: Timed Reminder Not answered (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                             ' The value returned by the status update is passed on
                                             ' to the alert.
-                                            If CallDatabase.InsertAlert(CDate(Times & " " & Timem), 2, 0, ext, "Sveglia non risposta.", CInt(cres)) Then
-                                                Logger.WriteLog("INFO: New Hotel Act.: New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                            If CallDatabase.InsertAlert(CDate(dateText & " " & timeText), 2, 0, ext, "Sveglia non risposta.", CInt(cres)) Then
+                                                Logger.WriteLog("INFO: New Hotel Act.: New Not answered alert (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                             Else
-                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. New Not answered alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. New Not answered alert (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                             End If
                                         Else
-                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Not answered (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                            Logger.WriteLog("ERRORE: Hotel mod. - Act. Timed Reminder Not answered (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                         End If
 
@@ -562,18 +562,18 @@ Public Class DataProcessor
 
                                             If CallDatabase.UpdateRoomStatus(ext) Then
                                                 _PostCallDue = True
-                                                Logger.WriteLog("INFO: New Hotel Act.: Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                                Logger.WriteLog("INFO: New Hotel Act.: Room set to ready (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
-                                                If CallDatabase.InsertAlert(CDate(Times & " " & Timem), 0, 1, ext, "Camera pronta.", -1) Then
-                                                    Logger.WriteLog("INFO: New Hotel Act.: New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelInfo)
+                                                If CallDatabase.InsertAlert(CDate(dateText & " " & timeText), 0, 1, ext, "Camera pronta.", -1) Then
+                                                    Logger.WriteLog("INFO: New Hotel Act.: New room ready alert (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelInfo)
 
                                                 Else
-                                                    Logger.WriteLog("ERRORE: Hotel mod. - Act. New room ready alert (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                                    Logger.WriteLog("ERRORE: Hotel mod. - Act. New room ready alert (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                                 End If
 
                                             Else
-                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. Room set to ready (Room: " & ext & "; Date: " & Times & " " & Timem & ")", LogLevels.LevelError)
+                                                Logger.WriteLog("ERRORE: Hotel mod. - Act. Room set to ready (Room: " & ext & "; Date: " & dateText & " " & timeText & ")", LogLevels.LevelError)
 
                                             End If
                                         End If
@@ -676,30 +676,30 @@ Public Class DataProcessor
                             Dim persIDX As Integer = -1
 
                             If Not _CostPlan.Pers Is Nothing Then
-                                For Each person In _CostPlan.Pers
+                                For Each plan In _CostPlan.Pers
                                     Dim mask As String = ""
 
                                     ' A mask with '*' after its first character is a prefix match:
                                     ' the last character is dropped and the rest compared, so
                                     ' "0612*" matches "06123456". A mask starting with '*' is
                                     ' compared exactly.
-                                    If person.Mask.IndexOf("*") > 0 Then
-                                        mask = person.Mask.Substring(0, person.Mask.Length - 1)
+                                    If plan.Mask.IndexOf("*") > 0 Then
+                                        mask = plan.Mask.Substring(0, plan.Mask.Length - 1)
                                         If mask.Length <= CallReg.DialNumber.Length Then
                                             If CallReg.DialNumber.Substring(0, mask.Length) = mask Then
                                                 ' trovato un numero uguale a quello in rubrica
                                                 isPers = True
-                                                persIDX = Array.IndexOf(_CostPlan.Pers, person)
+                                                persIDX = Array.IndexOf(_CostPlan.Pers, plan)
                                                 Exit For
                                             End If
                                         End If
 
 
                                     Else
-                                        If CallReg.DialNumber = person.Mask Then
+                                        If CallReg.DialNumber = plan.Mask Then
                                             ' trovato un numero uguale a quello in rubrica
                                             isPers = True
-                                            persIDX = Array.IndexOf(_CostPlan.Pers, person)
+                                            persIDX = Array.IndexOf(_CostPlan.Pers, plan)
                                             Exit For
                                         End If
                                     End If
@@ -844,7 +844,7 @@ Public Class DataProcessor
 
                         ' CDate parses with the current culture, so the exchange's date and time
                         ' text must match it.
-                        CallReg.DateTime = CDate(Times & " " & Timem)
+                        CallReg.DateTime = CDate(dateText & " " & timeText)
                         CallReg.Ext = ext
 
                         ' Persistent calls on a group are stored with an empty extension.

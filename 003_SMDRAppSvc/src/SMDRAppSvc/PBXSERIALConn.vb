@@ -19,7 +19,7 @@ Public Class PBXSERIALConn
     Private RawData(1024) As Byte
     Private lRawDataLen As Integer
     Private PBXThread As Thread
-    Private bPBXConnected As Boolean = False
+    Private _working As Boolean = False
     Private lockKill As Object = New Object
 
     Sub init(dsconfig As DataSet) Implements IPBXConnector.init
@@ -71,7 +71,7 @@ Public Class PBXSERIALConn
         End If
     End Sub
     Function isWorking() As Boolean Implements IPBXConnector.isWorking
-        Return bPBXConnected
+        Return _working
     End Function
     Function getStatus() As String Implements IPBXConnector.getStatus
         If (Not PBXThread Is Nothing) Then
@@ -227,7 +227,7 @@ Public Class PBXSERIALConn
             ' Checked only between reads, so a stop request takes effect after the next data
             ' arrives or the port closes.
             If SMDRAppSvc.STOP_REQUESTED Then
-                bPBXConnected = False
+                _working = False
                 Exit Do
             End If
 
@@ -242,7 +242,7 @@ Public Class PBXSERIALConn
 
                     ' False while waiting and true once bytes arrive, so isWorking reports whether
                     ' data has come in since the last wait began.
-                    bPBXConnected = False
+                    _working = False
 
                     ' Polls every 3 seconds; a closed port throws into the catch below, which
                     ' tears down the port and this thread.
@@ -253,7 +253,7 @@ Public Class PBXSERIALConn
                         Thread.Sleep(3000)
                     Loop
 
-                    bPBXConnected = True
+                    _working = True
                     SMDRAppSvc.PBXCONNECTED = True
 
                     Dim lLenToRead As Integer = COM.BytesToRead

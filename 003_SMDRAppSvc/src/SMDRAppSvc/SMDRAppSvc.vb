@@ -207,7 +207,7 @@ Public Class SMDRAppSvc
     Public Shared PRIVACYMASK As Boolean = True
 
     Private costplan As CostPlanObj
-    Private grportati() As String
+    Private groups() As String
 
     Private receiveBuffer(1024) As Byte
 
@@ -258,7 +258,7 @@ Public Class SMDRAppSvc
 
     End Sub
 
-    Private Function parseStatus() As Boolean
+    Private Function IsBusy() As Boolean
         ' Or evaluates all three conditions. Stopping waits while any of them is busy.
         Return (mIPBXConnector IsNot Nothing AndAlso mIPBXConnector.isWorking) Or DataProcessor.Processing Or sentinelExecuting
     End Function
@@ -269,7 +269,7 @@ Public Class SMDRAppSvc
 
         ' Polls once a second for up to 10 s.
         Dim secs As Integer = 10
-        While parseStatus() = True And secs > 0
+        While IsBusy() = True And secs > 0
             Thread.Sleep(1000)
             secs -= 1
         End While
@@ -662,9 +662,9 @@ Public Class SMDRAppSvc
                             InitDataProcessor()
 
                             Dim ticksB As Long = DateTime.UtcNow.Ticks
-                            Dim timeditubi As Double = (ticksB - ticksA) / 10000000
+                            Dim elapsedSeconds As Double = (ticksB - ticksA) / 10000000
 
-                            Logger.WriteLog("V-INFO: Ciclo di manutenzione: Ciclo terminato in " & String.Format("{0:N2}", timeditubi) & "s.", LogLevels.LevelWarning)
+                            Logger.WriteLog("V-INFO: Ciclo di manutenzione: Ciclo terminato in " & String.Format("{0:N2}", elapsedSeconds) & "s.", LogLevels.LevelWarning)
 
                             ' The connector is started only after DataProcessor has been
                             ' reinitialised with it.
@@ -821,7 +821,7 @@ Public Class SMDRAppSvc
     Private Function InitDataProcessor() As Boolean
 
         Try
-            DataProcessor.init(srvDB, grportati, PBXLocalPrefix, costplan, mIPBXConnector)
+            DataProcessor.init(srvDB, groups, PBXLocalPrefix, costplan, mIPBXConnector)
             Return True
         Catch ex As Exception
             If Not iFaultCtrl Then Logger.WriteLog("ERRORE: SMDRAppSvc->initDataProcessor() exception: " & ex.Message, LogLevels.LevelError)
@@ -891,33 +891,33 @@ Public Class SMDRAppSvc
                 If DEBUG Then DEBUGDATA = Convert.ToString(mConfigDataSet.Tables("Debugging").Rows(0).Item("DebugData"))
 
                 ' Two layouts are accepted: a separate Group table, read by its first column, or
-                ' Group as a column of Groups. With no rows, grportati stays Nothing.
+                ' Group as a column of Groups. With no rows, groups stays Nothing.
                 If Not mConfigDataSet.Tables("Groups") Is Nothing Then
 
                     If Not mConfigDataSet.Tables("Group") Is Nothing Then
 
                         If mConfigDataSet.Tables("Group").Rows.Count > 0 Then
                             For Each implRow As DataRow In mConfigDataSet.Tables("Group").Rows()
-                                If grportati Is Nothing Then
-                                    ReDim grportati(0)
+                                If groups Is Nothing Then
+                                    ReDim groups(0)
                                 Else
                                     ' Grows the array by one element per row and copies the
                                     ' existing elements each time.
-                                    ReDim Preserve grportati(grportati.Length)
+                                    ReDim Preserve groups(groups.Length)
                                 End If
-                                grportati(grportati.Length - 1) = implRow.Item(0).ToString
+                                groups(groups.Length - 1) = implRow.Item(0).ToString
                             Next
                         End If
 
                     Else
 
                         For Each implRow As DataRow In mConfigDataSet.Tables("Groups").Rows()
-                            If grportati Is Nothing Then
-                                ReDim grportati(0)
+                            If groups Is Nothing Then
+                                ReDim groups(0)
                             Else
-                                ReDim Preserve grportati(grportati.Length)
+                                ReDim Preserve groups(groups.Length)
                             End If
-                            grportati(grportati.Length - 1) = implRow.Item("Group").ToString
+                            groups(groups.Length - 1) = implRow.Item("Group").ToString
                         Next
                     End If
 

@@ -114,13 +114,13 @@ Namespace SMDRAppSvc
                         result.command = commandType.CMD_GETREGSTATUS
                         npars = 0
                     Case Else
-                        Throw New CommandException(CommandException.ExcetionType.CMD_UNKNOWN)
+                        Throw New CommandException(CommandException.ExceptionType.CMD_UNKNOWN)
                 End Select
 
                 ' The count must match exactly, so extra parameters are rejected as well as
                 ' missing ones.
                 If result.paramCount <> npars Then
-                    Throw New CommandException(CommandException.ExcetionType.WRONG_NUM_OF_PARAMS)
+                    Throw New CommandException(CommandException.ExceptionType.WRONG_NUM_OF_PARAMS)
                 End If
 
             End If

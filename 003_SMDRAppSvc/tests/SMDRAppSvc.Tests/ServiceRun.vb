@@ -47,7 +47,7 @@ Friend Class ServiceRun
 
     ''' <summary>DataProcessor.init come InitDataProcessor, con il database nella cartella del servizio.</summary>
     Public Sub InitDataProcessor(conn As Global.SMDRAppSvc.IPBXConnector)
-        Global.SMDRAppSvc.DataProcessor.init(Dir.Path & CStr(Field("srvDB")), CType(Field("grportati"), String()), CStr(Field("PBXLocalPrefix")), CType(Field("costplan"), Global.SMDRAppSvc.Module1.CostPlanObj), conn)
+        Global.SMDRAppSvc.DataProcessor.init(Dir.Path & CStr(Field("srvDB")), CType(Field("groups"), String()), CStr(Field("PBXLocalPrefix")), CType(Field("costplan"), Global.SMDRAppSvc.Module1.CostPlanObj), conn)
     End Sub
 
     ''' <summary>Le righe scritte nel file dei dati come le scrive il connettore, poi un passaggio di DataProcessor.</summary>
