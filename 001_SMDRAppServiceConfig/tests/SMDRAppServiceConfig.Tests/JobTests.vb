@@ -2,7 +2,7 @@ Imports DevExpress.XtraEditors
 Imports Microsoft.Win32
 Imports SMDRApp_Service_Config
 
-''' <summary>One test a job of the configuration tool (K1-K7), run through its forms.</summary>
+''' <summary>One test a job of the configuration tool, run through its forms.</summary>
 Public Class JobTests
 
     Private Shared Function Xml(name As String) As DataSet
@@ -12,7 +12,7 @@ Public Class JobTests
     End Function
 
     <Fact>
-    Public Sub K1_FirstStart_SavesConfigAndCreatesCostPlan()
+    Public Sub FirstStart_SavesConfigAndCreatesCostPlan()
         Clean("config.xml", "costplan.xml", "license.xml")
         Setting("Groups") = Nothing
         Dim m As New Main
@@ -37,7 +37,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub K2_ServiceSettings_SavedAndReadBack()
+    Public Sub ServiceSettings_SavedAndReadBack()
         Dim m As New Main
         Dim serial As Boolean
         Using a As New Answerer
@@ -73,7 +73,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub K3_CostPlans_SavedAndReadBack()
+    Public Sub CostPlans_SavedAndReadBack()
         Clean("costplan.xml")
         Using a As New Answerer
             Dim f As New ConfCosts
@@ -105,7 +105,7 @@ Public Class JobTests
     ''' answering 230).
     ''' </summary>
     <Fact>
-    Public Sub K4_StartShowsRunningAndPbxState_ThenServiceStopsOnRefusedLicence()
+    Public Sub StartShowsRunningAndPbxState_ThenServiceStopsOnRefusedLicence()
         Clean("Logs")
         Dim ctrl = ControlSocket("200 SMDRAppSvc", "230 CONNESSO")
         Dim seen As String = Nothing
@@ -145,7 +145,7 @@ Public Class JobTests
 
     ''' <summary>The desktop's opener (xdg-open) is a script here that notes what it is asked to open.</summary>
     <Fact>
-    Public Sub K5_ShowLogs_CreatesLogsFolderAndAsksDesktopToOpenIt()
+    Public Sub ShowLogs_CreatesLogsFolderAndAsksDesktopToOpenIt()
         Clean("Logs", "desktop")
         Dim desktop = Directory.CreateDirectory(Path.Combine(Dir, "desktop")).FullName
         File.WriteAllText(Path.Combine(desktop, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & desktop & "/opened""" & vbLf)
@@ -167,7 +167,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub K6_ManualAndInternetRegistration_AreRefused()
+    Public Sub ManualAndInternetRegistration_AreRefused()
         Clean("license.xml")
         Setting("Prefix") = Environment.MachineName
         Dim f As New LicenseForm
@@ -201,7 +201,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub K6_ModuleManager_ListsHotelModuleAndRefusesManualKey()
+    Public Sub ModuleManager_ListsHotelModuleAndRefusesManualKey()
         Setting("Prefix") = Environment.MachineName
         Main.ModHotelLicenseKey = "HOTEL-00001"
         Main.ModHotelEnabled = True
@@ -230,7 +230,7 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub K7_HotelSettings_SavedAndReadBack()
+    Public Sub HotelSettings_SavedAndReadBack()
         Clean("modhotel.xml")
         Using a As New Answerer
             Dim f As New ConfHotel
