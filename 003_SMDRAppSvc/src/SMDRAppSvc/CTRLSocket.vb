@@ -64,28 +64,28 @@ Public Class CTRLSocket
     Private Shared Function executeCommand(ByVal cmd As commandObject, ByVal sender As ConnectedClient) As responseObject
         Dim result As New responseObject
         Select Case cmd.command
-            Case CInt(commandObject.commandType.CMD_GETCONNSTATUS)
+            Case commandObject.commandType.CMD_GETCONNSTATUS
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.PBXCONNECTED Then
                     result.Message = "230 OK"
                 Else
                     result.Message = "231 NOT OK"
                 End If
-            Case CInt(commandObject.commandType.CMD_GETRIVID)
+            Case commandObject.commandType.CMD_GETRIVID
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.RIVID IsNot Nothing Then
                     result.Message = "232 " & SMDRAppSvc.RIVID
                 Else
                     result.Message = "233 Nothing"
                 End If
-            Case CInt(commandObject.commandType.CMD_GETLASTID)
+            Case commandObject.commandType.CMD_GETLASTID
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SMDRAppSvc.LastDBID IsNot Nothing Then
                     result.Message = "234 " & SMDRAppSvc.LastDBID
                 Else
                     result.Message = "235 Nothing"
                 End If
-            Case CInt(commandObject.commandType.CMD_GETFTMASK)
+            Case commandObject.commandType.CMD_GETFTMASK
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _version As String = getVersion(cmd.params(0))
                 If _version Is Nothing Then
@@ -93,10 +93,10 @@ Public Class CTRLSocket
                 Else
                     result.Message = "237 " & _version
                 End If
-            Case CInt(commandObject.commandType.CMD_GETLASTHTS)
+            Case commandObject.commandType.CMD_GETLASTHTS
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "238 " & SMDRAppSvc.LastTS
-            Case CInt(commandObject.commandType.CMD_ARCHIVETR)
+            Case commandObject.commandType.CMD_ARCHIVETR
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -112,7 +112,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.CMD_ARCHIVEALERT)
+            Case commandObject.commandType.CMD_ARCHIVEALERT
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -128,7 +128,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.CMD_ARCHIVECHECKOUT)
+            Case commandObject.commandType.CMD_ARCHIVECHECKOUT
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -144,10 +144,10 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.CMD_PRIVACYMASK)
+            Case commandObject.commandType.CMD_PRIVACYMASK
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "239 " & SMDRAppSvc.PRIVACYMASK
-            Case CInt(commandObject.commandType.CMD_DELETECHECKOUT)
+            Case commandObject.commandType.CMD_DELETECHECKOUT
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -163,7 +163,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.CMD_PURGEHOTELDATA)
+            Case commandObject.commandType.CMD_PURGEHOTELDATA
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _d As Date?
                 Try
@@ -180,7 +180,7 @@ Public Class CTRLSocket
                 Else
                     result.Message = "505 Bad date format"
                 End If
-            Case CInt(commandObject.commandType.CMD_REMOVEEXTFROMHOTEL)
+            Case commandObject.commandType.CMD_REMOVEEXTFROMHOTEL
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 Dim _d As String = cmd.params(0)
                 If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteRoom(_d) Then
@@ -188,14 +188,14 @@ Public Class CTRLSocket
                 Else
                     result.Message = "502 DB Update error"
                 End If
-            Case CInt(commandObject.commandType.CMD_REMOVEALLEXTSFROMHOTEL)
+            Case commandObject.commandType.CMD_REMOVEALLEXTSFROMHOTEL
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If SmdrAppSupport.DatabaseModule.CallDatabase.DeleteAllRooms() Then
                     result.Message = "246 " & SMDRAppSvc.updateTimeStamp()
                 Else
                     result.Message = "502 DB Update error"
                 End If
-            Case CInt(commandObject.commandType.CMD_UNARCHIVECHECKOUT)
+            Case commandObject.commandType.CMD_UNARCHIVECHECKOUT
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 If IsNumeric(cmd.params(0)) Then
                     Dim _id As Integer = cmd.params(0)
@@ -211,13 +211,13 @@ Public Class CTRLSocket
                 Else
                     result.Message = "504 Bad ID"
                 End If
-            Case CInt(commandObject.commandType.CMD_UPDATEHTS)
+            Case commandObject.commandType.CMD_UPDATEHTS
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "280 " & SMDRAppSvc.updateTimeStamp()
-            Case CInt(commandObject.commandType.CMD_GETREGSTATUS)
+            Case commandObject.commandType.CMD_GETREGSTATUS
                 result.Action = responseObject.responseTypes.REPLY_MSG
                 result.Message = "247 " & SMDRAppSvc.RegistrationStatus
-            Case CInt(commandObject.commandType.CMD_EXIT)
+            Case commandObject.commandType.CMD_EXIT
                 result.Action = responseObject.responseTypes.ACT_EXIT
                 result.Message = "221 Chiusura connessione di controllo. Logout."
             Case Else

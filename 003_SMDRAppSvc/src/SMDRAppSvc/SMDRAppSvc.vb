@@ -579,7 +579,7 @@ Public Class SMDRAppSvc
                             ' Ticks are 100 ns, so dividing by 10000000 gives seconds, compared
                             ' with Timeout in seconds. For example, a client idle for 95 s with
                             ' Timeout 90 is dropped.
-                            If CInt(ticksPassed / 10000000) > CInt(connTimeout) Then
+                            If CInt(ticksPassed / TimeSpan.TicksPerSecond) > CInt(connTimeout) Then
                                 Try
                                     cl.sendTimeoutMsg()
                                     Logger.WriteLog("INFO: Client timeout (" & cl.getIP() & ")", LogLevels.LevelInfo)
@@ -662,7 +662,7 @@ Public Class SMDRAppSvc
                             InitDataProcessor()
 
                             Dim ticksB As Long = DateTime.UtcNow.Ticks
-                            Dim elapsedSeconds As Double = (ticksB - ticksA) / 10000000
+                            Dim elapsedSeconds As Double = (ticksB - ticksA) / TimeSpan.TicksPerSecond
 
                             Logger.WriteLog("V-INFO: Ciclo di manutenzione: Ciclo terminato in " & String.Format("{0:N2}", elapsedSeconds) & "s.", LogLevels.LevelWarning)
 
