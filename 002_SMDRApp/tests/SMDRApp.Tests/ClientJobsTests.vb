@@ -3,9 +3,9 @@ Imports Xunit
 ''' <summary>I lavori del client dall'avvio, contro il database e il socket di controllo del servizio.</summary>
 Public Class ClientJobsTests
 
-    ''' <summary>C1: primo avvio senza config.xml; la configurazione salvata porta RivID e FMask del servizio e un avvio seguente la legge.</summary>
+    ''' <summary>Primo avvio senza config.xml; la configurazione salvata porta RivID e FMask del servizio e un avvio seguente la legge.</summary>
     <Fact>
-    Public Sub C1_FirstStartSavesTheConfigurationAndALaterStartReadsIt()
+    Public Sub FirstStartSavesTheConfigurationAndALaterStartReadsIt()
         Dim cfgPath As String = ServiceFixture.NewUserFolder()
         Dim m As Main
         Using d As New DialogDriver(Sub(f)
@@ -32,9 +32,9 @@ Public Class ClientJobsTests
         m.Dispose()
     End Sub
 
-    ''' <summary>C2: la griglia mostra le chiamate scritte dal servizio e si aggiorna quando il servizio ne segnala una nuova; la barra di stato dà lo stato del servizio.</summary>
+    ''' <summary>La griglia mostra le chiamate scritte dal servizio e si aggiorna quando il servizio ne segnala una nuova; la barra di stato dà lo stato del servizio.</summary>
     <Fact>
-    Public Sub C2_GridShowsTheServiceCallsAndRefreshesOnNewOnes()
+    Public Sub GridShowsTheServiceCallsAndRefreshesOnNewOnes()
         ServiceFixture.AddCall("201", "0583123456", 2, 0, Date.Now.AddSeconds(-20))
         ServiceFixture.AddCall("202", "3331234567", 1, 3, Date.Now.AddSeconds(-10))
         ServiceFixture.AddCall("203", "0583999999", 2, 0, Date.Today.AddDays(-3))
@@ -51,9 +51,9 @@ Public Class ClientJobsTests
         End Using
     End Sub
 
-    ''' <summary>C6: la finestra informazioni, aperta dal pulsante Info, mostra versione e codice rivenditore.</summary>
+    ''' <summary>La finestra informazioni, aperta dal pulsante Info, mostra versione e codice rivenditore.</summary>
     <Fact>
-    Public Sub C6_InfoWindowShowsVersionAndResellerCode()
+    Public Sub InfoWindowShowsVersionAndResellerCode()
         ServiceFixture.NewUserFolder(ServiceFixture.ConfigXml())
         Dim texts As New List(Of String)
         Using d As New DialogDriver(Sub(f)

@@ -1,7 +1,7 @@
 Imports Xunit
 
 ''' <summary>
-''' Filtri (C3), esportazione CSV (C4), stampa e statistiche (C5) dalla finestra del client. Ogni test scrive le sue
+''' Filtri, esportazione CSV, stampa e statistiche dalla finestra del client. Ogni test scrive le sue
 ''' chiamate con un prefisso di numero proprio, che il filtro per numero separa da quelle degli altri test.
 ''' </summary>
 Public Class FilterExportReportTests
@@ -55,9 +55,9 @@ Public Class FilterExportReportTests
         Return c.Controls.Cast(Of Control).SelectMany(Function(x) {x}.Concat(All(x)))
     End Function
 
-    ''' <summary>C3: date, direzione, tipo, numero e interni scelgono le righe; "Rimuovi filtro" torna a oggi con tutto spuntato.</summary>
+    ''' <summary>Date, direzione, tipo, numero e interni scelgono le righe; "Rimuovi filtro" torna a oggi con tutto spuntato.</summary>
     <Fact>
-    Public Sub C3_FiltersPickTheRowsAndResetGoesBackToToday()
+    Public Sub FiltersPickTheRowsAndResetGoesBackToToday()
         Dim p = Seed({("501", 1, 0), ("501", 2, 3), ("502", 2, 2), ("502", 3, 1), ("501", 3, 2), ("", 3, 0)})
         Using d As New DialogDriver(), m = Open()
             Apply(m, p, Sub()
@@ -73,9 +73,9 @@ Public Class FilterExportReportTests
         End Using
     End Sub
 
-    ''' <summary>C4: le righe mostrate, come testi mostrati, nel file scelto nella finestra di salvataggio.</summary>
+    ''' <summary>Le righe mostrate, come testi mostrati, nel file scelto nella finestra di salvataggio.</summary>
     <Fact>
-    Public Sub C4_CsvExportWritesTheVisibleRowsToTheChosenFile()
+    Public Sub CsvExportWritesTheVisibleRowsToTheChosenFile()
         Dim p = Seed({("511", 1, 0), ("511", 2, 4), ("512", 3, 3)})
         Dim csv As String = ServiceFixture.Dir & "calls" & p & ".csv"
         Using m = Open()
@@ -99,9 +99,9 @@ Public Class FilterExportReportTests
         End Using
     End Sub
 
-    ''' <summary>C5: i conteggi per direzione e per tipo delle righe mostrate, le stesse chiamate, e la stampa della griglia.</summary>
+    ''' <summary>I conteggi per direzione e per tipo delle righe mostrate, le stesse chiamate, e la stampa della griglia.</summary>
     <Fact>
-    Public Sub C5_StatisticsCountTheVisibleCallsAndGridPrintShowsThem()
+    Public Sub StatisticsCountTheVisibleCallsAndGridPrintShowsThem()
         Dim p = Seed({("521", 1, 0), ("521", 1, 3), ("522", 2, 3), ("522", 3, -1), ("522", 0, 4), ("523", 2, 1)})
         Using d As New DialogDriver(), m = Open()
             Apply(m, p, Sub() Tick(m, "523", False))

@@ -71,12 +71,12 @@ Friend Class HotelSession
     End Sub
 End Class
 
-''' <summary>I lavori del modulo hotel (C7–C11), dalla finestra hotel aperta da Main.</summary>
+''' <summary>I lavori del modulo hotel, dalla finestra hotel aperta da Main.</summary>
 Public Class HotelTests
 
-    ''' <summary>C7: camere, check-out e avvisi del servizio; un nuovo avviso notificato; archiviazione tramite il socket di controllo.</summary>
+    ''' <summary>Camere, check-out e avvisi del servizio; un nuovo avviso notificato; archiviazione tramite il socket di controllo.</summary>
     <Fact>
-    Public Sub C7_HotelWindowShowsRoomsCheckOutsAlertsAndArchivesThroughTheService()
+    Public Sub HotelWindowShowsRoomsCheckOutsAlertsAndArchivesThroughTheService()
         HotelSession.Feed("01/11/26 08:00 301 CHECK IN", "01/11/26 08:00 302 CHECK IN", "01/11/26 21:00 302 TIMED REMINDER/START",
                           "02/11/26 07:00 302 TIMED REMINDER/NO ANSWER", "02/11/26 10:00 301 CHECK OUT")
         Using s As New HotelSession()
@@ -95,9 +95,9 @@ Public Class HotelTests
         End Using
     End Sub
 
-    ''' <summary>C8: il conto del check-out con le chiamate (numeri mascherati come chiede il servizio) e le sveglie del soggiorno e i totali, nell'anteprima di ReportCheckOut.repx.</summary>
+    ''' <summary>Il conto del check-out con le chiamate (numeri mascherati come chiede il servizio) e le sveglie del soggiorno e i totali, nell'anteprima di ReportCheckOut.repx.</summary>
     <Fact>
-    Public Sub C8_CheckOutBillListsTheStayCallsAndWakeUpsWithTotals()
+    Public Sub CheckOutBillListsTheStayCallsAndWakeUpsWithTotals()
         HotelSession.Feed("05/11/26 08:00 401 CHECK IN", "05/11/26 21:00 401 TIMED REMINDER/START", "06/11/26 07:00 401 TIMED REMINDER/ANSWER", "06/11/26 10:00 401 CHECK OUT")
         ServiceFixture.AddCall("401", "0583123456", 2, 0, New Date(2026, 11, 5, 10, 0, 0))
         ServiceFixture.AddCall("401", "3331234567", 2, 3, New Date(2026, 11, 5, 12, 0, 0))
@@ -119,9 +119,9 @@ Public Class HotelTests
         End Using
     End Sub
 
-    ''' <summary>C9: i dati dell'hotel con il logo (ridotto a 300x300 al massimo) salvati e riletti.</summary>
+    ''' <summary>I dati dell'hotel con il logo (ridotto a 300x300 al massimo) salvati e riletti.</summary>
     <Fact>
-    Public Sub C9_HotelDataWithLogoIsSavedAndReadBack()
+    Public Sub HotelDataWithLogoIsSavedAndReadBack()
         Dim read As String = Nothing
         Using s As New HotelSession()
             s.OnForm = Sub(f)
@@ -145,9 +145,9 @@ Public Class HotelTests
         Assert.Equal("Hotel Lago", Rows(ServiceFixture.DbPath, "SELECT Name FROM HotelData").Rows(0)(0))
     End Sub
 
-    ''' <summary>C10: lo storico dei check-out (anche archiviati), la stampa e la cancellazione (DELETECHECKOUT).</summary>
+    ''' <summary>Lo storico dei check-out (anche archiviati), la stampa e la cancellazione (DELETECHECKOUT).</summary>
     <Fact>
-    Public Sub C10_CheckOutHistoryListsPrintsAndDeletes()
+    Public Sub CheckOutHistoryListsPrintsAndDeletes()
         HotelSession.Feed("10/11/26 08:00 501 CHECK IN", "10/11/26 18:00 501 CHECK OUT", "11/11/26 08:00 501 CHECK IN", "11/11/26 18:00 501 CHECK OUT")
         Using s As New HotelSession()
             Assert.True(ArchiveCheckOut(CInt(Rows(ServiceFixture.DbPath, "SELECT MIN(ID) FROM RoomsActLog WHERE Ext = '501'").Rows(0)(0))))
@@ -171,9 +171,9 @@ Public Class HotelTests
         End Using
     End Sub
 
-    ''' <summary>C11: manutenzione: soggiorni di una camera modificati e salvati, dati archiviati cancellati per data, interni tolti dalle camere (anche con lo zero iniziale).</summary>
+    ''' <summary>Manutenzione: soggiorni di una camera modificati e salvati, dati archiviati cancellati per data, interni tolti dalle camere (anche con lo zero iniziale).</summary>
     <Fact>
-    Public Sub C11_MaintenanceEditsStaysPurgesByDateAndRemovesExtensions()
+    Public Sub MaintenanceEditsStaysPurgesByDateAndRemovesExtensions()
         HotelSession.Feed("01/10/26 08:00 601 CHECK IN", "02/10/26 10:00 601 CHECK OUT", "01/10/26 09:00 0602 CHECK IN", "01/10/26 09:00 603 CHECK IN")
         Using s As New HotelSession()
             Assert.True(ArchiveCheckOut(CInt(Rows(ServiceFixture.DbPath, "SELECT ID FROM RoomsActLog WHERE Ext = '601'").Rows(0)(0))))
