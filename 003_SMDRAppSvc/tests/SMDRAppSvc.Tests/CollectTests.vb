@@ -5,7 +5,7 @@ Imports SMDRAppSvc.Tests.ServiceRun
 Imports Svc = SMDRAppSvc.SMDRAppSvc
 
 ''' <summary>
-''' S2, S3: la raccolta dei record dal centralino come in SMDRAppSvc.Start dopo checkLicense: il connettore
+''' la raccolta dei record dal centralino come in SMDRAppSvc.Start dopo checkLicense: il connettore
 ''' (init con config.xml), DataProcessor.init, start del connettore.
 ''' </summary>
 <Collection("Service")>

@@ -6,7 +6,7 @@ Imports SMDRAppSvc
 Imports Svc = SMDRAppSvc.SMDRAppSvc
 
 ''' <summary>
-''' S6: il socket di controllo, avviato dietro la licenza come fa SMDRAppSvc.Start dopo checkLicense
+''' il socket di controllo, avviato dietro la licenza come fa SMDRAppSvc.Start dopo checkLicense
 ''' (CallDatabase.InitDatabase, poi CTRLSocket.Init), usato da un client TCP come il client e lo strumento di configurazione.
 ''' </summary>
 <Collection("Service")>

@@ -3,7 +3,7 @@ Imports Xunit
 Imports SMDRAppSvc
 Imports Svc = SMDRAppSvc.SMDRAppSvc
 
-''' <summary>S5: gli eventi alberghieri nei record (modulo hotel abilitato, modhotel.xml con la gestione camere).</summary>
+''' <summary>gli eventi alberghieri nei record (modulo hotel abilitato, modhotel.xml con la gestione camere).</summary>
 <Collection("Service")>
 Public Class HotelEventTests
 

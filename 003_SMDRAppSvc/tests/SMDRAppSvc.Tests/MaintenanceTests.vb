@@ -7,7 +7,7 @@ Imports SmdrAppSupport.DatabaseModule
 Imports SmdrAppSupport.LoggingHelpers
 Imports Svc = SMDRAppSvc.SMDRAppSvc
 
-''' <summary>S7: le routine di manutenzione del servizio (controllo, pulizia, compattazione) e il log; S8: la modalità DEBUG.</summary>
+''' <summary>le routine di manutenzione del servizio (controllo, pulizia, compattazione) e il log; la modalità DEBUG.</summary>
 <Collection("Service")>
 Public Class MaintenanceTests
 
@@ -64,7 +64,7 @@ Public Class MaintenanceTests
         End Using
     End Sub
 
-    ''' <summary>S8: con Debug attivo, DataProcessor.init fa un solo passaggio sui file dei dati e analizza la riga DebugData.</summary>
+    ''' <summary>con Debug attivo, DataProcessor.init fa un solo passaggio sui file dei dati e analizza la riga DebugData.</summary>
     <Fact>
     Public Sub DebugModeMakesOnePassAndParsesTheDebugData()
         Dim line As String = Rec("05/12/26 09:15", "203", "01", "0583765432", "00:00'30")

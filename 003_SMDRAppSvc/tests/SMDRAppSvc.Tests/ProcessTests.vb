@@ -3,7 +3,7 @@ Imports Xunit
 Imports SMDRAppSvc
 Imports Svc = SMDRAppSvc.SMDRAppSvc
 
-''' <summary>S4: DataProcessor su record di ogni tipo, prezzati con costplan.xml (piani, maschere personali).</summary>
+''' <summary>DataProcessor su record di ogni tipo, prezzati con costplan.xml (piani, maschere personali).</summary>
 <Collection("Service")>
 Public Class ProcessTests
 

@@ -4,7 +4,7 @@ Imports SmdrAppSupport.DatabaseModule
 
 Public Class ServiceStartTests
 
-    ''' <summary>S1: il servizio avviato da mono-service rifiuta la licenza, lo registra e si ferma.</summary>
+    ''' <summary>il servizio avviato da mono-service rifiuta la licenza, lo registra e si ferma.</summary>
     <Fact>
     Public Sub RefusedLicenceStopsTheService()
         Using dir As New ServiceFolder(ctrlPort:=FreePort())
