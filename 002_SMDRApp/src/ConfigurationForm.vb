@@ -251,13 +251,12 @@ Public Class ConfigurationForm
             Dim ip_address As System.Net.IPAddress = System.Net.IPAddress.Parse(txtSvcIP.Text)
             Dim endPoint As System.Net.IPEndPoint = New System.Net.IPEndPoint(ip_address, CInt(txtSvcPort.Text))
 
-            Dim sock As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, _
+            Using sock As New System.Net.Sockets.Socket(System.Net.Sockets.AddressFamily.InterNetwork, _
 System.Net.Sockets.SocketType.Stream, _
 System.Net.Sockets.ProtocolType.Tcp)
 
             sock.Connect(endPoint)
 
-            Try
             Dim bytesCount As Integer = sock.Receive(bytesReceived)
             Dim Risposta As String = System.Text.Encoding.ASCII.GetString(bytesReceived, 0, bytesCount)
 
@@ -272,17 +271,13 @@ System.Net.Sockets.ProtocolType.Tcp)
                 sock.Close()
                 Return False
             End If
-            Catch
-                sock.Close()
-                Throw
-            End Try
 
             'chiudiamo la connessione
             sock.Shutdown(System.Net.Sockets.SocketShutdown.Both)
             sock.Close()
-            sock = Nothing
 
             Return True
+            End Using
 
         Catch ex As Exception
             Return False
