@@ -59,14 +59,14 @@ Public Class smdrNotify
 
         ' A new alert control is built per call, so settings never carry over between notices.
         Dim alerter As New AlertControl
-        Dim captionFont As New Font("Tahoma", 12, FontStyle.Bold)
-        Dim textFont As New Font("Tahoma", 12, FontStyle.Bold)
+        ' Caption and text use the same font, so one instance serves both and is released once.
+        Dim alertFont As New Font("Tahoma", 12, FontStyle.Bold)
         With alerter
-            .AppearanceCaption.Font = captionFont
+            .AppearanceCaption.Font = alertFont
             ' UseFont must be True or the Tahoma font assigned above is ignored.
             .AppearanceCaption.Options.UseFont = True
             .AppearanceCaption.Options.UseTextOptions = True
-            .AppearanceText.Font = textFont
+            .AppearanceText.Font = alertFont
             .AppearanceText.Options.UseFont = True
             .AppearanceText.Options.UseTextOptions = True
             .AutoFormDelay = _intervalDelay
@@ -80,8 +80,7 @@ Public Class smdrNotify
                                             If Not _frm.IsHandleCreated Then Return
                                             _frm.BeginInvoke(New Action(Sub()
                                                                             alerter.Dispose()
-                                                                            captionFont.Dispose()
-                                                                            textFont.Dispose()
+                                                                            alertFont.Dispose()
                                                                         End Sub))
                                         End Sub
         alerter.Show(_frm, info)
