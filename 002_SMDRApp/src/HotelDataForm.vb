@@ -4,11 +4,12 @@ Public Class HotelDataForm
 
         Me.HotelDataTableAdapter.Connection.ConnectionString = My.Settings.ConnectionString
         Try
-            ' If Fill fails, the error is ignored and the table stays empty, so a later save adds
-            ' a new row.
+            ' If Fill fails, the error is shown and the dialog closes: with the table left empty, a
+            ' save would add a second row.
             Me.HotelDataTableAdapter.Fill(Me.DatabaseDataSet.HotelData)
         Catch ex As Exception
-            ' - Nulla
+            MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Me.Close()
         End Try
 
         If DatabaseDataSet.HotelData.Rows.Count > 0 Then
@@ -65,11 +66,11 @@ Public Class HotelDataForm
             Me.HotelDataTableAdapter.Update(DatabaseDataSet.HotelData)
 
         Catch ex As Exception
+            ' A failed save keeps the dialog open, so the caller does not report it as saved.
             MessageBox.Show(ex.Message, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
         End Try
 
-        ' This runs after the Catch as well, so the dialog closes with OK even when the save
-        ' raised an error.
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
     End Sub

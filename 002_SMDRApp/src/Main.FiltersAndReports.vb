@@ -102,7 +102,8 @@ Partial Public Class Main
         ' The date filter is rebuilt only when a date editor changed. The flags are cleared here,
         ' so filterGrid runs once per change.
         If _startDateChanged Then
-            If Not dataDa.EditValue Is Nothing Then
+            ' As for the end date, both an empty and a Nothing start date clear _startDate.
+            If CStr(dataDa.EditValue) <> String.Empty Then
                 _startDate = CDate(dataDa.EditValue)
             Else
                 _startDate = Nothing

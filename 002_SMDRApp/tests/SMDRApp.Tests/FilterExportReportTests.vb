@@ -154,13 +154,17 @@ Public Class FilterExportReportTests
         End Using
     End Sub
 
-    ''' <summary>Date: dall'inizio in poi, fino alla fine esclusa; un inizio dopo la fine avvisa e non lascia righe.</summary>
+    ''' <summary>Date: dall'inizio in poi, fino alla fine esclusa; un inizio svuotato non limita; un inizio dopo la fine avvisa e non lascia righe.</summary>
     <Fact>
     Public Sub Filter_DatesFromStartUntilEndExcluded()
         Dim p = Seed({("551", 1, 0), ("551", 1, 0), ("551", 1, 0)}, {0, 1, 2})
         Using d As New DialogDriver(), m = Open()
             Apply(m, p, from:=Day.AddDays(1), until:=Date.Today.AddDays(1))
             Assert.Equal({p & "2", p & "1"}, Rows(m).Select(Function(r) r.Split(" "c)(1)))
+            ' Svuotata la data di inizio (valore vuoto), il filtro non ha più un inizio
+            m.dataDa.EditValue = String.Empty
+            m.butApplicaFiltro.PerformClick()
+            Assert.Equal({p & "2", p & "1", p & "0"}, Rows(m).Select(Function(r) r.Split(" "c)(1)))
             Apply(m, p, from:=Day.AddYears(-1), until:=Day.AddDays(1).AddMinutes(1))
             Assert.Equal({p & "0"}, Rows(m).Select(Function(r) r.Split(" "c)(1)))
             Apply(m, p, from:=Day.AddDays(2))

@@ -107,8 +107,26 @@ Public Class HotelRulesTests
             Assert.Equal({"MessageBox"}, s.Forms)
             Assert.False(h.IsDisposed)
             h.txtName.EditValue = "Albergo Nuovo"
+            ' Col database irraggiungibile il salvataggio fallito lascia aperta la finestra
+            IO.File.Move(ServiceFixture.DbPath, ServiceFixture.DbPath & ".via")
+            Try
+                h.btnSave.PerformClick()
+                Assert.False(h.IsDisposed)
+            Finally
+                IO.File.Move(ServiceFixture.DbPath & ".via", ServiceFixture.DbPath)
+            End Try
             h.btnSave.PerformClick()
             Assert.Equal("Albergo Nuovo", Rows(ServiceFixture.DbPath, "SELECT Name FROM HotelData").Rows(0)(0))
+            ' Se il record esistente non si legge, la finestra si chiude: un salvataggio ne aggiungerebbe un secondo
+            IO.File.Move(ServiceFixture.DbPath, ServiceFixture.DbPath & ".via")
+            Using h2 As New HotelDataForm()
+                Try
+                    h2.Show()
+                Finally
+                    IO.File.Move(ServiceFixture.DbPath & ".via", ServiceFixture.DbPath)
+                End Try
+                Assert.True(h2.IsDisposed)
+            End Using
         End Using
     End Sub
 
